@@ -1,0 +1,51 @@
+Imports FinDefTax.clsReport
+
+Public Class Rpt_IndustrialAdjustmentAllowanceDeductibleSummary
+    Inherits System.Windows.Forms.Form
+    Private pclsReport As New clsReport
+    Private pclsData As clsData
+    Private mblnDirty As clsData.Modified
+
+    Private Sub Rpt_IndustrialAdjustmentAllowanceDeductibleSummary_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        pclsReport.gf_IntializeForm(Me)
+        pclsReport.gf_SetMaxlength(Me, "", Nothing)
+    End Sub
+
+    Private Sub ToolBar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProcessStripButton.Click, ViewStripButton.Click, CloseStripButton.Click
+
+        ' The main window stays disabled until the Select below finishes without an exception; the
+        ' empty Catch skips re-enabling it.
+        My.Forms.mdiMain.Enabled = False
+
+        'Temp Field Updation
+        Dim ThreadProcessSaveXML As New System.Threading.Thread(AddressOf BackgroundProcessSaveXML)
+        ThreadProcessSaveXML.Priority = Threading.ThreadPriority.Highest
+        ' A background thread does not keep the process alive when the application exits.
+        ThreadProcessSaveXML.IsBackground = True
+        ThreadProcessSaveXML.Start()
+
+        Try
+            ' Late-bound lookup: each Case string must equal the button's designer Name, or its
+            ' click does nothing here.
+            Select Case sender.name
+
+                Case "ProcessStripButton"
+                    pclsReport.gf_LoadReport(Me)
+                    ThreadProcessSaveXML.Abort()
+
+                Case "ViewStripButton"
+
+                Case "CloseStripButton"
+                    ThreadProcessSaveXML.Abort()
+                    clsData.gf_CloseForm(Me, clsData.Modified.Clean)
+
+            End Select
+
+            Me.Cursor = Cursors.Default
+            My.Forms.mdiMain.Enabled = True
+        Catch ex As Exception
+        End Try
+    End Sub
+
+
+End Class

@@ -1,0 +1,76 @@
+Imports System.Data.SqlClient
+Imports FMergeControl.modGlobal
+Imports FMergeUtilities
+
+
+Module globalModule
+    Public gclsConnection As clsConnection
+    Public gclsError As clsError
+    Public gCompanyID As String
+    Public gCompanyName As String
+    Public gCurrentYear As String
+    Public gDepValue1 As Double
+    Public gDepValue2 As Double
+    Public gDepAsset As Boolean
+    Public gDepDisposal As Boolean
+    Public gAllQualifying As Boolean
+    Public gAllCapitalAllow As Boolean
+    Public gTransactionYearType As String
+
+    Public gclsReport As FMergerReport.clsReportView
+    Public gGroupId As String
+    Public gLoginId As String
+    Public gActivationKey As String
+    Public gclsLogin As clsLogin
+    Public gclsCloseButtonRemove As clsCloseButtonRemove
+    Public gclsTheme As FMergeControl.clsLoadTheme
+
+    Public gclsSecurity As FMergeSecurity.clsSecurity
+    Public gclsExcel As FMergerReport.clsExcel
+    Public gclsHistoricalAdjPeriod As clsHistoricalAdjPeriod
+    Public gclsMasterDetails As ClsMasterDetails
+
+    Public myServer As ServerInfo
+    Public Connser As Integer = 1
+    Public gUserKeyIn As String
+    Public gUserPasswrdKeyIn As String
+    Public Structure ServerInfo
+        Public IsNetwork As Boolean
+        Public ServerName As String
+        Public UserId As String
+        Public UserPassword As String
+    End Structure
+
+    '-----------------------------------------------------------
+    ' FUNCTION: gf_ApplicationMain
+    ' DESCRIPTION: Main procedure of the application. Called from sub main.
+    '-----------------------------------------------------------
+    Public Sub gf_ApplicationMain()
+        Try
+            clsError.resourcesError.InitializeResources()
+            gclsConnection = New clsConnection
+            gclsReport = New FMergerReport.clsReportView
+            gclsError = New clsError
+            gclsLogin = New clsLogin
+            gclsHistoricalAdjPeriod = New clsHistoricalAdjPeriod
+            gclsMasterDetails = New ClsMasterDetails
+            gclsCloseButtonRemove = New clsCloseButtonRemove
+            gclsTheme = New FMergeControl.clsLoadTheme
+            gclsSecurity = New FMergeSecurity.clsSecurity
+            gclsExcel = New FMergerReport.clsExcel
+            gclsSecurity.myclsTheme = gclsTheme
+            gclsTheme.LoadTheme()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    Public Sub BackgroundProcessSaveXML()
+        Dim _Animated As Animated
+        _Animated = New Animated()
+        _Animated.Parent = Nothing
+        _Animated.ShowDialog()
+        mdiMain.Refresh()
+    End Sub
+
+End Module
