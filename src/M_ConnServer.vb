@@ -36,10 +36,8 @@ Public Class M_ConnServer
             csbX.UserID = txtServerUserId.Text
             csbX.Password = txtServerPassword.Text
             strConnection = csbX.ConnectionString
-            cnnX = New System.Data.SqlClient.SqlConnection(strConnection)
-            cnnX.Open()
+            SqlHelper.ExecuteNonQuery(strConnection, CommandType.Text, "SELECT 1")
             CheckConnectionString = True
-            cnnX.Close()
         Catch exp As Exception
             CheckConnectionString = False
             If cnnX IsNot Nothing Then cnnX.Dispose()

@@ -44,7 +44,7 @@ Partial Public Class M_QualifyingAndNon
 
             If sender.Equals(cmbMainCat) Then
 
-                pclsQualifyingAndNon.gf_RetrieveRecord(Me, , , 1, "SubCategory")
+                pclsQualifyingAndNon.gf_RetrieveRecord(Me, "", "", 1, "SubCategory")
 
 
             End If

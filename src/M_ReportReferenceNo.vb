@@ -13,7 +13,7 @@ Public Class M_ReportReferenceNo
 
         'One time only initialisation 
         pclsReportReferenceNo.gf_IntializeForm(Me)
-        pclsReportReferenceNo.gf_RetrieveRecord(Me)
+        pclsReportReferenceNo.gf_RetrieveRecord(Me, gCompanyID)
         ' Reset after retrieval so that filling the boxes on load does not count as an edit.
         mblnDirty = 0
 
@@ -29,7 +29,7 @@ Public Class M_ReportReferenceNo
                 If pclsReportReferenceNo.gf_Validate(Me) = True Then
                     ' The hidden company ID box supplies the record key for save and delete.
                     pclsReportReferenceNo.gf_SaveRecord(Me, txtCompanyID.Text)
-                    pclsReportReferenceNo.gf_RetrieveRecord(Me)
+                    pclsReportReferenceNo.gf_RetrieveRecord(Me, gCompanyID)
                     Me.tabReportReferenceNo.SelectTab("tabpReferenceI")
                     mblnDirty = clsData.Modified.Clean
                 End If
@@ -43,7 +43,7 @@ Public Class M_ReportReferenceNo
             Case "DeleteToolStripButton"
                 If clsData.gf_DeleteInfo(clsData.Modified.Dirty) = DialogResult.Yes Then
                     pclsReportReferenceNo.gf_DeleteRecord(txtCompanyID.Text)
-                    pclsReportReferenceNo.gf_RetrieveRecord(Me)
+                    pclsReportReferenceNo.gf_RetrieveRecord(Me, gCompanyID)
                     pclsReportReferenceNo.gf_ClearForm(Me)
                     mblnDirty = clsData.Modified.Clean
                     Me.tabReportReferenceNo.SelectTab("tabpReferenceI")

@@ -54,9 +54,9 @@ Public Class M_SeverReg
         Try
             Source.ReadXml(fileStream)
             fileStream.Close()
-            sourceData = Source.Tables(Source.Tables.IndexOf("M_MimetiaServer"))
+            sourceData = Source.Tables(Source.Tables.IndexOf("M_FinmergeServer"))
             With sourceData
-                drNew = .DataSet.Tables("M_MimetiaServer").NewRow
+                drNew = .DataSet.Tables("M_FinmergeServer").NewRow
                 With drNew
                     If rbtnNetwork.Checked = True Then
                         .Item("IsNetwork") = True
@@ -66,7 +66,7 @@ Public Class M_SeverReg
                     .Item("UserId") = txtServerUserId.Text
                     .Item("UserPassword") = txtServerPassword.Text
                 End With
-                .DataSet.Tables("M_MimetiaServer").Rows.Add(drNew)
+                .DataSet.Tables("M_FinmergeServer").Rows.Add(drNew)
             End With
             Source.WriteXml(strXMLFile, XmlWriteMode.WriteSchema)
             Me.Close()
@@ -215,10 +215,8 @@ Public Class M_SeverReg
             csbConnection.UserID = txtServerUserId.Text
             csbConnection.Password = txtServerPassword.Text
             strConnection = csbConnection.ConnectionString
-            sqlconn = New SqlConnection(strConnection)
-            sqlconn.Open()
+            SqlHelper.ExecuteNonQuery(strConnection, CommandType.Text, "SELECT 1")
             CheckConnectionString = True
-            sqlconn.Close()
         Catch ex As Exception
             CheckConnectionString = False
             If sqlconn IsNot Nothing Then sqlconn.Dispose()

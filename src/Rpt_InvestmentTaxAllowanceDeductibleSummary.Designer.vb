@@ -22,7 +22,7 @@ Partial Class Rpt_InvestmentTaxAllowanceDeductibleSummary
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Rpt_InvestmentTaxAllowanceDeductibleSummary))
         Me.Panel1 = New System.Windows.Forms.Panel
         Me.Label1 = New System.Windows.Forms.Label
-        Me.cmbFromPeriod = New DralaNorControl.DralaNor_ComboBox
+        Me.cmbFromPeriod = New FMergeControl.FMerge_ComboBox
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip
         Me.ProcessStripButton = New System.Windows.Forms.ToolStripButton
         Me.ViewStripButton = New System.Windows.Forms.ToolStripButton
@@ -129,7 +129,7 @@ Partial Class Rpt_InvestmentTaxAllowanceDeductibleSummary
     End Sub
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents cmbFromPeriod As DralaNorControl.DralaNor_ComboBox
+    Friend WithEvents cmbFromPeriod As FMergeControl.FMerge_ComboBox
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
     Friend WithEvents ProcessStripButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents ViewStripButton As System.Windows.Forms.ToolStripButton

@@ -132,10 +132,8 @@ Public Class clsConnection
         Dim bnCheck As Boolean
         Dim scn As SqlConnection
         Try
-            scn = New SqlConnection(strConnection)
-            scn.Open()
+            SqlHelper.ExecuteNonQuery(strConnection, CommandType.Text, "SELECT 1")
             bnCheck = True
-            scn.Close()
         Catch ex As Exception
             bnCheck = False
             If scn IsNot Nothing Then scn.Dispose()

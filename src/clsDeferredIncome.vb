@@ -27,7 +27,7 @@ Public Class clsDeferredIncome
 
 #Region "Friend Subs"
 
-    Public Function gf_Validate(ByRef inForm As Trx_DeferredIncome) As Boolean
+    Public Overloads Function gf_Validate(ByRef inForm As Trx_DeferredIncome) As Boolean
         Try
             gf_Validate = True
             mdiMain.ErrorProvider.Clear()
@@ -49,7 +49,7 @@ Public Class clsDeferredIncome
         End Try
     End Function
 
-    Public Function gf_IntializeForm(ByRef inForm As Trx_DeferredIncome) As Boolean
+    Public Overloads Function gf_IntializeForm(ByRef inForm As Trx_DeferredIncome) As Boolean
         Dim sSql As String
         Dim ds As DataSet
 
@@ -112,7 +112,7 @@ Public Class clsDeferredIncome
 
     End Function
 
-    Public Function gf_RetrieveRecord(ByRef inForm As Trx_DeferredIncome, ByRef AccCode As Integer, ByRef sMonth As String, Optional ByRef sRetType As String = "") As Boolean
+    Public Overloads Function gf_RetrieveRecord(ByRef inForm As Trx_DeferredIncome, ByRef AccCode As Integer, ByRef sMonth As String, Optional ByRef sRetType As String = "") As Boolean
         Dim sSql As String
         Dim ds As DataSet
         Dim dt As DataTable
@@ -196,7 +196,7 @@ Public Class clsDeferredIncome
         End Try
     End Function
 
-    Public Function gf_SaveRecord(ByRef inForm As Trx_DeferredIncome, ByRef AccCode As String) As Boolean
+    Public Overloads Function gf_SaveRecord(ByRef inForm As Trx_DeferredIncome, ByRef AccCode As String) As Boolean
         Dim ds As DataSet
         Dim prmCompanyid As New SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
         Dim prmDescription As New SqlParameter("@Description", SqlDbType.NVarChar, 100)
@@ -271,7 +271,7 @@ Public Class clsDeferredIncome
         New SqlParameter() {prmCompanyIDDt, prmFYear, prmFMonth, prmAccCode, prmHistoricalAdj, prmClosingBalance, Nothing})
     End Function
 
-    Public Function gf_DeleteRecord(ByRef inForm As Trx_DeferredIncome)
+    Public Overloads Function gf_DeleteRecord(ByRef inForm As Trx_DeferredIncome)
         Dim strProc As String
         Try
             Dim prmCompanyIDDt As New SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)

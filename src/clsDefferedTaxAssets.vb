@@ -12,7 +12,7 @@ Public Class clsDefferedTaxAssets
     End Function
     Public Overrides Function gf_Validate() As Boolean
     End Function
-    Public Function gf_IntializeForm(ByRef inForm As FinDefTax.Trx_DefferedTaxAssets) As Boolean
+    Public Overloads Function gf_IntializeForm(ByRef inForm As FinDefTax.Trx_DefferedTaxAssets) As Boolean
         Dim odsTemp As DataSet
         Try
             odsTemp = gf_ExecuteDataset("Select * From Trx_DefferedTaxAssets " & _
@@ -55,7 +55,7 @@ Public Class clsDefferedTaxAssets
             gclsError.gf_ErrorHandler(ex, True)
         End Try
     End Function
-    Public Function gf_RetrieveRecord(ByRef inForm As FinDefTax.Trx_DefferedTaxAssets, _
+    Public Overloads Function gf_RetrieveRecord(ByRef inForm As FinDefTax.Trx_DefferedTaxAssets, _
                                       ByRef sMonthID As String, _
                             Optional ByVal sRetType As String = "") As Boolean
         Dim sComputation As String
@@ -110,7 +110,7 @@ Public Class clsDefferedTaxAssets
         End Try
     End Function
 
-    Public Function gf_SaveRecord(ByRef inForm As FinDefTax.Trx_DefferedTaxAssets, ByRef MonthID As String) As Boolean
+    Public Overloads Function gf_SaveRecord(ByRef inForm As FinDefTax.Trx_DefferedTaxAssets, ByRef MonthID As String) As Boolean
         Dim sStoredProcName As String
         Dim sSql As String
         Dim prmCompanyID As New SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
@@ -146,7 +146,7 @@ Public Class clsDefferedTaxAssets
                                   prmHistoricalAdjustment, _
                                   prmCurrentAmount)
     End Function
-    Public Function gf_DeleteRecord(ByRef inForm As FinDefTax.Trx_DefferedTaxAssets)
+    Public Overloads Function gf_DeleteRecord(ByRef inForm As FinDefTax.Trx_DefferedTaxAssets)
         Dim sStoredProcName As String
         Dim prmCompanyID As New SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
         Dim prmYear As New SqlParameter("@FiscalYear", SqlDbType.NVarChar, 20)
@@ -163,7 +163,7 @@ Public Class clsDefferedTaxAssets
                                   prmMonth)
     End Function
 
-    Public Function gf_Validate(ByRef inForm As FinDefTax.Trx_DefferedTaxAssets) As Boolean
+    Public Overloads Function gf_Validate(ByRef inForm As FinDefTax.Trx_DefferedTaxAssets) As Boolean
 
         Try
             gf_Validate = True

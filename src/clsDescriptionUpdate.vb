@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Public Class clsDescriptionUpdate
     Inherits clsData
     Public NewDesc As String
-    Public Function gf_IntializeForm(ByRef inform As FinDefTax.Trx_DescriptionUpdate, ByRef sLabel As String, ByRef sDesc As String) As Boolean
+    Public Overloads Function gf_IntializeForm(ByRef inform As FinDefTax.Trx_DescriptionUpdate, ByRef sLabel As String, ByRef sDesc As String) As Boolean
         Try
             inform.lblOrgDesc.Text = sLabel  '"Description"
             inform.txtOrgDesc.Text = sDesc
@@ -17,7 +17,7 @@ Public Class clsDescriptionUpdate
 
     End Function
 
-    Public Function gf_SaveRecord(ByRef inform As FinDefTax.Trx_DescriptionUpdate, ByRef sUpdateForm As String, ByRef sUpdateField As String, Optional ByVal sSubCategory As String = "", Optional ByVal sDesc As String = "") As Boolean
+    Public Overloads Function gf_SaveRecord(ByRef inform As FinDefTax.Trx_DescriptionUpdate, ByRef sUpdateForm As String, ByRef sUpdateField As String, Optional ByVal sSubCategory As String = "", Optional ByVal sDesc As String = "") As Boolean
         Dim sSql As String
         Try
             Dim sNewDescSql As String = Replace(inform.txtNewDesc.Text, "'", "''")

@@ -37,7 +37,7 @@ Public Class clsErrorReport
     ''' Loads the current year's periods into the combo, hiding it when the transaction year type is
     ''' YEAR.
     ''' </summary>
-    Function gf_IntializeForm(ByRef inForm As T_ErrorReport) As Boolean
+    Overloads Function gf_IntializeForm(ByRef inForm As T_ErrorReport) As Boolean
         Try
 
             Dim lds_Datas As DataSet

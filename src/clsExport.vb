@@ -33,7 +33,7 @@ Public Class clsExport
 #End Region
 
 
-    Public Function gf_IntializeForm(ByRef inForm As T_Export) As Boolean
+    Public Overloads Function gf_IntializeForm(ByRef inForm As T_Export) As Boolean
 
 
         Dim oDs As DataSet
@@ -139,23 +139,9 @@ Public Class clsExport
         dInfo.SetAccessControl(dSecurity)
     End Sub
     Public Sub ExecuteDataset(ByVal strSql As String, ByVal sTblName As String, ByRef ds As DataSet)
-        Dim cmd As New SqlCommand()
-        Dim cn As New SqlConnection(clsConnection.strConnection)
-        Dim da As SqlDataAdapter
-        Try
-            cn.Open()
-            cmd.Connection = cn
-            cmd.CommandText = strSql
-            cmd.CommandType = CommandType.Text
-            da = New SqlDataAdapter(cmd)
-            da.MissingSchemaAction = MissingSchemaAction.AddWithKey
-            da.Fill(ds, sTblName)
-        Finally
-            If da IsNot Nothing Then
-                da.Dispose()
-            End If
-            cn.Close()
-        End Try
+        Dim dt As DataTable = SqlHelper.ExecuteDataset(clsConnection.strConnection, CommandType.Text, strSql).Tables(0)
+        dt.TableName = sTblName
+        ds.Merge(dt)
     End Sub
     Private Sub Encrypt(ByVal sLocation As String, ByVal sPassword As String)
 

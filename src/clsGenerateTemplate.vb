@@ -31,7 +31,7 @@ Public Class clsGenerateTemplate
 
 #Region "Intialize Form"
 
-    Public Function gf_IntializeForm(ByRef inform As T_GenerateTemplate) As Boolean
+    Public Overloads Function gf_IntializeForm(ByRef inform As T_GenerateTemplate) As Boolean
 
         gclsLogin.gf_Login(inform, "T_GenerateTemplate", gGroupId)
 

@@ -35,14 +35,14 @@ Public Class clsGroupAccess
     ''' <summary>
     ''' Always returns True, and no field is checked.
     ''' </summary>
-    Public Function gf_Validate(ByRef inForm As M_GroupAccess) As Boolean
+    Public Overloads Function gf_Validate(ByRef inForm As M_GroupAccess) As Boolean
         Try
             Return True
         Catch ex As Exception
             gclsError.gf_ErrorHandler(ex, False)
         End Try
     End Function
-    Public Function gf_IntializeForm(ByRef inForm As M_GroupAccess) As Boolean
+    Public Overloads Function gf_IntializeForm(ByRef inForm As M_GroupAccess) As Boolean
         Try
             Dim dtGroupAccess As DataSet
 
@@ -83,7 +83,7 @@ Public Class clsGroupAccess
         End Try
     End Function
 
-    Public Function gf_RetrieveRecord(ByRef inForm As M_GroupAccess, ByRef GroupID As String) As Boolean
+    Public Overloads Function gf_RetrieveRecord(ByRef inForm As M_GroupAccess, ByRef GroupID As String) As Boolean
         Try
             Dim lstGroupMGA_New As New ArrayList
             Dim lstGroupMCode As New ArrayList
@@ -158,7 +158,7 @@ Public Class clsGroupAccess
             gclsError.gf_ErrorHandler(ex, False)
         End Try
     End Function
-    Public Function gf_SaveRecord(ByRef inForm As M_GroupAccess, ByRef GroupID As String) As Boolean
+    Public Overloads Function gf_SaveRecord(ByRef inForm As M_GroupAccess, ByRef GroupID As String) As Boolean
         Try
             Dim sqlText As String
             Dim rows As Integer
@@ -230,7 +230,7 @@ Public Class clsGroupAccess
         End Try
     End Function
 
-    Public Function gf_DeleteRecord(ByRef inForm As M_GroupAccess, ByRef GroupID As String)
+    Public Overloads Function gf_DeleteRecord(ByRef inForm As M_GroupAccess, ByRef GroupID As String)
 
         Try
             Dim sqlText As String

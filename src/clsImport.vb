@@ -308,14 +308,7 @@ Public Class clsImport
                                 lParams.Add(prmValue)
                             Next
                             Try
-                                Using conn As New SqlConnection(clsConnection.strConnection)
-                                    Using cmd As New SqlCommand(sSQL & sSQlvalue, conn)
-                                        cmd.CommandType = CommandType.Text
-                                        cmd.Parameters.AddRange(lParams.ToArray())
-                                        conn.Open()
-                                        cmd.ExecuteNonQuery()
-                                    End Using
-                                End Using
+                                SqlHelper.ExecuteNonQuery(clsConnection.strConnection, CommandType.Text, sSQL & sSQlvalue, lParams.ToArray())
                             Catch ex As Exception
                                 gclsError.gf_ErrorHandler(ex, True)
                             End Try

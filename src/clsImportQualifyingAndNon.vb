@@ -30,7 +30,7 @@ Public Class clsImportQualifyingAndNon
 
 #Region " Class Specific Functions"
 
-    Public Function gf_IntializeForm(ByRef inform As T_ImportQualifyingAndNon) As Boolean
+    Public Overloads Function gf_IntializeForm(ByRef inform As T_ImportQualifyingAndNon) As Boolean
         Dim lds As DataSet
         inform.CloseToolStripButton.Enabled = True
         gclsLogin.gf_Login(inform, "T_ImportQualifyingAndNon", gGroupId)

@@ -27,7 +27,7 @@ Public Class clsIndustrialAdjustmentAllowance
     Public Overrides Function gf_Validate() As Boolean
     End Function
 
-    Public Function gf_Validate(ByRef inForm As Trx_IndustrialAdjustmentAllowance) As Boolean
+    Public Overloads Function gf_Validate(ByRef inForm As Trx_IndustrialAdjustmentAllowance) As Boolean
         Try
             gf_Validate = True
         Catch ex As Exception
@@ -35,7 +35,7 @@ Public Class clsIndustrialAdjustmentAllowance
         End Try
     End Function
 
-    Public Function gf_IntializeForm(ByRef inForm As Trx_IndustrialAdjustmentAllowance) As Boolean
+    Public Overloads Function gf_IntializeForm(ByRef inForm As Trx_IndustrialAdjustmentAllowance) As Boolean
         Dim dsTemp As DataSet
 
         dsTemp = clsConnection.gf_ExecuteDataset("Select * From Trx_IndustrialAdjustmentAllowance Where CompanyID = '" & gCompanyID & "' AND CAST(FiscalMonth as int)<> '99' AND FiscalYear='" & gCurrentYear & "' ORDER BY CAST(FiscalMonth as int)")
@@ -91,7 +91,7 @@ Public Class clsIndustrialAdjustmentAllowance
 
     End Function
 
-    Public Function gf_RetrieveRecord(ByRef inForm As Trx_IndustrialAdjustmentAllowance, ByRef sMonthID As String, Optional ByVal sRetType As String = "") As Boolean
+    Public Overloads Function gf_RetrieveRecord(ByRef inForm As Trx_IndustrialAdjustmentAllowance, ByRef sMonthID As String, Optional ByVal sRetType As String = "") As Boolean
         Try
             Dim dsRet As DataSet
             Dim paramComID As New SqlParameter("@sCompanyID", SqlDbType.NVarChar, 20)
@@ -193,7 +193,7 @@ Public Class clsIndustrialAdjustmentAllowance
         End Try
     End Function
 
-    Public Function gf_SaveRecord(ByRef inForm As Trx_IndustrialAdjustmentAllowance, ByRef MonthID As String) As Boolean
+    Public Overloads Function gf_SaveRecord(ByRef inForm As Trx_IndustrialAdjustmentAllowance, ByRef MonthID As String) As Boolean
         Dim paramComid As New SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
         Dim paramYear As New SqlParameter("@FiscalYear", SqlDbType.NVarChar, 20)
         Dim paramPeriod As New SqlParameter("@FiscalMonth", SqlDbType.Int)
@@ -237,7 +237,7 @@ Public Class clsIndustrialAdjustmentAllowance
         clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sProcedure, paramComid, paramYear, paramPeriod, paramHistoricalAdj, paramCurrentYear, paramOtherAdj, paramAmtForfeithed, paramUtilised, paramDescription, Nothing)
     End Function
 
-    Public Function gf_DeleteRecord(ByRef inForm As Trx_IndustrialAdjustmentAllowance)
+    Public Overloads Function gf_DeleteRecord(ByRef inForm As Trx_IndustrialAdjustmentAllowance)
         Dim paramComid As New SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
         Dim paramYear As New SqlParameter("@FiscalYear", SqlDbType.NVarChar, 20)
         Dim paramPeriod As New SqlParameter("@FiscalMonth", SqlDbType.Int)

@@ -19,7 +19,7 @@ Public Class clsPaymentRecoveryTax
 
     End Function
 
-    Public Function gf_Validate(ByRef inForm As Trx_PaymentRecoveryTax) As Boolean
+    Public Overloads Function gf_Validate(ByRef inForm As Trx_PaymentRecoveryTax) As Boolean
         Try
 
             Return True
@@ -27,7 +27,7 @@ Public Class clsPaymentRecoveryTax
             gclsError.gf_ErrorHandler(ex, False)
         End Try
     End Function
-    Public Function gf_IntializeForm(ByRef inForm As Trx_PaymentRecoveryTax) As Boolean
+    Public Overloads Function gf_IntializeForm(ByRef inForm As Trx_PaymentRecoveryTax) As Boolean
         Dim sSQL As String
         Dim dsTemp As DataSet
         Try
@@ -94,7 +94,7 @@ Public Class clsPaymentRecoveryTax
         End Try
     End Function
 
-    Public Function gf_RetrieveRecord(ByRef inForm As Trx_PaymentRecoveryTax, ByVal TransID As Integer, ByVal sMonth As String) As Boolean
+    Public Overloads Function gf_RetrieveRecord(ByRef inForm As Trx_PaymentRecoveryTax, ByVal TransID As Integer, ByVal sMonth As String) As Boolean
         Dim dsTemp As DataSet
         Dim sSQL As String
         Try
@@ -120,7 +120,7 @@ Public Class clsPaymentRecoveryTax
         End Try
     End Function
 
-    Public Function gf_SaveRecord(ByRef inForm As Trx_PaymentRecoveryTax, ByRef TransID As String) As Boolean
+    Public Overloads Function gf_SaveRecord(ByRef inForm As Trx_PaymentRecoveryTax, ByRef TransID As String) As Boolean
         Dim sqlParameter(7) As SqlParameter
         Dim sqlParameterID As SqlParameter
         Dim sqlParameterCompanyID As SqlParameter
@@ -172,7 +172,7 @@ Public Class clsPaymentRecoveryTax
             gclsError.gf_ErrorHandler(ex, True)
         End Try
     End Function
-    Public Function gf_DeleteRecord(ByRef inForm As Trx_PaymentRecoveryTax, ByVal TransID As Integer, ByVal sFPeriod As Integer)
+    Public Overloads Function gf_DeleteRecord(ByRef inForm As Trx_PaymentRecoveryTax, ByVal TransID As Integer, ByVal sFPeriod As Integer)
         Dim sqlParameter(3) As SqlParameter
         Dim sqlParamter_TransID As SqlParameter
         Dim sqlParameter_CompanyID As SqlParameter

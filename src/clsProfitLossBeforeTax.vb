@@ -18,7 +18,7 @@ Public Class clsProfitLossBeforeTax : Inherits clsData
     Public Overrides Function gf_Validate() As Boolean
 
     End Function
-    Public Function gf_IntializeForm(ByRef inForm As Trx_ProfitLossBeforeTax) As Boolean
+    Public Overloads Function gf_IntializeForm(ByRef inForm As Trx_ProfitLossBeforeTax) As Boolean
         Dim rsTmp As DataSet
         Try
             rsTmp = clsConnection.gf_ExecuteDataset("Select FiscalYear, FiscalMonth, Amount From Trx_GeneralValue Where CompanyID = '" & _
@@ -67,7 +67,7 @@ Public Class clsProfitLossBeforeTax : Inherits clsData
         End Try
     End Function
     ' to delete generalvalue table value
-    Public Function gf_DeleteRecord(ByRef inform As Trx_ProfitLossBeforeTax)
+    Public Overloads Function gf_DeleteRecord(ByRef inform As Trx_ProfitLossBeforeTax)
         Try
             '-- Declare parameters.
             Dim paramCompanyID As New SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
@@ -90,7 +90,7 @@ Public Class clsProfitLossBeforeTax : Inherits clsData
         End Try
 
     End Function
-    Public Function gf_SaveRecord(ByRef inForm As Trx_ProfitLossBeforeTax, ByRef sYear As String) As Boolean
+    Public Overloads Function gf_SaveRecord(ByRef inForm As Trx_ProfitLossBeforeTax, ByRef sYear As String) As Boolean
         Dim rsTmp As DataSet
         Dim paramCompanyID As SqlParameter
         Dim paramFisYear As SqlParameter
@@ -133,7 +133,7 @@ Public Class clsProfitLossBeforeTax : Inherits clsData
         End Try
     End Function
     ' sRetType - Next Period
-    Public Function gf_RetrieveRecord(ByRef inForm As Trx_ProfitLossBeforeTax, ByRef sYear As String, ByRef sPeriod As String, Optional ByRef sRetType As String = "") As Boolean
+    Public Overloads Function gf_RetrieveRecord(ByRef inForm As Trx_ProfitLossBeforeTax, ByRef sYear As String, ByRef sPeriod As String, Optional ByRef sRetType As String = "") As Boolean
 
         Dim sSql As String
         Dim rsTmp As DataSet
@@ -161,7 +161,7 @@ Public Class clsProfitLossBeforeTax : Inherits clsData
             gclsError.gf_ErrorHandler(ex)
         End Try
     End Function
-    Public Function gf_Validate(ByRef inForm As Trx_ProfitLossBeforeTax) As Boolean
+    Public Overloads Function gf_Validate(ByRef inForm As Trx_ProfitLossBeforeTax) As Boolean
 
         Try
             gf_Validate = True

@@ -33,7 +33,7 @@ Public Class clsReinvestmentAllowance_Deductible
 
     End Function
 
-    Public Function gf_Validate(ByRef inForm As Trx_ReinvestmentAllowance_Deductible) As Boolean
+    Public Overloads Function gf_Validate(ByRef inForm As Trx_ReinvestmentAllowance_Deductible) As Boolean
         Try
             gf_Validate = True
             ' Clear marks from an earlier attempt before checking again.
@@ -63,7 +63,7 @@ Public Class clsReinvestmentAllowance_Deductible
 SkipUpdate:
     End Function
 
-    Public Function gf_IntializeForm(ByRef inForm As Trx_ReinvestmentAllowance_Deductible) As Boolean
+    Public Overloads Function gf_IntializeForm(ByRef inForm As Trx_ReinvestmentAllowance_Deductible) As Boolean
         Dim Ds As DataSet
         ' FiscalMonth is cast to int so that period 10 sorts after period 9 and not after period
         ' 1. Period 99 is left out of the grid.
@@ -119,7 +119,7 @@ SkipUpdate:
 
     End Function
 
-    Public Function gf_RetrieveRecord(ByRef inForm As Trx_ReinvestmentAllowance_Deductible, ByRef sFiscalMonth As String, Optional ByRef sRetType As String = "") As Boolean
+    Public Overloads Function gf_RetrieveRecord(ByRef inForm As Trx_ReinvestmentAllowance_Deductible, ByRef sFiscalMonth As String, Optional ByRef sRetType As String = "") As Boolean
         Dim ds As DataSet
         Dim sSql As String
         Dim dt As DataTable
@@ -159,7 +159,7 @@ SkipUpdate:
         End Try
     End Function
 
-    Public Function gf_SaveRecord(ByRef inForm As Trx_ReinvestmentAllowance_Deductible, ByRef MonthID As String) As Boolean
+    Public Overloads Function gf_SaveRecord(ByRef inForm As Trx_ReinvestmentAllowance_Deductible, ByRef MonthID As String) As Boolean
         Dim ds As DataSet
         Dim RetCom As SqlParameter
         Dim prStoreProcedureName As String
@@ -210,7 +210,7 @@ SkipUpdate:
     ''' <summary>
     ''' Removes the record for the company, the selected year and the selected period.
     ''' </summary>
-    Public Function gf_DeleteRecord(ByRef inForm As Trx_ReinvestmentAllowance_Deductible)
+    Public Overloads Function gf_DeleteRecord(ByRef inForm As Trx_ReinvestmentAllowance_Deductible)
         Dim RetCom As New Data.SqlClient.SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
         Dim Password As New Data.SqlClient.SqlParameter("@FiscalYear", SqlDbType.NVarChar, 20)
         Dim MobileNo As New Data.SqlClient.SqlParameter("@FiscalMonth", SqlDbType.Int)

@@ -77,7 +77,7 @@ Public Class clsTaxRate
     ''' This class is overide.
     ''' </summary>
     ''' -----------------------------------------------------------------------------
-    Public Function gf_IntializeForm(ByRef inForm As M_TaxRate) As Boolean
+    Public Overloads Function gf_IntializeForm(ByRef inForm As M_TaxRate) As Boolean
         Dim sSQLSelect As String
         Dim sSQLPeriod As String
 
@@ -141,7 +141,7 @@ Public Class clsTaxRate
     ''' Delete record.
     ''' </summary>
     ''' -----------------------------------------------------------------------------
-    Public Function gf_DeleteRecord(ByRef inForm As M_TaxRate, ByRef _
+    Public Overloads Function gf_DeleteRecord(ByRef inForm As M_TaxRate, ByRef _
                                       sYear As String)
 
         Dim sqlParCmp As SqlParameter
@@ -176,7 +176,7 @@ Public Class clsTaxRate
     ''' Save record.
     ''' </summary>
     ''' -----------------------------------------------------------------------------
-    Public Function gf_SaveRecord(ByRef inForm As M_TaxRate, ByRef _
+    Public Overloads Function gf_SaveRecord(ByRef inForm As M_TaxRate, ByRef _
                                   sYear As String) As Boolean
 
         Dim sqlParCmp As SqlParameter
@@ -263,7 +263,7 @@ Public Class clsTaxRate
     ''' Retrive record.
     ''' </summary>
     ''' -----------------------------------------------------------------------------
-    Public Function gf_RetrieveRecord(ByRef inForm As M_TaxRate, ByRef sYear As String) As Boolean
+    Public Overloads Function gf_RetrieveRecord(ByRef inForm As M_TaxRate, ByRef sYear As String) As Boolean
 
         Dim sSQLSelect As String
         Dim sqlTmpDataSet As DataSet
@@ -322,7 +322,7 @@ Public Class clsTaxRate
     ''' Validate data.
     ''' </summary>
     ''' -----------------------------------------------------------------------------
-    Public Function gf_Validate(ByRef inForm As M_TaxRate) As Boolean
+    Public Overloads Function gf_Validate(ByRef inForm As M_TaxRate) As Boolean
         Try
             ' The result starts as passing and each failed check only clears it, so every check
             ' runs and every bad field is marked in one pass.

@@ -31,7 +31,7 @@ Public Class clsUnderOverProvisionTaxation
         'Create Your Own Validate Function Based xon Overload Below
     End Function
 
-    Public Function gf_Validate(ByRef inForm As Trx_UnderOverProvisionTaxation) As Boolean
+    Public Overloads Function gf_Validate(ByRef inForm As Trx_UnderOverProvisionTaxation) As Boolean
 
         Try
 
@@ -45,7 +45,7 @@ Public Class clsUnderOverProvisionTaxation
 
     End Function
 
-    Public Function gf_IntializeForm(ByRef inForm As Trx_UnderOverProvisionTaxation) As Boolean
+    Public Overloads Function gf_IntializeForm(ByRef inForm As Trx_UnderOverProvisionTaxation) As Boolean
 
         Try
 
@@ -106,7 +106,7 @@ Public Class clsUnderOverProvisionTaxation
 
     End Function
 
-    Public Function gf_RetrieveRecord(ByRef inForm As Trx_UnderOverProvisionTaxation, ByVal TransID As Integer, ByVal sMonth As String) As Boolean
+    Public Overloads Function gf_RetrieveRecord(ByRef inForm As Trx_UnderOverProvisionTaxation, ByVal TransID As Integer, ByVal sMonth As String) As Boolean
         Try
 
             Dim dsTemp As DataSet
@@ -134,7 +134,7 @@ Public Class clsUnderOverProvisionTaxation
 
     End Function
 
-    Public Function gf_SaveRecord(ByRef inForm As Trx_UnderOverProvisionTaxation, ByRef TransID As String) As Boolean
+    Public Overloads Function gf_SaveRecord(ByRef inForm As Trx_UnderOverProvisionTaxation, ByRef TransID As String) As Boolean
 
         Try
 
@@ -189,7 +189,7 @@ Public Class clsUnderOverProvisionTaxation
     ''' <summary>
     ''' The year and period sent to the procedure come from the form's current selections.
     ''' </summary>
-    Public Function gf_DeleteRecord(ByRef inForm As Trx_UnderOverProvisionTaxation, ByVal TransID As Integer, ByVal sFPeriod As Integer)
+    Public Overloads Function gf_DeleteRecord(ByRef inForm As Trx_UnderOverProvisionTaxation, ByVal TransID As Integer, ByVal sFPeriod As Integer)
 
         Try
 

@@ -39,7 +39,7 @@ Public Class clsUserUtility
     End Function
 
 
-    Public Function gf_IntializeForm(ByRef inForm As M_UserUtility) As Boolean
+    Public Overloads Function gf_IntializeForm(ByRef inForm As M_UserUtility) As Boolean
 
         Dim dsTempIntialize As DataSet
         Dim cmbColumn As DataGridViewComboBoxColumn
@@ -114,7 +114,7 @@ Public Class clsUserUtility
         End Try
     End Function
 
-    Public Function gf_Validate(ByRef inForm As M_UserUtility) As Boolean
+    Public Overloads Function gf_Validate(ByRef inForm As M_UserUtility) As Boolean
         Dim Chkcnt, Rowcount As Integer
 
         Dim DSTempValidate As DataSet
@@ -154,7 +154,7 @@ Public Class clsUserUtility
     End Function
 
     'Data not saved to M_UserGroup_Details but M_UserGroup_Access for superuser is saved.
-    Public Function gf_SaveRecord(ByRef inForm As M_UserUtility) As Boolean
+    Public Overloads Function gf_SaveRecord(ByRef inForm As M_UserUtility) As Boolean
         Dim DsTempSave, dsaccess, dsGroupAccess As DataSet
         Dim dtGrid As DataTable
         Dim ParamGrpID, ParamCompID As SqlClient.SqlParameter

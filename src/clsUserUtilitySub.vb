@@ -27,7 +27,7 @@ Public Class clsUserUtilitySub
       
 
     End Function
-    Public Function gf_IntializeForm(ByRef inForm As M_UserUtility_Sub) As Boolean
+    Public Overloads Function gf_IntializeForm(ByRef inForm As M_UserUtility_Sub) As Boolean
 
 
         Dim dsTempIntialize As DataSet
@@ -82,7 +82,7 @@ Public Class clsUserUtilitySub
             gclsError.gf_ErrorHandler(ex, True)
         End Try
     End Function
-    Public Function gf_SaveRecord(ByRef inForm As M_UserUtility_Sub) As Boolean
+    Public Overloads Function gf_SaveRecord(ByRef inForm As M_UserUtility_Sub) As Boolean
 
         Dim RowCount As Integer
 
@@ -137,7 +137,7 @@ Public Class clsUserUtilitySub
     ''' <summary>
     ''' Always returns True; no selection rule is enforced for this form.
     ''' </summary>
-    Public Function gf_Validate(ByRef inForm As M_UserUtility_Sub) As Boolean
+    Public Overloads Function gf_Validate(ByRef inForm As M_UserUtility_Sub) As Boolean
         Try
             gf_Validate = True
 

@@ -274,7 +274,7 @@ Public Class clsYearEnd
     ''' Creates the year, a single quarter "1" covering the whole range, and then monthly periods
     ''' that all belong to quarter 1.
     ''' </summary>
-    Private Sub CreateSystemPeriod(ByRef Year As DralaNorControl.DralaNor_TextboxThm, ByRef StartDate As DralaNorControl.DralaNor_DatePickerThm, ByRef EndDate As DralaNorControl.DralaNor_DatePickerThm, ByVal sCompanyID As String)
+    Private Sub CreateSystemPeriod(ByRef Year As FMergeControl.FMerge_TextboxThm, ByRef StartDate As FMergeControl.FMerge_DatePickerThm, ByRef EndDate As FMergeControl.FMerge_DatePickerThm, ByVal sCompanyID As String)
         Try
             SaveFinancialYear(Year.Text, sCompanyID, StartDate.Value, EndDate.Value)
 

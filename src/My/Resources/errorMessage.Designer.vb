@@ -25,7 +25,7 @@ Namespace My.Resources
         Friend Shared ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
             Get
                 If Object.ReferenceEquals(resourceMan, Nothing) Then
-                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("DET.errorMessage", GetType(errorMessage).Assembly)
+                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("FinDefTax.errorMessage", GetType(errorMessage).Assembly)
                     resourceMan = temp
                 End If
                 Return resourceMan
