@@ -40,17 +40,20 @@ Public NotInheritable Class Ui
         Start()
         Seen.Clear()
         Dim err As Exception = Nothing
-        pInvoker.Invoke(Sub()
-                            pAnswer = answer
-                            Try
-                                action()
-                            Catch ex As Exception
-                                err = ex
-                            Finally
-                                pAnswer = Nothing
-                            End Try
-                        End Sub)
-        If err IsNot Nothing Then Throw New Exception("UI step failed: " & err.Message, err)
+        Dim done As New ManualResetEvent(False)
+        pInvoker.BeginInvoke(New Action(Sub()
+                                            pAnswer = answer
+                                            Try
+                                                action()
+                                            Catch ex As Exception
+                                                err = ex
+                                            Finally
+                                                pAnswer = Nothing
+                                                done.Set()
+                                            End Try
+                                        End Sub))
+        If Not done.WaitOne(TimeSpan.FromSeconds(120)) Then Throw New TimeoutException("UI step did not end; windows seen: " & String.Join(" | ", Seen))
+        If err IsNot Nothing Then Throw New Exception("UI step failed: " & err.ToString(), err)
     End Sub
 
     ''' <summary>The text of a MessageBox window, or the caption of any other window.</summary>
@@ -67,12 +70,22 @@ Public NotInheritable Class Ui
                End Function
     End Function
 
+    ''' <summary>
+    ''' Offers each new modal window to the answer once. A message box the answer leaves open is
+    ''' closed with Cancel, so that an unexpected message cannot stop the test run.
+    ''' </summary>
     Private Shared Sub pTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles pTimer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.Visible AndAlso f.Modal AndAlso Not Seen.Contains(f.GetType().Name & ":" & TextOf(f) & "#" & f.GetHashCode()) Then
-                Seen.Add(f.GetType().Name & ":" & TextOf(f) & "#" & f.GetHashCode())
-                If pAnswer IsNot Nothing AndAlso pAnswer(f) Then Exit For
+            If f.Visible AndAlso f.Modal AndAlso Not pHandled.Contains(f) Then
+                pHandled.Add(f)
+                Seen.Add(f.GetType().Name & ":" & TextOf(f))
+                If Not (pAnswer IsNot Nothing AndAlso pAnswer(f)) AndAlso f.GetType().Name = "MessageBoxForm" Then
+                    f.DialogResult = DialogResult.Cancel
+                End If
+                Exit For
             End If
         Next
     End Sub
+
+    Private Shared ReadOnly pHandled As New HashSet(Of Form)
 End Class

@@ -1,0 +1,919 @@
+-- DETv1.1: the FinDefTax database, written as plain SQLite statements.
+-- The stand-in for SQL Server (stubs/SqlHelper.vb) creates a new database file by running this
+-- script, as attaching the shipped database would. It holds the schema and the rows the program
+-- needs to start: menu, first administrator groups and users, group access template, system
+-- settings, system parameters and the import table order. It holds no company: companies are
+-- made by the new-company wizard or by importing an export file.
+--
+-- Types are declared as SQL Server names so the provider returns the .NET types the code reads:
+-- NVARCHAR(n) -> String (MaxLength n, read by clsData.gf_SetMaxlength), BIT -> Boolean,
+-- DECIMAL -> Decimal, DATETIME -> DateTime, INTEGER -> Int64. Text columns compare without
+-- regard to case, as SQL Server does. Identity keys are INTEGER PRIMARY KEY (a new row gets the
+-- next number when the key is not given). Column order is the order the code reads with
+-- SELECT * by index. Every table that is exported per company has a CompanyID column
+-- (clsExport.vb and clsYearEnd.vb read every table with WHERE CompanyID=...).
+-- Semicolons stand only at the end of statements, and comments hold no quote marks.
+
+-- ---------------------------------------------------------------------------------------------
+-- System tables (not exported)
+-- ---------------------------------------------------------------------------------------------
+
+CREATE TABLE M_Menu (
+    Code NVARCHAR(100) COLLATE NOCASE,
+    Description NVARCHAR(100) COLLATE NOCASE,
+    Parent NVARCHAR(100) COLLATE NOCASE,
+    Form NVARCHAR(5) COLLATE NOCASE,
+    SortSeq INTEGER
+);
+
+CREATE TABLE M_User (
+    LoginId INTEGER PRIMARY KEY,
+    UserLogin NVARCHAR(20) COLLATE NOCASE,
+    UserName NVARCHAR(20) COLLATE NOCASE,
+    UserPassword NVARCHAR(20) COLLATE NOCASE,
+    GroupId INTEGER
+);
+
+CREATE TABLE M_UserGroup (
+    Id INTEGER PRIMARY KEY,
+    GroupName NVARCHAR(20) COLLATE NOCASE,
+    Description NVARCHAR(100) COLLATE NOCASE
+);
+
+CREATE TABLE M_UserGroup_Details (
+    GroupId INTEGER,
+    CompanyId NVARCHAR(20) COLLATE NOCASE
+);
+
+CREATE TABLE M_SystemNetwork (
+    LogInKey NVARCHAR(50) COLLATE NOCASE
+);
+
+CREATE TABLE M_SystemSetting (
+    Fin_Network INTEGER,
+    Fin_Version NVARCHAR(20) COLLATE NOCASE
+);
+
+CREATE TABLE M_SystemParameter (
+    ParameterType NVARCHAR(20) COLLATE NOCASE,
+    ParameterID NVARCHAR(20) COLLATE NOCASE,
+    Description NVARCHAR(100) COLLATE NOCASE
+);
+
+CREATE TABLE M_TableSequence (
+    Fin_TableName NVARCHAR(100) COLLATE NOCASE,
+    Fin_Identity BIT DEFAULT 0,
+    Fin_UpdateSeq NVARCHAR(10) COLLATE NOCASE,
+    Fin_DeleteSeq NVARCHAR(10) COLLATE NOCASE
+);
+
+CREATE TABLE Sys_Report_Main (
+    ReportID NVARCHAR(20) COLLATE NOCASE,
+    Description NVARCHAR(100) COLLATE NOCASE,
+    ReportName NVARCHAR(100) COLLATE NOCASE,
+    ParameterSelect NVARCHAR(100) COLLATE NOCASE,
+    Parent NVARCHAR(100) COLLATE NOCASE,
+    SortSeq INTEGER
+);
+
+CREATE TABLE Sys_Report_Detail (
+    ReportID NVARCHAR(20) COLLATE NOCASE,
+    ParameterID NVARCHAR(50) COLLATE NOCASE,
+    ParameterDesc NVARCHAR(100) COLLATE NOCASE,
+    ParameterName NVARCHAR(50) COLLATE NOCASE,
+    ParameterSelect NVARCHAR(500) COLLATE NOCASE,
+    ParameterGroupBy NVARCHAR(200) COLLATE NOCASE
+);
+
+-- Named only in the export exclusion lists, no column is read by the code.
+CREATE TABLE M_Reports (
+    ReportName NVARCHAR(100) COLLATE NOCASE,
+    Description NVARCHAR(100) COLLATE NOCASE
+);
+
+-- Named only in the export exclusion list, no column is read by the code.
+CREATE TABLE Temp_Rpt_QuanliyingSummary (
+    CompanyID NVARCHAR(20) COLLATE NOCASE
+);
+
+-- ---------------------------------------------------------------------------------------------
+-- Access rights per company (exported with the company, not imported: group and login ids
+-- belong to this database)
+-- ---------------------------------------------------------------------------------------------
+
+CREATE TABLE M_UserGroup_Access (
+    GroupId INTEGER,
+    CompanyId NVARCHAR(20) COLLATE NOCASE,
+    LoginId INTEGER
+);
+
+-- FiscalYear is read by no query: the Tag of the year combo on the M_GroupAccess form names it.
+CREATE TABLE M_GroupAccess (
+    GroupId INTEGER,
+    MenuCode NVARCHAR(100) COLLATE NOCASE,
+    Ga_New BIT DEFAULT 0,
+    Ga_Save BIT DEFAULT 0,
+    Ga_Delete BIT DEFAULT 0,
+    Ga_View BIT DEFAULT 0,
+    CompanyId NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE
+);
+
+-- ---------------------------------------------------------------------------------------------
+-- Company set-up
+-- ---------------------------------------------------------------------------------------------
+
+CREATE TABLE M_CompanyProfile (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    CurrentYear NVARCHAR(20) COLLATE NOCASE,
+    ParameterID NVARCHAR(20) COLLATE NOCASE,
+    CompanyNo NVARCHAR(100) COLLATE NOCASE,
+    CompanyName NVARCHAR(100) COLLATE NOCASE,
+    FinancialController NVARCHAR(100) COLLATE NOCASE,
+    AccountantInCharge NVARCHAR(100) COLLATE NOCASE,
+    AccountsExecutive NVARCHAR(100) COLLATE NOCASE,
+    Address1 NVARCHAR(100) COLLATE NOCASE,
+    Address2 NVARCHAR(100) COLLATE NOCASE,
+    Address3 NVARCHAR(100) COLLATE NOCASE,
+    TelephoneNo NVARCHAR(20) COLLATE NOCASE,
+    FaxNo NVARCHAR(20) COLLATE NOCASE,
+    QANDNONQDataLock BIT DEFAULT 0,
+    NDETDDataLock BIT DEFAULT 0,
+    DITDDataLock BIT DEFAULT 0,
+    DEUGDataLock BIT DEFAULT 0,
+    NBIDataLock BIT DEFAULT 0,
+    IAADataLock BIT DEFAULT 0,
+    RADataLock BIT DEFAULT 0,
+    ITADataLock BIT DEFAULT 0,
+    CADDataLock BIT DEFAULT 0,
+    CASDataLock BIT DEFAULT 0,
+    UOCADataLock BIT DEFAULT 0,
+    FLCDataLock BIT DEFAULT 0,
+    BLDataLock BIT DEFAULT 0,
+    CTLADataLock BIT DEFAULT 0,
+    Sec108DataLock BIT DEFAULT 0,
+    IEQDataLock BIT DEFAULT 0,
+    DTANRDataLock BIT DEFAULT 0,
+    YearDataLock BIT DEFAULT 0,
+    AuditFile NVARCHAR(50) COLLATE NOCASE,
+    CAValue1 INTEGER DEFAULT 12,
+    CAValue2 INTEGER DEFAULT 12,
+    DepValue1 INTEGER NOT NULL DEFAULT 12,
+    DepValue2 INTEGER NOT NULL DEFAULT 12,
+    DepAsset BIT NOT NULL DEFAULT 1,
+    DepDisposal BIT NOT NULL DEFAULT 0,
+    ShowQly BIT DEFAULT 0,
+    ShowCADetails BIT DEFAULT 0
+);
+
+CREATE TABLE M_Year (
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    StartDate DATETIME,
+    EndDate DATETIME
+);
+
+CREATE TABLE M_Period (
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    StartDate DATETIME,
+    EndDate DATETIME,
+    Quater NVARCHAR(20) COLLATE NOCASE
+);
+
+CREATE TABLE M_Quater (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    Quater NVARCHAR(20) COLLATE NOCASE,
+    StartDate DATETIME,
+    EndDate DATETIME
+);
+
+CREATE TABLE M_AuditTeam (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    AuditTeamCode NVARCHAR(20) COLLATE NOCASE,
+    AuditorName NVARCHAR(100) COLLATE NOCASE,
+    AuditorInitial NVARCHAR(20) COLLATE NOCASE,
+    AuditorPosition NVARCHAR(20) COLLATE NOCASE
+);
+
+CREATE TABLE M_ReportReferenceNo (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    ScheduleB1 NVARCHAR(20) COLLATE NOCASE,
+    ScheduleB2 NVARCHAR(20) COLLATE NOCASE,
+    ScheduleB3 NVARCHAR(20) COLLATE NOCASE,
+    ScheduleC NVARCHAR(20) COLLATE NOCASE,
+    ScheduleD NVARCHAR(20) COLLATE NOCASE,
+    ScheduleE NVARCHAR(20) COLLATE NOCASE,
+    ScheduleG NVARCHAR(20) COLLATE NOCASE,
+    ScheduleI_1 NVARCHAR(20) COLLATE NOCASE,
+    ScheduleI_1_1 NVARCHAR(20) COLLATE NOCASE,
+    ScheduleI_1_2 NVARCHAR(20) COLLATE NOCASE,
+    ScheduleI_2 NVARCHAR(20) COLLATE NOCASE,
+    ScheduleI_1_3 NVARCHAR(20) COLLATE NOCASE,
+    ScheduleI_3 NVARCHAR(20) COLLATE NOCASE,
+    ScheduleJ_2 NVARCHAR(20) COLLATE NOCASE,
+    ScheduleJ_2_1 NVARCHAR(20) COLLATE NOCASE,
+    ScheduleJ_3 NVARCHAR(20) COLLATE NOCASE,
+    ScheduleO NVARCHAR(20) COLLATE NOCASE,
+    ScheduleP NVARCHAR(20) COLLATE NOCASE,
+    ScheduleP_1_1 NVARCHAR(20) COLLATE NOCASE,
+    ScheduleP_1_2 NVARCHAR(20) COLLATE NOCASE,
+    ScheduleP_2 NVARCHAR(20) COLLATE NOCASE,
+    ScheduleP_2_1 NVARCHAR(20) COLLATE NOCASE,
+    ScheduleP_2_2 NVARCHAR(20) COLLATE NOCASE,
+    ScheduleQ NVARCHAR(20) COLLATE NOCASE,
+    ScheduleQ_1 NVARCHAR(20) COLLATE NOCASE,
+    ScheduleQ_2 NVARCHAR(20) COLLATE NOCASE,
+    Step4 NVARCHAR(20) COLLATE NOCASE,
+    Step5 NVARCHAR(20) COLLATE NOCASE,
+    Step6 NVARCHAR(20) COLLATE NOCASE
+);
+
+-- Rates are percentages.
+CREATE TABLE M_TaxRate (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FromChargeableIncome DECIMAL(18,2) DEFAULT 0,
+    ToChargeableIncome DECIMAL(18,2) DEFAULT 0,
+    FromTaxRate DECIMAL(18,4) DEFAULT 0,
+    AboveChargeableIncome DECIMAL(18,2) DEFAULT 0,
+    AboveTaxRate DECIMAL(18,4) DEFAULT 0,
+    AverageTaxRate DECIMAL(18,4) DEFAULT 0,
+    RA DECIMAL(18,4) DEFAULT 0,
+    ITA DECIMAL(18,4) DEFAULT 0,
+    IAA DECIMAL(18,4) DEFAULT 0
+);
+
+CREATE TABLE M_RateOfCapitalAllowance (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    ClassID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    Description NVARCHAR(100) COLLATE NOCASE,
+    InitialAllowanceRate DECIMAL(18,4) DEFAULT 0,
+    AnnualAllowanceRate DECIMAL(18,4) DEFAULT 0
+);
+
+-- ---------------------------------------------------------------------------------------------
+-- Qualifying and non-qualifying expenditures
+-- ---------------------------------------------------------------------------------------------
+
+CREATE TABLE M_MainCategory (
+    CategoryID NVARCHAR(20) COLLATE NOCASE,
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    Description NVARCHAR(100) COLLATE NOCASE
+);
+
+CREATE TABLE M_SubCategory (
+    SubCategoryID NVARCHAR(20) COLLATE NOCASE,
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    CategoryID NVARCHAR(20) COLLATE NOCASE,
+    Description NVARCHAR(100) COLLATE NOCASE,
+    TypeOfFinancingCode NVARCHAR(20) COLLATE NOCASE,
+    DepreciationRatePercentage DECIMAL(18,4) DEFAULT 0,
+    DepreciationRateDenominator DECIMAL(18,2) DEFAULT 0,
+    DepreciationRateNumerator DECIMAL(18,2) DEFAULT 0,
+    ThresholdAmount DECIMAL(18,2) DEFAULT 0,
+    UseThreshold BIT DEFAULT 0,
+    RestrictCarryForward BIT DEFAULT 0
+);
+
+-- Item descriptions of the schedules, GroupType B-1, B-2, B-3, C, D or E.
+CREATE TABLE M_AccCode (
+    AccCode INTEGER PRIMARY KEY,
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    Description NVARCHAR(100) COLLATE NOCASE,
+    GroupType NVARCHAR(20) COLLATE NOCASE
+);
+
+-- DataType QUALIFYING or NONQUALIFYING, CodeType AP or CSR, FiscalMonth 99 = closing row.
+CREATE TABLE M_QualifyingAndNon_Main (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    SubCategoryID NVARCHAR(20) COLLATE NOCASE,
+    DataType NVARCHAR(20) COLLATE NOCASE,
+    CodeType NVARCHAR(20) COLLATE NOCASE,
+    HistoricalAdjustment DECIMAL(18,2) DEFAULT 0,
+    Addition DECIMAL(18,2) DEFAULT 0,
+    Disposal DECIMAL(18,2) DEFAULT 0,
+    FinanceType NVARCHAR(20) COLLATE NOCASE
+);
+
+-- Transfers between sub categories.
+CREATE TABLE M_QualifyingAndNon_Details (
+    TransferID NVARCHAR(20) COLLATE NOCASE,
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    Description NVARCHAR(100) COLLATE NOCASE,
+    DataType NVARCHAR(20) COLLATE NOCASE,
+    CodeType NVARCHAR(20) COLLATE NOCASE,
+    FromSubCategoryID NVARCHAR(20) COLLATE NOCASE,
+    ToSubCategoryID NVARCHAR(20) COLLATE NOCASE,
+    Amount DECIMAL(18,2) DEFAULT 0,
+    FromType NVARCHAR(20) COLLATE NOCASE,
+    ToType NVARCHAR(20) COLLATE NOCASE
+);
+
+-- CodeType PRINCIPAL or INTERESTSUSPEND.
+CREATE TABLE M_FinanceLeaseCreditor (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    ItemDescription NVARCHAR(100) COLLATE NOCASE,
+    SubCategoryID NVARCHAR(20) COLLATE NOCASE,
+    DataType NVARCHAR(20) COLLATE NOCASE,
+    CodeType NVARCHAR(20) COLLATE NOCASE,
+    HistoricalAdjustment DECIMAL(18,2) DEFAULT 0,
+    Addition DECIMAL(18,2) DEFAULT 0,
+    Repayment DECIMAL(18,2) DEFAULT 0,
+    Settlement DECIMAL(18,2) DEFAULT 0
+);
+
+-- ---------------------------------------------------------------------------------------------
+-- Transactions
+-- ---------------------------------------------------------------------------------------------
+
+-- One amount per Code and period: PLBEFORETAX, BUSINESSLOSSESS, BUSSINESSFORFEITED,
+-- TAXLIABILITIES, DEFERREDLIABILITIES, UNDEROVER.
+CREATE TABLE Trx_GeneralValue (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    Code NVARCHAR(20) COLLATE NOCASE,
+    Description NVARCHAR(100) COLLATE NOCASE,
+    Amount DECIMAL(18,2) DEFAULT 0
+);
+
+-- GroupType PAYMENTRECOVERY or PROVISIONTAXATION.
+CREATE TABLE Trx_UnderOverProvision (
+    TrxID INTEGER PRIMARY KEY,
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    GroupType NVARCHAR(20) COLLATE NOCASE,
+    Amount DECIMAL(18,2) DEFAULT 0,
+    Description NVARCHAR(100) COLLATE NOCASE
+);
+
+-- DataType EXPENDITURE or RESIDUAL.
+CREATE TABLE Trx_TaxWrittenDown (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    DataType NVARCHAR(20) COLLATE NOCASE,
+    HistoricalAdjustment DECIMAL(18,2) DEFAULT 0,
+    Additions DECIMAL(18,2) DEFAULT 0,
+    Disposal DECIMAL(18,2) DEFAULT 0,
+    InitialAllowance DECIMAL(18,2) DEFAULT 0,
+    AnnualAllowance DECIMAL(18,2) DEFAULT 0
+);
+
+CREATE TABLE Trx_CapitalAllowanceSummary (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    HistoricalAdjustment DECIMAL(18,2) DEFAULT 0,
+    NetBalancingAllowance DECIMAL(18,2) DEFAULT 0,
+    InitialAllowance DECIMAL(18,2) DEFAULT 0,
+    AnnualAllowance DECIMAL(18,2) DEFAULT 0,
+    CapitalAllowanceForfeithed DECIMAL(18,2) DEFAULT 0,
+    OtherAdjustment DECIMAL(18,2) DEFAULT 0,
+    CapitalAllowanceUtilised DECIMAL(18,2) DEFAULT 0,
+    ResidualExpenditureBF DECIMAL(18,2) DEFAULT 0,
+    ResidualExpenditureCF DECIMAL(18,2) DEFAULT 0,
+    IBAUtilised DECIMAL(18,2) DEFAULT 0
+);
+
+CREATE TABLE Trx_CapitalAllowance_Main (
+    TrxID NVARCHAR(20) COLLATE NOCASE,
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    SubCategoryID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    Header NVARCHAR(100) COLLATE NOCASE
+);
+
+CREATE TABLE Trx_CapitalAllowance_Detail (
+    TrxID NVARCHAR(20) COLLATE NOCASE,
+    ItemNo NVARCHAR(20) COLLATE NOCASE,
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    SubCategoryID NVARCHAR(20) COLLATE NOCASE,
+    ClassID NVARCHAR(20) COLLATE NOCASE,
+    Description NVARCHAR(100) COLLATE NOCASE,
+    YearOfPurchase NVARCHAR(4) COLLATE NOCASE,
+    UseFormula BIT DEFAULT 0
+);
+
+-- DataType EXPENDITURE or RESIDUAL.
+CREATE TABLE Trx_CapitalAllowance_SubDetail (
+    TrxID NVARCHAR(20) COLLATE NOCASE,
+    ItemNo NVARCHAR(20) COLLATE NOCASE,
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    SubCategoryID NVARCHAR(20) COLLATE NOCASE,
+    DataType NVARCHAR(20) COLLATE NOCASE,
+    HistoricalAdjustment DECIMAL(18,2) DEFAULT 0,
+    Additions DECIMAL(18,2) DEFAULT 0,
+    Disposal DECIMAL(18,2) DEFAULT 0
+);
+
+CREATE TABLE Trx_BalanceAllowanceCharges_Main (
+    TrxID INTEGER PRIMARY KEY,
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    SubCategoryID NVARCHAR(20) COLLATE NOCASE,
+    Description NVARCHAR(100) COLLATE NOCASE,
+    DateOfAcquisition DATETIME,
+    Clawback BIT DEFAULT 0
+);
+
+-- DataType QUALIFYING or NONQUALIFYING.
+CREATE TABLE Trx_BalanceAllowanceCharges_Details (
+    TrxID INTEGER,
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    SubCategoryID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    DataType NVARCHAR(20) COLLATE NOCASE,
+    DisposalProceed DECIMAL(18,2) DEFAULT 0,
+    Cost DECIMAL(18,2) DEFAULT 0,
+    AccumulatedDepreciation DECIMAL(18,2) DEFAULT 0,
+    TWDV DECIMAL(18,2) DEFAULT 0,
+    NotionAllowance DECIMAL(18,2) DEFAULT 0
+);
+
+-- TypeOfPayment LEASERENTAL or DISPOSAL.
+CREATE TABLE Trx_FinanceLeaseRepayment_Main (
+    TrxID NVARCHAR(20) COLLATE NOCASE,
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    SubCategoryID NVARCHAR(20) COLLATE NOCASE,
+    ItemDescription NVARCHAR(100) COLLATE NOCASE,
+    TypeOfPayment NVARCHAR(20) COLLATE NOCASE
+);
+
+CREATE TABLE Trx_FinanceLeaseRepayment_Details (
+    TrxID NVARCHAR(20) COLLATE NOCASE,
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    SubCategoryID NVARCHAR(20) COLLATE NOCASE,
+    DataType NVARCHAR(20) COLLATE NOCASE,
+    ItemDescription NVARCHAR(100) COLLATE NOCASE,
+    Principal DECIMAL(18,2) DEFAULT 0,
+    Interest DECIMAL(18,2) DEFAULT 0
+);
+
+CREATE TABLE Trx_DeferredIncomeTD (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    AccCode INTEGER,
+    HistoricalAdjustment DECIMAL(18,2) DEFAULT 0,
+    ClosingBalance DECIMAL(18,2) DEFAULT 0
+);
+
+CREATE TABLE Trx_DoubleDeductNonTaxPD (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    AccCode INTEGER,
+    Amount DECIMAL(18,2) DEFAULT 0
+);
+
+CREATE TABLE Trx_ExpendituresUnrealizedGain (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    AccCode INTEGER,
+    HistoricalAdjustment DECIMAL(18,2) DEFAULT 0,
+    ClosingBalance DECIMAL(18,2) DEFAULT 0
+);
+
+CREATE TABLE Trx_NonBusinessIncome (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    AccCode INTEGER,
+    HistoricalAdjustment DECIMAL(18,2) DEFAULT 0,
+    IncomeCurrentYear DECIMAL(18,2) DEFAULT 0,
+    ClosingBalance DECIMAL(18,2) DEFAULT 0,
+    TaxAtSource DECIMAL(18,2) DEFAULT 0
+);
+
+CREATE TABLE Trx_NonDeductableExpensesPD (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    AccCode INTEGER,
+    Amount DECIMAL(18,2) DEFAULT 0,
+    DeductFromAggregate BIT DEFAULT 0
+);
+
+CREATE TABLE Trx_NonDeductableExpensesTD (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    AccCode INTEGER,
+    HistoricalAdjustment DECIMAL(18,2) DEFAULT 0,
+    ClosingBalance DECIMAL(18,2) DEFAULT 0
+);
+
+-- In the allowance tables CurrentYear is the amount for the current year, not a year.
+CREATE TABLE Trx_IndustrialAdjustmentAllowance (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    HistoricalAdjustment DECIMAL(18,2) DEFAULT 0,
+    CurrentYear DECIMAL(18,2) DEFAULT 0,
+    AmountForfeithed DECIMAL(18,2) DEFAULT 0,
+    OtherAdjustment DECIMAL(18,2) DEFAULT 0,
+    Utilised DECIMAL(18,2) DEFAULT 0,
+    Description NVARCHAR(100) COLLATE NOCASE
+);
+
+CREATE TABLE Trx_IndustrialAdjustmentAllowance_Deductible (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    HistoricalAdjustment DECIMAL(18,2) DEFAULT 0,
+    CurrentYear DECIMAL(18,2) DEFAULT 0,
+    AmountForfeithed DECIMAL(18,2) DEFAULT 0,
+    OtherAdjustment DECIMAL(18,2) DEFAULT 0,
+    Utilised DECIMAL(18,2) DEFAULT 0,
+    Description NVARCHAR(100) COLLATE NOCASE
+);
+
+CREATE TABLE Trx_InvestmentTaxAllowance (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    HistoricalAdjustment DECIMAL(18,2) DEFAULT 0,
+    CurrentYear DECIMAL(18,2) DEFAULT 0,
+    AmountForfeithed DECIMAL(18,2) DEFAULT 0,
+    OtherAdjustment DECIMAL(18,2) DEFAULT 0,
+    Utilised DECIMAL(18,2) DEFAULT 0,
+    Description NVARCHAR(100) COLLATE NOCASE
+);
+
+CREATE TABLE Trx_InvestmentTaxAllowance_Deductible (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    HistoricalAdjustment DECIMAL(18,2) DEFAULT 0,
+    CurrentYear DECIMAL(18,2) DEFAULT 0,
+    AmountForfeithed DECIMAL(18,2) DEFAULT 0,
+    OtherAdjustment DECIMAL(18,2) DEFAULT 0,
+    Utilised DECIMAL(18,2) DEFAULT 0,
+    Description NVARCHAR(100) COLLATE NOCASE
+);
+
+CREATE TABLE Trx_ReinvestmentAllowance (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    HistoricalAdjustment DECIMAL(18,2) DEFAULT 0,
+    CurrentYear DECIMAL(18,2) DEFAULT 0,
+    AmountForfeithed DECIMAL(18,2) DEFAULT 0,
+    OtherAdjustment DECIMAL(18,2) DEFAULT 0,
+    Utilised DECIMAL(18,2) DEFAULT 0,
+    Description NVARCHAR(100) COLLATE NOCASE
+);
+
+CREATE TABLE Trx_ReinvestmentAllowance_Deductible (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    HistoricalAdjustment DECIMAL(18,2) DEFAULT 0,
+    CurrentYear DECIMAL(18,2) DEFAULT 0,
+    AmountForfeithed DECIMAL(18,2) DEFAULT 0,
+    OtherAdjustment DECIMAL(18,2) DEFAULT 0,
+    Utilised DECIMAL(18,2) DEFAULT 0,
+    Description NVARCHAR(100) COLLATE NOCASE
+);
+
+CREATE TABLE Trx_Sec108TaxCredit (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    HistoricalAdjustment DECIMAL(18,2) DEFAULT 0,
+    Addition DECIMAL(18,2) DEFAULT 0,
+    Utilised DECIMAL(18,2) DEFAULT 0
+);
+
+CREATE TABLE Trx_DefferedTaxAssets (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    HistoricalAdjustment DECIMAL(18,2) DEFAULT 0,
+    CurrentAmount DECIMAL(18,2) DEFAULT 0
+);
+
+-- GroupType is an income component (M_SystemParameter INCOMECOM).
+CREATE TABLE Trx_EquityComponents_Main (
+    ItemDescription NVARCHAR(100) COLLATE NOCASE,
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    GroupType NVARCHAR(20) COLLATE NOCASE,
+    PreviousYearTaxRate DECIMAL(18,4) DEFAULT 0,
+    CurrentYearTaxRate DECIMAL(18,4) DEFAULT 0,
+    LessIncomeComponent DECIMAL(18,2) DEFAULT 0
+);
+
+-- CodeType HA or CF.
+CREATE TABLE Trx_EquityComponents_Details (
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    FiscalMonth NVARCHAR(2) COLLATE NOCASE,
+    ItemDescription NVARCHAR(100) COLLATE NOCASE,
+    CodeType NVARCHAR(20) COLLATE NOCASE,
+    TaxBase DECIMAL(18,2) DEFAULT 0,
+    TaxRate DECIMAL(18,4) DEFAULT 0,
+    CarryAmount DECIMAL(18,2) DEFAULT 0
+);
+
+-- GroupReliefType is SURRENDER or CLAIM (M_SystemParameter GROUPRELIEF). The insert procedure
+-- numbers GroupReliefCode.
+CREATE TABLE Trx_GroupRelief (
+    GroupReliefCode INTEGER,
+    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    FiscalYear NVARCHAR(20) COLLATE NOCASE,
+    GroupReliefType NVARCHAR(20) COLLATE NOCASE,
+    Description NVARCHAR(100) COLLATE NOCASE,
+    Amount DECIMAL(18,2) DEFAULT 0,
+    AdjIncomeLosses DECIMAL(18,2) DEFAULT 0
+);
+
+-- ---------------------------------------------------------------------------------------------
+-- Views
+-- ---------------------------------------------------------------------------------------------
+
+-- Expenditure rows with the main category of their sub category (ClsTransfer.vb,
+-- clsQualifyingAndNon.vb read CategoryID from it).
+CREATE VIEW Select_QualifyingandNon AS
+SELECT Q.CompanyID, Q.FiscalYear, Q.FiscalMonth, Q.SubCategoryID, S.CategoryID,
+       Q.DataType, Q.CodeType, Q.HistoricalAdjustment, Q.Addition, Q.Disposal, Q.FinanceType
+FROM M_QualifyingAndNon_Main Q
+LEFT JOIN M_SubCategory S ON S.SubCategoryID = Q.SubCategoryID AND S.CompanyID = Q.CompanyID;
+
+-- Finance lease rows with the main category of their sub category (clsFinanceLeaseCreditor.vb).
+CREATE VIEW Select_FinanceLeaseCreditor AS
+SELECT F.CompanyID, F.FiscalYear, F.FiscalMonth, F.SubCategoryID, F.ItemDescription, S.CategoryID,
+       F.DataType, F.CodeType, F.HistoricalAdjustment, F.Addition, F.Repayment, F.Settlement
+FROM M_FinanceLeaseCreditor F
+LEFT JOIN M_SubCategory S ON S.SubCategoryID = F.SubCategoryID AND S.CompanyID = F.CompanyID;
+
+-- Equity components with their tax base rows (clsEquityComponent.vb lists its item descriptions).
+CREATE VIEW Select_EquityMovement AS
+SELECT M.CompanyID, M.FiscalYear, M.FiscalMonth, M.ItemDescription, M.GroupType,
+       M.PreviousYearTaxRate, M.CurrentYearTaxRate, M.LessIncomeComponent,
+       D.CodeType, D.TaxBase, D.TaxRate, D.CarryAmount
+FROM Trx_EquityComponents_Main M
+LEFT JOIN Trx_EquityComponents_Details D ON D.CompanyID = M.CompanyID AND D.FiscalYear = M.FiscalYear
+     AND D.FiscalMonth = M.FiscalMonth AND D.ItemDescription = M.ItemDescription;
+
+-- ---------------------------------------------------------------------------------------------
+-- Menu (clsMenu.vb): rows with Parent Top are tabs, their children are the side buttons
+-- (sections) and the children of a section are the list items. Code is the form class opened, and the key of
+-- the access rights. A section without children opens the form of its own Code (the Tools
+-- buttons, T_YearEnd and Rpt_Others). Form is True on every row that opens a form.
+-- The tab codes Setup, QandNQ Expenditures, PPE, Transaction, Report and Tools and the section
+-- code PPEWorkFlow are named by the group access screen (clsGroupAccess.vb).
+-- Descriptions are the form titles. The report titles are matched by clsReport.gf_IntializeForm
+-- and the two template titles by T_GenerateTemplate, character for character.
+-- ---------------------------------------------------------------------------------------------
+
+INSERT INTO M_Menu (Code, Description, Parent, Form, SortSeq) VALUES
+('Setup', 'Setup', 'Top', 'False', 1),
+('QandNQ Expenditures', 'Qualifying / Non-Qualifying', 'Top', 'False', 2),
+('PPE', 'Property, Plant and Equipment', 'Top', 'False', 3),
+('Transaction', 'Transaction', 'Top', 'False', 4),
+('Report', 'Report', 'Top', 'False', 5),
+('Tools', 'Tools', 'Top', 'False', 6),
+
+('SetupCompany', 'Company', 'Setup', 'False', 1),
+('SetupSecurity', 'Users and Access', 'Setup', 'False', 2),
+
+('M_CompanyProfile', 'Company Profile', 'SetupCompany', 'True', 1),
+('M_Period', 'Financial Period', 'SetupCompany', 'True', 2),
+('M_AuditTeam', 'Audit Team', 'SetupCompany', 'True', 3),
+('M_ReportReferenceNo', 'Report Reference No', 'SetupCompany', 'True', 4),
+('M_TaxRate', 'Tax Rate', 'SetupCompany', 'True', 5),
+('M_CapitalAllowance', 'Rates of Capital Allowance', 'SetupCompany', 'True', 6),
+
+('M_UserGroup', 'User Group', 'SetupSecurity', 'True', 1),
+('M_User', 'User', 'SetupSecurity', 'True', 2),
+('M_GroupAccess', 'Group Access', 'SetupSecurity', 'True', 3),
+('M_UserUtility', 'User Utility', 'SetupSecurity', 'True', 4),
+
+('QNQCategory', 'Expenditure Categories', 'QandNQ Expenditures', 'False', 1),
+('QNQExpenditure', 'Expenditure Entries', 'QandNQ Expenditures', 'False', 2),
+('QNQFinanceLease', 'Finance Lease', 'QandNQ Expenditures', 'False', 3),
+('QNQImport', 'Expenditure Import', 'QandNQ Expenditures', 'False', 4),
+
+('M_MainCategory', 'Main Category', 'QNQCategory', 'True', 1),
+('M_SubCategory', 'Sub Category', 'QNQCategory', 'True', 2),
+
+('M_QualifyingAndNon', 'Qualifying and Non-Qualifying Expenditures', 'QNQExpenditure', 'True', 1),
+('M_Transfer', 'Transfer', 'QNQExpenditure', 'True', 2),
+('M_ComputationDepreciation', 'Computation of Depreciation', 'QNQExpenditure', 'True', 3),
+
+('M_FinanceLeaseCreditor', 'Finance Lease Creditor', 'QNQFinanceLease', 'True', 1),
+('Trx_RepaymentSettlement', 'Finance Lease Repayment/Settlement', 'QNQFinanceLease', 'True', 2),
+
+('T_ImportQualifyingAndNon', 'Import Opening Balance Additions/Adjustment', 'QNQImport', 'True', 1),
+('T_GenerateTemplate', 'Generate Template (Qualifying and Non Qualifying)', 'QNQImport', 'True', 2),
+
+('PPEWorkFlow', 'Wizard', 'PPE', 'False', 1),
+('PPECapitalAllowance', 'Capital Allowance', 'PPE', 'False', 2),
+('PPEImport', 'Capital Allowance Import', 'PPE', 'False', 3),
+
+('W_WorkFlow', 'Wizard for Property, Plant and Equipment', 'PPEWorkFlow', 'True', 1),
+
+('Trx_BalancingAllowanceCharges', 'Balancing Allowance/ Charges (Schedule I-1-3)', 'PPECapitalAllowance', 'True', 1),
+('Trx_CapitalAllowanceDetail', 'Capital Allowance Detail', 'PPECapitalAllowance', 'True', 2),
+('Trx_TaxWrittenDown', 'Tax Written Down', 'PPECapitalAllowance', 'True', 3),
+('Trx_CapitalAllowanceSum', 'Capital Allowance Summary (Schedule I-1)', 'PPECapitalAllowance', 'True', 4),
+
+('T_CapitalAllowanceDetail', 'Import Capital Allowance Detail', 'PPEImport', 'True', 1),
+('T_GenerateTemplate', 'Generate Template (Capital Allowance)', 'PPEImport', 'True', 2),
+
+('TrxAdjustedIncome', 'Adjusted Income', 'Transaction', 'False', 1),
+('TrxAllowances', 'Incentive Allowances', 'Transaction', 'False', 2),
+('TrxChargeableIncome', 'Chargeable Income', 'Transaction', 'False', 3),
+('TrxCurrentTax', 'Current Taxation', 'Transaction', 'False', 4),
+('TrxDeferredTax', 'Deferred Taxation', 'Transaction', 'False', 5),
+
+('Trx_ProfitLossBeforeTax', 'Profit/(Loss) Before Taxation', 'TrxAdjustedIncome', 'True', 1),
+('Trx_NonDeductibleExpensesPD', 'Non-Deductible Expenses (Permanent Difference) Schedule B-1', 'TrxAdjustedIncome', 'True', 2),
+('Trx_NonDeductibleExpensesTD', 'Non-Deductible Expenses (Temporary Difference) Schedule B-2', 'TrxAdjustedIncome', 'True', 3),
+('Trx_DeferredIncome', 'Deferred Income (Temporary Difference) Schedule B-3', 'TrxAdjustedIncome', 'True', 4),
+('Trx_DoubleDeductNonTax', 'Double Deduction Item/ Non Taxable Income (Permanent Difference) Schedule C', 'TrxAdjustedIncome', 'True', 5),
+('Trx_ExpendituresUnrealisedGain', 'Deferred Expenditures/Unrealised Gains (Schedule D)', 'TrxAdjustedIncome', 'True', 6),
+('Trx_NonBusinessIncome', 'Non-Business Income Schedule E', 'TrxAdjustedIncome', 'True', 7),
+
+('Trx_IndustrialAdjustmentAllowance', 'Industrial Adjustment Allowance (IAA) (Schedule I-3)', 'TrxAllowances', 'True', 1),
+('Trx_IndustrialAdjustmentAllowance_Deductible', 'Deductible Industrial Adjustment Allowance', 'TrxAllowances', 'True', 2),
+('Trx_InvestmentTaxAllowance', 'Investment Tax Allowance (ITA) Schedule J-2-1', 'TrxAllowances', 'True', 3),
+('Trx_InvestmentTaxAllowance_Deductible', 'Deductible Investment Tax Allowance', 'TrxAllowances', 'True', 4),
+('Trx_ReinvestmentAllowance', 'Reinvestment Allowance (RA) (Schedule J2)', 'TrxAllowances', 'True', 5),
+('Trx_ReinvestmentAllowance_Deductible', 'Deductible Reinvestment Allowance', 'TrxAllowances', 'True', 6),
+
+('Trx_GroupRelief', 'Group Relief (Schedule G)', 'TrxChargeableIncome', 'True', 1),
+('Trx_BusinessLosses', 'Business Losses Schedule J-3', 'TrxChargeableIncome', 'True', 2),
+
+('Trx_CurrentTaxLiabilities', 'Current Taxation Liabilities/(Assets) Schedule Q', 'TrxCurrentTax', 'True', 1),
+('Trx_PaymentRecoveryTax', 'Payment/(Recovery) of Taxation Expenses Entry (Schedule Q-1)', 'TrxCurrentTax', 'True', 2),
+('Trx_UnderOverProvisionTaxation', 'Under/(Over) Provision of Current Taxation In Previous Year (Schedule Q-2)', 'TrxCurrentTax', 'True', 3),
+('Trx_Sec108TaxCredit', 'Section 108 Tax Credit', 'TrxCurrentTax', 'True', 4),
+
+('Trx_DeferredTaxLiabilities', 'Deferred Tax Liabilities/(Assets) (Schedule P-1-1)', 'TrxDeferredTax', 'True', 1),
+('Trx_EquityComponent', 'Equity Components (Schedule P-2)', 'TrxDeferredTax', 'True', 2),
+('Trx_DefferedTaxAssets', 'Deferred Tax Assets Not Recognized', 'TrxDeferredTax', 'True', 3),
+('Trx_UnderOverProvision', 'Under/Over Provision', 'TrxDeferredTax', 'True', 4),
+
+('RptTaxComputation', 'Tax Computation Reports', 'Report', 'False', 1),
+('RptCapitalAllowance', 'Capital Allowance Reports', 'Report', 'False', 2),
+('RptAllowances', 'Incentive Allowance Reports', 'Report', 'False', 3),
+('RptDeferredTax', 'Deferred Taxation Reports', 'Report', 'False', 4),
+('Rpt_Others', 'Others Listing Report', 'Report', 'True', 5),
+
+('Rpt_ChargeableIncome', 'Computation of Chargeable Income', 'RptTaxComputation', 'True', 1),
+('Rpt_Schedule0', 'Reconciliation of Income Tax Expenses', 'RptTaxComputation', 'True', 2),
+('Rpt_CurrentTaxationLiabilities', 'Current Taxation Liabilities / (Assets)', 'RptTaxComputation', 'True', 3),
+('Rpt_Section108', 'Section 108 Tax Credit Report', 'RptTaxComputation', 'True', 4),
+('Rpt_NonBusinessIncome', 'Non-Business Income', 'RptTaxComputation', 'True', 5),
+
+('Rpt_QualifyingAndNon', 'Qualifying and Non-Qualifying Expenditures Summary', 'RptCapitalAllowance', 'True', 1),
+('Rpt_FinanceLeaseCreditor', 'Finance Lease Creditor Report', 'RptCapitalAllowance', 'True', 2),
+('Rpt_BalancingAllowanceCharges', 'Balancing Allowances / Charges', 'RptCapitalAllowance', 'True', 3),
+('Rpt_CapitalAllowance', 'Schedule Of Capital Allowance (Provisional)', 'RptCapitalAllowance', 'True', 4),
+('Rpt_TaxWrittenDownSummary', 'Capital Allowance Summary', 'RptCapitalAllowance', 'True', 5),
+('Rpt_CapitalAllowanceSum', 'Utilisation of Capital Allowance Report', 'RptCapitalAllowance', 'True', 6),
+
+('Rpt_IndustrialAdjustmentAllowanceSummary', 'Industrial Adjustment Allowances (Not Recognized as Deferred Tax Assets) Summary', 'RptAllowances', 'True', 1),
+('Rpt_IndustrialAdjustmentAllowanceDeductibleSummary', 'Industrial Adjustment Allowances (Recognized as Deferred Tax Assets) Summary', 'RptAllowances', 'True', 2),
+('Rpt_InvestmentTaxAllowanceSummary', 'Investment Tax Allowance (Not Recognized as Deferred Tax Assets) Summary', 'RptAllowances', 'True', 3),
+('Rpt_InvestmentTaxAllowanceDeductibleSummary', 'Investment Tax Allowance (Recognized as Deferred Tax Assets) Summary', 'RptAllowances', 'True', 4),
+('Rpt_ReinvestmentAllowanceSummary', 'Reinvestment Allowance (Not Recognized as Deferred Tax Assets) Summary', 'RptAllowances', 'True', 5),
+('Rpt_ReinvestmentAllowanceDeductibleSummary', 'Reinvestment Allowance (Recognized as Deferred Tax Assets) Summary', 'RptAllowances', 'True', 6),
+
+('Rpt_DeferredTaxationSum', 'Deferred Taxation movement summary', 'RptDeferredTax', 'True', 1),
+('Rpt_TaxationSummary', 'Deferred Taxation summary  (Summary)', 'RptDeferredTax', 'True', 2),
+('Rpt_EquityMovementDetailsSummary', 'Deferred Taxation movement (Excluding equity component)', 'RptDeferredTax', 'True', 3),
+('Rpt_EquityMovement', 'Movement Equity Components', 'RptDeferredTax', 'True', 4),
+('Rpt_DeferredIncome', 'Deferred Income (Temporary Difference)', 'RptDeferredTax', 'True', 5),
+('Rpt_NonDeductibleExpensesTD', 'Non-Deductible Expenses (Temporary Difference)', 'RptDeferredTax', 'True', 6),
+('Rpt_ExpendituresUnrealisedGain', 'Deferred Expenditure/Unrealized Gains (Temporary Difference)', 'RptDeferredTax', 'True', 7),
+
+('T_Import', 'Imports', 'Tools', 'True', 1),
+('T_Export', 'Export', 'Tools', 'True', 2),
+('T_ErrorReport', 'Error Report', 'Tools', 'True', 3),
+('T_GenerateTemplate', 'Generate Template', 'Tools', 'True', 4),
+('T_YearEnd', 'Year End Process', 'Tools', 'True', 5);
+
+-- ---------------------------------------------------------------------------------------------
+-- First login: LoginId 1 and 2 and group Id 1 and 2 are the reserved built-in ones
+-- (clsUser.vb, clsUserGroup.vb, clsImport.vb AssignUserGroup).
+-- Login admin / admin (group System admin), login supervisor / supervisor (group Admin).
+-- ---------------------------------------------------------------------------------------------
+
+INSERT INTO M_UserGroup (Id, GroupName, Description) VALUES
+(1, 'System admin', 'System Administrator'),
+(2, 'Admin', 'Administrator');
+
+INSERT INTO M_User (LoginId, UserLogin, UserName, UserPassword, GroupId) VALUES
+(1, 'admin', 'System Administrator', 'admin', 1),
+(2, 'supervisor', 'Administrator', 'supervisor', 2);
+
+-- Rights template copied for every new group (clsUserGroup.vb, clsUserUtilitySub.vb read
+-- GroupId 1, CompanyId 1): every code the menu opens, all rights. They are also the rights of
+-- group 1 in the first company made, whose CompanyID is 1.
+INSERT INTO M_GroupAccess (GroupId, MenuCode, Ga_New, Ga_Save, Ga_Delete, Ga_View, CompanyId, FiscalYear)
+SELECT DISTINCT 1, Code, 1, 1, 1, 1, '1', NULL FROM M_Menu WHERE Form = 'True' ORDER BY Code;
+
+-- ---------------------------------------------------------------------------------------------
+-- System settings: no limit on concurrent logins (Fin_Network 0), database version 1.1.
+-- ---------------------------------------------------------------------------------------------
+
+INSERT INTO M_SystemSetting (Fin_Network, Fin_Version) VALUES (0, '1.1');
+
+-- ---------------------------------------------------------------------------------------------
+-- Lookup lists. ParameterID is unique across all types (several queries join on it alone).
+-- ---------------------------------------------------------------------------------------------
+
+INSERT INTO M_SystemParameter (ParameterType, ParameterID, Description) VALUES
+('TRANSTYPE', 'YEAR', 'Yearly'),
+('TRANSTYPE', 'MONTH', 'Monthly'),
+('AUDITTEAM', 'PARTNER', 'Partner'),
+('AUDITTEAM', 'MANAGER', 'Manager'),
+('AUDITTEAM', 'SENIOR', 'Senior'),
+('AUDITTEAM', 'JUNIOR', 'Junior'),
+('FINANCINGTYPE', 'FINTYPE1', 'Hire Purchase'),
+('FINANCINGTYPE', 'FINTYPE2', 'Cash Purchase'),
+('FINANCINGTYPE', 'FINTYPE3', 'Finance Lease'),
+('PAYMENTTYPE', 'LEASERENTAL', 'Lease Rental'),
+('PAYMENTTYPE', 'DISPOSAL', 'Disposal'),
+('GROUPRELIEF', 'SURRENDER', 'Surrender'),
+('GROUPRELIEF', 'CLAIM', 'Claim'),
+('INCOMECOM', 'REVALUATION', 'Revaluation Surplus'),
+('INCOMECOM', 'FAIRVALUE', 'Fair Value Reserve'),
+('INCOMECOM', 'OTHERCOMPONENT', 'Other Equity Component'),
+('EXPENDITURETYPE', 'QUALIFYING', 'Qualifying'),
+('EXPENDITURETYPE', 'NONQUALIFYING', 'Non-Qualifying');
+
+-- ---------------------------------------------------------------------------------------------
+-- Company tables in the order an import fills them (Fin_UpdateSeq: masters before details) and
+-- deletes them (Fin_DeleteSeq: details first). Fin_Identity 1 = the table has an identity key
+-- whose exported values are inserted as they are (clsImport.vb). M_CompanyProfile is listed so
+-- an import takes the company profile from the file. The access-rights tables are not listed.
+-- ---------------------------------------------------------------------------------------------
+
+INSERT INTO M_TableSequence (Fin_TableName, Fin_Identity, Fin_UpdateSeq, Fin_DeleteSeq) VALUES
+('M_CompanyProfile', 0, '1', '42'),
+('M_Year', 0, '2', '41'),
+('M_Quater', 0, '3', '40'),
+('M_Period', 0, '4', '39'),
+('M_AuditTeam', 0, '5', '38'),
+('M_ReportReferenceNo', 0, '6', '37'),
+('M_TaxRate', 0, '7', '36'),
+('M_RateOfCapitalAllowance', 0, '8', '35'),
+('M_MainCategory', 0, '9', '34'),
+('M_SubCategory', 0, '10', '33'),
+('M_AccCode', 1, '11', '32'),
+('M_QualifyingAndNon_Main', 0, '12', '31'),
+('M_QualifyingAndNon_Details', 0, '13', '30'),
+('M_FinanceLeaseCreditor', 0, '14', '29'),
+('Trx_GeneralValue', 0, '15', '28'),
+('Trx_UnderOverProvision', 1, '16', '27'),
+('Trx_TaxWrittenDown', 0, '17', '26'),
+('Trx_CapitalAllowanceSummary', 0, '18', '25'),
+('Trx_CapitalAllowance_Main', 0, '19', '24'),
+('Trx_CapitalAllowance_Detail', 0, '20', '23'),
+('Trx_CapitalAllowance_SubDetail', 0, '21', '22'),
+('Trx_BalanceAllowanceCharges_Main', 1, '22', '21'),
+('Trx_BalanceAllowanceCharges_Details', 0, '23', '20'),
+('Trx_FinanceLeaseRepayment_Main', 0, '24', '19'),
+('Trx_FinanceLeaseRepayment_Details', 0, '25', '18'),
+('Trx_DeferredIncomeTD', 0, '26', '17'),
+('Trx_DoubleDeductNonTaxPD', 0, '27', '16'),
+('Trx_ExpendituresUnrealizedGain', 0, '28', '15'),
+('Trx_NonBusinessIncome', 0, '29', '14'),
+('Trx_NonDeductableExpensesPD', 0, '30', '13'),
+('Trx_NonDeductableExpensesTD', 0, '31', '12'),
+('Trx_IndustrialAdjustmentAllowance', 0, '32', '11'),
+('Trx_IndustrialAdjustmentAllowance_Deductible', 0, '33', '10'),
+('Trx_InvestmentTaxAllowance', 0, '34', '9'),
+('Trx_InvestmentTaxAllowance_Deductible', 0, '35', '8'),
+('Trx_ReinvestmentAllowance', 0, '36', '7'),
+('Trx_ReinvestmentAllowance_Deductible', 0, '37', '6'),
+('Trx_Sec108TaxCredit', 0, '38', '5'),
+('Trx_DefferedTaxAssets', 0, '39', '4'),
+('Trx_EquityComponents_Main', 0, '40', '3'),
+('Trx_EquityComponents_Details', 0, '41', '2'),
+('Trx_GroupRelief', 0, '42', '1');
