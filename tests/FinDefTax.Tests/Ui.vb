@@ -32,13 +32,15 @@ Public NotInheritable Class Ui
     End Sub
 
     ''' <summary>
-    ''' Runs the action on the UI thread. While it runs, answer is called with each visible modal
-    ''' window (a MessageBox's text is its Text here); it closes the window and returns True when it
-    ''' has answered it.
+    ''' Runs the action on the UI thread. While it runs, answer is called with each modal window it
+    ''' opens; it returns True when it has answered (closed) the window.
     ''' </summary>
     Public Shared Sub Run(ByVal action As Action, Optional ByVal answer As Func(Of Form, Boolean) = Nothing)
         Start()
         Seen.Clear()
+        pAnswerErrors.Clear()
+        pWaiting.Clear()
+        pHandled.Clear()
         Dim err As Exception = Nothing
         Dim done As New ManualResetEvent(False)
         pInvoker.BeginInvoke(New Action(Sub()
@@ -53,6 +55,8 @@ Public NotInheritable Class Ui
                                             End Try
                                         End Sub))
         If Not done.WaitOne(TimeSpan.FromSeconds(120)) Then Throw New TimeoutException("UI step did not end; windows seen: " & String.Join(" | ", Seen))
+        Console.WriteLine("Windows seen: " & String.Join(" | ", Seen))
+        If err Is Nothing AndAlso pAnswerErrors.Count > 0 Then err = pAnswerErrors(0)
         If err IsNot Nothing Then Throw New Exception("UI step failed: " & err.ToString(), err)
     End Sub
 
@@ -71,21 +75,33 @@ Public NotInheritable Class Ui
     End Function
 
     ''' <summary>
-    ''' Offers each new modal window to the answer once. A message box the answer leaves open is
-    ''' closed with Cancel, so that an unexpected message cannot stop the test run.
+    ''' Offers the topmost modal window to the answer once, a tick after it appeared (so that what
+    ''' its Load and Shown open comes first), from the window's own message loop. A message box the
+    ''' answer leaves open is closed with Cancel, so that an unexpected message cannot stop the run.
     ''' </summary>
     Private Shared Sub pTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles pTimer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.Visible AndAlso f.Modal AndAlso Not pHandled.Contains(f) Then
-                pHandled.Add(f)
-                Seen.Add(f.GetType().Name & ":" & TextOf(f))
-                If Not (pAnswer IsNot Nothing AndAlso pAnswer(f)) AndAlso f.GetType().Name = "MessageBoxForm" Then
-                    f.DialogResult = DialogResult.Cancel
-                End If
-                Exit For
-            End If
-        Next
+        Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso x.Modal)
+        If f Is Nothing OrElse pHandled.Contains(f) Then Exit Sub
+        If Not pWaiting.Contains(f) Then
+            pWaiting.Add(f)
+            Seen.Add(f.GetType().Name & ":" & TextOf(f))
+            Exit Sub
+        End If
+        pHandled.Add(f)
+        Dim answer As Func(Of Form, Boolean) = pAnswer
+        f.BeginInvoke(New Action(Sub()
+                                     Try
+                                         If Not (answer IsNot Nothing AndAlso answer(f)) AndAlso f.GetType().Name = "MessageBoxForm" Then
+                                             f.DialogResult = DialogResult.Cancel
+                                         End If
+                                     Catch ex As Exception
+                                         pAnswerErrors.Add(ex)
+                                         If f.GetType().Name = "MessageBoxForm" Then f.DialogResult = DialogResult.Cancel
+                                     End Try
+                                 End Sub))
     End Sub
 
+    Private Shared ReadOnly pWaiting As New HashSet(Of Form)
     Private Shared ReadOnly pHandled As New HashSet(Of Form)
+    Private Shared ReadOnly pAnswerErrors As New List(Of Exception)
 End Class
