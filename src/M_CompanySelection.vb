@@ -51,7 +51,9 @@ Public Class M_CompanySelection
         If e.ColumnIndex = 4 Then
             pclsCompanySelection.gf_RetrieveRecord(Me, sCompanyID)
 
-            Me.Hide()
+            ' Setting DialogResult ends the modal list and enables the windows it disabled, which
+            ' hiding it does not do under Mono.
+            Me.DialogResult = Windows.Forms.DialogResult.OK
             ' Tabs are cleared first so repeated openings do not stack duplicate tabs.
             menu.TabMenu.TabPages.Clear()
             clsData.ShowForm(menu, mdiMain)
@@ -63,7 +65,7 @@ Public Class M_CompanySelection
         ElseIf e.ColumnIndex = 5 Then
             ' Column 5 only loads the record and hides the list. Only column 4 opens the profile.
             pclsCompanySelection.gf_RetrieveRecord(Me, sCompanyID)
-            Me.Hide()
+            Me.DialogResult = Windows.Forms.DialogResult.OK
         Else
             Exit Sub
         End If
@@ -74,7 +76,7 @@ Public Class M_CompanySelection
         sCompanyID = dgCoSelection.CurrentRow.Cells(0).Value
         gCompanyID = dgCoSelection.CurrentRow.Cells(0).Value
         pclsCompanySelection.gf_RetrieveRecord(Me, sCompanyID)
-        Me.Hide()
+        Me.DialogResult = Windows.Forms.DialogResult.OK
 
     End Sub
    

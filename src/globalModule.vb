@@ -69,7 +69,13 @@ Module globalModule
         Dim _Animated As Animated
         _Animated = New Animated()
         _Animated.Parent = Nothing
-        _Animated.ShowDialog()
+        ' The notice runs this thread's own message loop, which the caller ends with Abort: under
+        ' Mono a modal window here would disable the program's windows and stay on screen.
+        Try
+            Application.Run(_Animated)
+        Finally
+            _Animated.Dispose()
+        End Try
         mdiMain.Refresh()
     End Sub
 

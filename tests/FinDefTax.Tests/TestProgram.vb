@@ -10,8 +10,15 @@ Friend Module TestProgram
     ''' <summary>The program keeps FMerge_theme.xml beside the exe; under the test host that is the host's folder.</summary>
     Friend ReadOnly ThemePath As String = Path.Combine(Application.StartupPath, "FMerge_theme.xml")
 
+    ''' <summary>The default group and rights an import gives a company, kept beside the exe as well.</summary>
+    Friend ReadOnly DefaultsPath As String = Path.Combine(Application.StartupPath, "DATDefaultValue.xml")
+
     Sub New()
-        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() File.Delete(ThemePath)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DATDefaultValue.xml"), DefaultsPath, True)
+        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub()
+                                                              File.Delete(ThemePath)
+                                                              File.Delete(DefaultsPath)
+                                                          End Sub
     End Sub
 
     Public Sub FreshDatabase()
@@ -67,6 +74,70 @@ Friend Module TestProgram
     Public Function Screen(Of T As Form)() As T
         Return Main().MdiChildren.OfType(Of T)().LastOrDefault()
     End Function
+
+    ''' <summary>Logs in through the login screen's OK button.</summary>
+    Public Sub Login(ByVal user As String, ByVal password As String)
+        Dim login As M_Login = Screen(Of M_Login)()
+        login.txtUserID.Text = user
+        login.txtPassword.Text = password
+        login.btnOK.PerformClick()
+    End Sub
+
+    ''' <summary>An answer that fills the new-company wizard and presses Finish.</summary>
+    Public Function Wizard(ByVal name As String, Optional ByVal transType As String = "MONTH") As Func(Of Form, Boolean)
+        Return Function(f As Form)
+                   Dim w As FMergeWizard.W_NewCompany = TryCast(f, FMergeWizard.W_NewCompany)
+                   If w Is Nothing Then Return False
+                   w.txtCompanyName.Text = name
+                   w.txtCompanyNo.Text = "CO-" & name.Length
+                   w.txtFiscalYear.Text = "2025"
+                   w.dtStartDate.Value = New Date(2025, 1, 1)
+                   w.dtEndDate.Value = New Date(2025, 12, 31)
+                   w.cmbTransType.SelectedValue = transType
+                   w.btnFinish.PerformClick()
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>An answer that does the given step on the company list, then closes the list if still open.</summary>
+    Public Function OnCompanyList(ByVal onList As Action(Of M_CompanySelection), ByVal ParamArray others() As Func(Of Form, Boolean)) As Func(Of Form, Boolean)
+        Return Function(f As Form)
+                   Dim list As M_CompanySelection = TryCast(f, M_CompanySelection)
+                   If list Is Nothing Then Return others.Any(Function(a) a(f))
+                   Try
+                       onList(list)
+                   Finally
+                       If list.Visible AndAlso list.DialogResult = DialogResult.None Then list.Close()
+                   End Try
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>Clicks a cell of a grid, as the user does.</summary>
+    Public Sub ClickCell(ByVal grid As DataGridView, ByVal column As Integer, ByVal row As Integer)
+        grid.CurrentCell = grid.Rows(row).Cells(If(grid.Columns(column).Visible, column, 0))
+        grid.Rows(row).Selected = True
+        Raise(grid, "OnCellClick", New DataGridViewCellEventArgs(column, row))
+    End Sub
+
+    ''' <summary>Raises a control's event through its protected On... method.</summary>
+    Public Sub Raise(ByVal target As Object, ByVal method As String, ByVal e As EventArgs)
+        target.GetType().GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, New Type() {e.GetType()}, Nothing).Invoke(target, New Object() {e})
+    End Sub
+
+    ''' <summary>
+    ''' Starts, logs in as the administrator, creates a company with the wizard on the company list
+    ''' and selects it, as a user does before working.
+    ''' </summary>
+    Public Sub StartWithCompany(Optional ByVal name As String = "Alpha Sdn Bhd", Optional ByVal transType As String = "MONTH")
+        Ui.Run(Sub()
+                   Start()
+                   Login("admin", "admin")
+               End Sub, OnCompanyList(Sub(list)
+                                          list.btnCreateCompany.PerformClick()
+                                          ClickCell(list.dgCoSelection, 5, 0)
+                                      End Sub, Wizard(name, transType)))
+    End Sub
 
     Public Function Message(ByVal key As String) As String
         Return "MessageBoxForm:" & clsError.resourcesError.GetString(key)
