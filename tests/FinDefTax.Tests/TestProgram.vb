@@ -53,7 +53,10 @@ Friend Module TestProgram
         WriteTheme(If(server, New Object() {False, "", "", ""}))
         ' Its Load shows the splash, runs gf_ApplicationMain and stops at the refusing licence check.
         If Not Main().Visible Then Main().Show()
+        ' Back to a freshly loaded main window: no screens and no tabs.
         CloseScreens()
+        Main().plntab.Controls.Clear()
+        Main().iCounter = 0
         ' What mdiMain_Load does after the licence check.
         If gclsConnection.LoadConnectionInfomation Then
             If myServer.IsNetwork Then
@@ -137,6 +140,28 @@ Friend Module TestProgram
                                           list.btnCreateCompany.PerformClick()
                                           ClickCell(list.dgCoSelection, 5, 0)
                                       End Sub, Wizard(name, transType)))
+    End Sub
+
+    ''' <summary>Clicks the Home tab, which shows the menu (building it the first time).</summary>
+    Public Function ShowMenu() As M_Menu
+        CType(Main().plntab.Controls("Home"), RadioButton).PerformClick()
+        Return Main().M_Menu
+    End Function
+
+    ''' <summary>
+    ''' Clicks through the menu as the user does: the tab, the section button and, where the section
+    ''' has a list, the list item with the given code. A section without a list opens its own code.
+    ''' </summary>
+    Public Sub OpenFromMenu(ByVal tabIndex As Integer, ByVal section As String, Optional ByVal code As String = Nothing)
+        Dim menu As M_Menu = Main().M_Menu
+        menu.TabMenu.SelectedIndex = tabIndex
+        Dim page As TabPage = menu.TabMenu.TabPages(tabIndex)
+        Dim button As Button = page.Controls.OfType(Of Panel)().SelectMany(Function(p) p.Controls.OfType(Of Button)()).First(Function(b) b.Name = section)
+        button.PerformClick()
+        If code Is Nothing Then Exit Sub
+        Dim list As ListView = page.Controls.OfType(Of Panel)().First(Function(p) p.Name = "Secpanel").Controls.OfType(Of ListView)().First()
+        list.FocusedItem = list.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text = code)
+        Raise(list, "OnClick", EventArgs.Empty)
     End Sub
 
     Public Function Message(ByVal key As String) As String
