@@ -5,7 +5,7 @@ Public Class ImportTests
 
     ''' <summary>Exports the working company with the export screen's own code; returns the file.</summary>
     Private Shared Function Export() As String
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "FinDefTax.Export." & Guid.NewGuid().ToString("N"))
+        Dim folder As String = Path.Combine(TestProgram.TempRoot, "Export" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Ui.Run(Sub()
                    Dim screen As New T_Export

@@ -15,16 +15,22 @@ Friend Module TestProgram
 
     Sub New()
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DATDefaultValue.xml"), DefaultsPath, True)
+        Directory.CreateDirectory(TempRoot)
         AddHandler AppDomain.CurrentDomain.DomainUnload, Sub()
                                                               File.Delete(ThemePath)
                                                               File.Delete(DefaultsPath)
+                                                              Try
+                                                                  Directory.Delete(TempRoot, True)
+                                                              Catch ex As IOException
+                                                              End Try
                                                           End Sub
     End Sub
 
+    ''' <summary>The folder that holds this run's databases and files.</summary>
+    Friend ReadOnly TempRoot As String = Path.Combine(Path.GetTempPath(), "FinDefTax.Tests." & Guid.NewGuid().ToString("N"))
+
     Public Sub FreshDatabase()
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "FinDefTax." & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        AppDomain.CurrentDomain.SetData("DataDirectory", folder)
+        AppDomain.CurrentDomain.SetData("DataDirectory", Directory.CreateDirectory(Path.Combine(TempRoot, Guid.NewGuid().ToString("N"))).FullName)
     End Sub
 
     Public Function DatabaseFile() As String
