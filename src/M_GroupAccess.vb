@@ -43,7 +43,7 @@ Public Class M_GroupAccess
                     If CmbGroup.SelectedValue.ToString.Equals("System.Data.DataRowView") = False Then
                         If CmbMenu.SelectedValue.ToString.Equals("System.Data.DataRowView") = False Then
                             With pclsGroupAccess
-                                .gf_RetrieveRecord(Me, CmbGroup.SelectedValue)
+                                .gf_RetrieveRecord(Me, (CmbGroup.SelectedValue))
                             End With
                         End If
                     End If
@@ -73,7 +73,7 @@ Public Class M_GroupAccess
                 End If
                 If pclsGroupAccess.gf_Validate(Me) Then
 
-                    pclsGroupAccess.gf_SaveRecord(Me, CmbGroup.SelectedValue)
+                    pclsGroupAccess.gf_SaveRecord(Me, (CmbGroup.SelectedValue))
                     DeleteDirty = 0
                     ' Reinitialise, then clear, so the entry tab starts empty next time it opens.
                     pclsGroupAccess.gf_IntializeForm(Me)
@@ -116,7 +116,7 @@ Public Class M_GroupAccess
                 DeleteToolStripButton.Enabled = False
             Case 1
                 DeleteToolStripButton.Enabled = False
-                pclsGroupAccess.gf_RetrieveRecord(Me, CmbGroup.SelectedValue)
+                pclsGroupAccess.gf_RetrieveRecord(Me, (CmbGroup.SelectedValue))
                 mblnDirty = clsData.Modified.Clean
                 DeleteDirty = 0
         End Select

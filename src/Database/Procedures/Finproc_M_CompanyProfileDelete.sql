@@ -1,0 +1,50 @@
+-- Finproc_M_CompanyProfileDelete: deletes the company @CompanyID with its rows in every table that
+-- has a CompanyID column. Caller: clsCompanyProfile.vb gf_DeleteRecord. The rights of group 1 in
+-- company 1 stay: they are the template that new groups and new companies copy (clsUserGroup.vb,
+-- clsUserUtilitySub.vb, the new-company wizard).
+DELETE FROM M_UserGroup_Details WHERE CompanyID = @CompanyID;
+DELETE FROM Temp_Rpt_QuanliyingSummary WHERE CompanyID = @CompanyID;
+DELETE FROM M_UserGroup_Access WHERE CompanyID = @CompanyID;
+DELETE FROM M_Year WHERE CompanyID = @CompanyID;
+DELETE FROM M_Period WHERE CompanyID = @CompanyID;
+DELETE FROM M_Quater WHERE CompanyID = @CompanyID;
+DELETE FROM M_AuditTeam WHERE CompanyID = @CompanyID;
+DELETE FROM M_ReportReferenceNo WHERE CompanyID = @CompanyID;
+DELETE FROM M_TaxRate WHERE CompanyID = @CompanyID;
+DELETE FROM M_RateOfCapitalAllowance WHERE CompanyID = @CompanyID;
+DELETE FROM M_MainCategory WHERE CompanyID = @CompanyID;
+DELETE FROM M_SubCategory WHERE CompanyID = @CompanyID;
+DELETE FROM M_AccCode WHERE CompanyID = @CompanyID;
+DELETE FROM M_QualifyingAndNon_Main WHERE CompanyID = @CompanyID;
+DELETE FROM M_QualifyingAndNon_Details WHERE CompanyID = @CompanyID;
+DELETE FROM M_FinanceLeaseCreditor WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_GeneralValue WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_UnderOverProvision WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_TaxWrittenDown WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_CapitalAllowanceSummary WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_CapitalAllowance_Main WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_CapitalAllowance_Detail WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_CapitalAllowance_SubDetail WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_BalanceAllowanceCharges_Main WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_BalanceAllowanceCharges_Details WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_FinanceLeaseRepayment_Main WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_FinanceLeaseRepayment_Details WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_DeferredIncomeTD WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_DoubleDeductNonTaxPD WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_ExpendituresUnrealizedGain WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_NonBusinessIncome WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_NonDeductableExpensesPD WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_NonDeductableExpensesTD WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_IndustrialAdjustmentAllowance WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_IndustrialAdjustmentAllowance_Deductible WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_InvestmentTaxAllowance WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_InvestmentTaxAllowance_Deductible WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_ReinvestmentAllowance WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_ReinvestmentAllowance_Deductible WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_Sec108TaxCredit WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_DefferedTaxAssets WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_EquityComponents_Main WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_EquityComponents_Details WHERE CompanyID = @CompanyID;
+DELETE FROM Trx_GroupRelief WHERE CompanyID = @CompanyID;
+DELETE FROM M_GroupAccess WHERE CompanyId = @CompanyID AND NOT (GroupId = 1 AND CompanyId = '1');
+DELETE FROM M_CompanyProfile WHERE CompanyID = @CompanyID;
