@@ -356,7 +356,7 @@ Public Class clsDeferredIncome
 
             sSql = "select M_AccCode.AccCode, Trx_DeferredIncomeTD.FiscalYear,Trx_DeferredIncomeTD.FiscalMonth,Trx_DeferredIncomeTD.HistoricalAdjustment, Trx_DeferredIncomeTD.ClosingBalance " & _
                     "from Trx_DeferredIncomeTD Inner Join M_AccCode  On Trx_DeferredIncomeTD.AccCode = M_AccCode.AccCode Where Trx_DeferredIncomeTD.CompanyID ='" & gCompanyID & _
-                    "' AND Trx_DeferredIncomeTD.FiscalYear ='" & gCurrentYear & "' AND M_AccCode.GroupType='B-3' AND M_AccCode.Description='" & Replace(inForm.cmbItemDesc.Text, "'", "''") & "'"
+                    "' AND M_AccCode.GroupType='B-3' AND M_AccCode.Description='" & Replace(inForm.cmbItemDesc.Text, "'", "''") & "'"
 
             ds = clsConnection.gf_ExecuteDataset(sSql)
             Dim dt As DataTable = ds.Tables(0)

@@ -432,8 +432,8 @@ Public Class clsExpendituresUnrealisedGain
 
     ''' <summary>
     ''' Looks up the account by the description typed or selected, within group type D. It returns 0
-    ''' when no balance row exists for that description in the current year. If several codes share
-    ''' a description, the first row found is returned.
+    ''' when no balance row exists for that description. If several codes share a description, the
+    ''' first row found is returned.
     ''' </summary>
     Public Function gf_CheckAccCodeChanged(ByRef inForm As Trx_ExpendituresUnrealisedGain)
         Try
@@ -448,7 +448,6 @@ Public Class clsExpendituresUnrealisedGain
                     "Inner Join M_AccCode On Trx_ExpendituresUnrealizedGain.AccCode = M_AccCode.AccCode " & _
                     "Where Trx_ExpendituresUnrealizedGain.CompanyID ='" & gCompanyID & _
                     "' AND M_AccCode.CompanyID='" & gCompanyID & _
-                    "' AND Trx_ExpendituresUnrealizedGain.FiscalYear ='" & gCurrentYear & _
                     "' AND M_AccCode.Description='" & Replace(inForm.cmbItemDesc.Text, "'", "''") & _
                     "' AND M_AccCode.GroupType='D'"
             ds = clsConnection.gf_ExecuteDataset(stSql)

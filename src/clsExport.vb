@@ -129,6 +129,8 @@ Public Class clsExport
     End Function
 
     Private Sub AddDirectorySecurity(ByVal FileName As String, ByVal Account As String, ByVal Rights As FileSystemRights, ByVal ControlType As AccessControlType)
+        ' Folder access lists exist on Windows only; elsewhere GetAccessControl throws.
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then Exit Sub
         ' Create a new DirectoryInfo object.
         Dim dInfo As New DirectoryInfo(FileName)
         ' Get a DirectorySecurity object that represents the current security settings.

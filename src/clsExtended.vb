@@ -286,7 +286,7 @@ Public Class clsExtended
 
             If lReportDataset.Tables.Count > 0 Then
                 dtMvtTable = lReportDataset.Tables(0)
-                Do While k < dtMvtTable.Rows.Count - 1
+                Do While k < dtMvtTable.Rows.Count
 
                     bRowExist = False
 
@@ -388,40 +388,51 @@ Public Class clsExtended
   
     Public Shared Function ExcelConnection(ByRef strLocation As String, ByRef lDataset As DataSet, ByRef ExcelSheetName As String) As Boolean
 
-        Dim strExcelConn As String
-        Dim ExcelConn As OleDbConnection
-        Dim ExcelDataAdap As OleDbDataAdapter
         Dim ExcelData As DataTable
-        Dim Oledbcmd As OleDbCommand
+        Dim lRows As New List(Of Object())
         Dim sFilter As String
 
         Try
-            ' HDR=YES takes the first sheet row as column names, so [Main Category] and [Sub
-            ' Category] must match the header text. IMEX=1 reads mixed-type columns as text.
-            strExcelConn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strLocation & " ;Extended Properties=""Excel 8.0;HDR=YES;IMEX=1;"""
+            ' The workbook is read with ExcelDataReader as the Jet OLEDB driver (Excel 8.0, HDR=YES,
+            ' IMEX=1) read it, which runs on Windows only: the first sheet row gives the column
+            ' names, so [Main Category] and [Sub Category] must match the header text; a blank
+            ' heading is named F and the column number; a column of mixed types is read as text.
 
             ' The result stays True unless a step below throws. Any failure returns False after
             ' showing the error message.
             ExcelConnection = True
 
-            ExcelConn = New OleDbConnection(strExcelConn)
-            Oledbcmd = New OleDbCommand
-            ExcelDataAdap = New OleDbDataAdapter
-
             'Eliminate the rows with blank Main Category and Sub Category
             sFilter = "SELECT * FROM [" & ExcelSheetName & "] WHERE [Main Category] <>'' AND [Sub Category] <> ''"
 
-            With Oledbcmd
-                .CommandText = sFilter
-            End With
-            ExcelDataAdap.SelectCommand = Oledbcmd
-            ExcelDataAdap.SelectCommand.Connection = ExcelConn
-            ExcelConn.Open()
+            ' [CA$] is the sheet CA.
+            Using stExcel As IO.Stream = IO.File.OpenRead(strLocation), rdrExcel As ExcelDataReader.IExcelDataReader = ExcelDataReader.ExcelReaderFactory.CreateReader(stExcel)
+                Do Until rdrExcel.Name = ExcelSheetName.TrimEnd("$"c)
+                    If Not rdrExcel.NextResult() Then Throw New ArgumentException("'" & ExcelSheetName & "' is not a valid name.")
+                Loop
+                Do While rdrExcel.Read()
+                    Dim oValues(rdrExcel.FieldCount - 1) As Object
+                    rdrExcel.GetValues(oValues)
+                    lRows.Add(oValues)
+                Loop
+            End Using
+
+            ExcelData = New DataTable("ImportTable")
+            For iColumn As Integer = 0 To lRows(0).Length - 1
+                Dim tColumn As Type = Nothing
+                For iRow As Integer = 1 To lRows.Count - 1
+                    If lRows(iRow)(iColumn) IsNot Nothing Then tColumn = If(tColumn Is Nothing OrElse tColumn Is lRows(iRow)(iColumn).GetType(), lRows(iRow)(iColumn).GetType(), GetType(String))
+                Next
+                ExcelData.Columns.Add(If(lRows(0)(iColumn) Is Nothing, "F" & (iColumn + 1), CStr(lRows(0)(iColumn))), If(tColumn, GetType(String)))
+            Next
+            For iRow As Integer = 1 To lRows.Count - 1
+                ExcelData.Rows.Add(lRows(iRow))
+            Next
 
             ' Rows land in the "ImportTable" table of the caller's dataset. If that table already
-            ' exists, Fill adds the rows to it.
-            ExcelDataAdap.Fill(lDataset, "ImportTable")
-            ExcelConn.Close()
+            ' exists, they are added to it. The WHERE clause of sFilter picks them.
+            ExcelData.DefaultView.RowFilter = sFilter.Substring(sFilter.IndexOf(" WHERE ") + 7)
+            lDataset.Merge(ExcelData.DefaultView.ToTable())
 
         Catch ex As Exception
             ExcelConnection = False

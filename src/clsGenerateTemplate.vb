@@ -121,6 +121,8 @@ Public Class clsGenerateTemplate
     Private Sub AddDirectorySecurity(ByVal FileName As String, ByVal Account As String, _
    ByVal Rights As System.Security.AccessControl.FileSystemRights, _
    ByVal ControlType As System.Security.AccessControl.AccessControlType)
+        ' Folder access lists exist on Windows only; elsewhere GetAccessControl throws.
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then Exit Sub
         ' Create a new DirectoryInfo object.
         Dim dInfo As New IO.DirectoryInfo(FileName)
         ' Get a DirectorySecurity object that represents the current security settings.

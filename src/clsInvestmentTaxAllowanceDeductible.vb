@@ -195,7 +195,7 @@ Public Class clsInvestmentTaxAllowanceDeductible
             inForm.txtGroupTot2.Text = CDbl(inForm.txtTotCurrentYear.Text) + CDbl(inForm.txtTotOther.Text) - CDbl(inForm.txtTotAmount.Text)
             inForm.txtGroupTot3.Text = CDbl(inForm.txtGroupTot1.Text) + CDbl(inForm.txtGroupTot2.Text) - CDbl(inForm.txtTotUtilised.Text)
 
-            sSQL = "SELECT Description FROM Trx_InvestmentTaxAllowance Where CompanyID ='" & gCompanyID & "' AND FiscalYear ='" & gCurrentYear & _
+            sSQL = "SELECT Description FROM Trx_InvestmentTaxAllowance_Deductible Where CompanyID ='" & gCompanyID & "' AND FiscalYear ='" & gCurrentYear & _
                        "' AND CAST(FiscalMonth as int)='" & sMonthID & "' "
 
             DS = clsConnection.gf_ExecuteDataset(sSQL)

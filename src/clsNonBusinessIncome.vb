@@ -477,9 +477,8 @@ Public Class clsNonBusinessIncome
     End Function
 
     ''' <summary>
-    ''' Looks up the code for the description typed in the item list. It returns 0 when no
-    ''' current-year entry uses that description, and gf_SaveRecord treats "0" as a code to be
-    ''' inserted.
+    ''' Looks up the code for the description typed in the item list. It returns 0 when no entry
+    ''' uses that description, and gf_SaveRecord treats "0" as a code to be inserted.
     ''' </summary>
     Public Function gf_CheckCodeChanged(ByRef inForm As Trx_NonBusinessIncome)
         Try
@@ -490,7 +489,7 @@ Public Class clsNonBusinessIncome
 
             strSQL = "select M_AccCode.AccCode from Trx_NonBusinessIncome " & _
                         "Inner Join M_AccCode On Trx_NonBusinessIncome.AccCode = M_AccCode.AccCode Where Trx_NonBusinessIncome.CompanyID ='" & gCompanyID & "' " & _
-                        "AND M_AccCode.CompanyID='" & gCompanyID & "' AND Trx_NonBusinessIncome.FiscalYear ='" & gCurrentYear & "' AND M_AccCode.Description='" & Replace(CType(inForm.cmbItemDesc, ComboBox).Text, "'", "''") & "' " & _
+                        "AND M_AccCode.CompanyID='" & gCompanyID & "' AND M_AccCode.Description='" & Replace(CType(inForm.cmbItemDesc, ComboBox).Text, "'", "''") & "' " & _
                          "AND M_AccCode.GroupType='E' "
             dsCurrent = clsConnection.gf_ExecuteDataset(strSQL)
             dtCurrent = dsCurrent.Tables(0)

@@ -366,7 +366,7 @@ Public Class clsNonDeductibleExpensesTD
             Dim sSql As String
 
             'select values for respective accode and fiscalmonth
-            sSql = "SELECT M_AccCode.AccCode from Trx_NonDeductableExpensesTD Inner Join M_AccCode On Trx_NonDeductableExpensesTD.AccCode = M_AccCode.AccCode Where Trx_NonDeductableExpensesTD.CompanyID ='" & gCompanyID & "' AND M_AccCode.CompanyID='" & gCompanyID & "' AND Trx_NonDeductableExpensesTD.FiscalYear ='" & gCurrentYear & "'  AND M_AccCode.Description='" & Replace(inForm.cmbItemDesc.Text, "'", "''") & "' AND M_AccCode.GroupType='B-2'"
+            sSql = "SELECT M_AccCode.AccCode from Trx_NonDeductableExpensesTD Inner Join M_AccCode On Trx_NonDeductableExpensesTD.AccCode = M_AccCode.AccCode Where Trx_NonDeductableExpensesTD.CompanyID ='" & gCompanyID & "' AND M_AccCode.CompanyID='" & gCompanyID & "' AND M_AccCode.Description='" & Replace(inForm.cmbItemDesc.Text, "'", "''") & "' AND M_AccCode.GroupType='B-2'"
 
             ds = gf_ExecuteDataset(sSql)
 

@@ -260,6 +260,7 @@ Public Class clsYearEnd
                     ' back into a DataSet with the same types.
                     dsData.WriteXml(sLocation & "\" & gCompanyName & "-" & gCurrentYear & "-" & Date.Now.ToString("ddMMyyyyHHmm") & ".xml", XmlWriteMode.WriteSchema)
                 Else
+                    clsExport.CheckFolderExists(sLocation & sFolderName)
                     dsData.WriteXml(sLocation & sFolderName & "\" & gCompanyName & "-" & gCurrentYear & "-" & Date.Now.ToString("ddMMyyyyHHmm") & ".xml", XmlWriteMode.WriteSchema)
                 End If
 

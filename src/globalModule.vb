@@ -66,17 +66,28 @@ Module globalModule
     End Sub
 
     Public Sub BackgroundProcessSaveXML()
-        Dim _Animated As Animated
-        _Animated = New Animated()
-        _Animated.Parent = Nothing
-        ' The notice runs this thread's own message loop, which the caller ends with Abort: under
-        ' Mono a modal window here would disable the program's windows and stay on screen.
+        Dim _Animated As Animated = Nothing
+        ' The notice pumps this thread's own messages until the caller ends it with Abort: under
+        ' Mono a modal window here would disable the program's windows and stay on screen. Its
+        ' window work runs in Finally blocks, which an Abort waits for: an Abort inside the X11
+        ' calls breaks the program's windows.
         Try
-            Application.Run(_Animated)
+        Finally
+            _Animated = New Animated()
+            _Animated.Parent = Nothing
+            _Animated.Show()
+        End Try
+        Try
+            Do
+                Try
+                Finally
+                    Application.DoEvents()
+                End Try
+                System.Threading.Thread.Sleep(50)
+            Loop
         Finally
             _Animated.Dispose()
         End Try
-        mdiMain.Refresh()
     End Sub
 
 End Module

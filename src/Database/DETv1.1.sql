@@ -259,9 +259,12 @@ CREATE TABLE M_RateOfCapitalAllowance (
 -- Qualifying and non-qualifying expenditures
 -- ---------------------------------------------------------------------------------------------
 
+-- CompanyID ignores trailing blanks, as SQL Server compares text: the main category lists of
+-- clsFinanceLeaseCreditor.vb, clsFinanceLeaseRepayment.vb and clsCapitalAllowanceDetails.vb filter
+-- it with the company id followed by a blank.
 CREATE TABLE M_MainCategory (
     CategoryID NVARCHAR(20) COLLATE NOCASE,
-    CompanyID NVARCHAR(20) COLLATE NOCASE,
+    CompanyID NVARCHAR(20) COLLATE RTRIM,
     Description NVARCHAR(100) COLLATE NOCASE
 );
 
@@ -866,6 +869,35 @@ INSERT INTO M_SystemParameter (ParameterType, ParameterID, Description) VALUES
 ('INCOMECOM', 'OTHERCOMPONENT', 'Other Equity Component'),
 ('EXPENDITURETYPE', 'QUALIFYING', 'Qualifying'),
 ('EXPENDITURETYPE', 'NONQUALIFYING', 'Non-Qualifying');
+
+-- ---------------------------------------------------------------------------------------------
+-- Others Listing Report (Rpt_Others, clsReport.Tree.vb): Sys_Report_Main rows with no Parent are
+-- the folders of the report tree, the rows under them the reports. ReportName is the layout and
+-- ParameterSelect the procedure run. Each Sys_Report_Detail row of a report is one list on the
+-- screen: ParameterID names the procedure parameter, ParameterDesc is its label (the labels pick
+-- how Rpt_Others.vb filters the list: Company Name and the Position and MainCategory ranges, a
+-- ParameterName of GroupType, any other label by company and working year), ParameterSelect and
+-- ParameterGroupBy are the list query, value first and text second.
+-- ---------------------------------------------------------------------------------------------
+
+INSERT INTO Sys_Report_Main (ReportID, Description, ReportName, ParameterSelect, Parent, SortSeq) VALUES
+('LISTING', 'Master File Listings', NULL, NULL, NULL, 1),
+('AUDITTEAM', 'Audit Team Listing', 'Rpt_AuditTeamListing.rdlc', 'Rpt_AuditTeamListing', 'LISTING', 1),
+('SUBCATEGORY', 'Sub Category Listing', 'Rpt_SubCategoryListing.rdlc', 'Rpt_SubCategoryListing', 'LISTING', 2),
+('ITEMDESC', 'Item Description Listing', 'Rpt_ItemDescriptionListing.rdlc', 'Rpt_ItemDescriptionListing', 'LISTING', 3),
+('CARATE', 'Rates of Capital Allowance Listing', 'Rpt_RateOfCapitalAllowanceListing.rdlc', 'Rpt_RateOfCapitalAllowanceListing', 'LISTING', 4);
+
+INSERT INTO Sys_Report_Detail (ReportID, ParameterID, ParameterDesc, ParameterName, ParameterSelect, ParameterGroupBy) VALUES
+('AUDITTEAM', 'CompanyID', 'Company Name', 'CompanyID', 'SELECT CompanyID, CompanyName FROM M_CompanyProfile', ''),
+('AUDITTEAM', 'FromPosition', 'From Position', 'AuditorPosition', 'SELECT ParameterID, Description FROM M_SystemParameter WHERE ParameterType = ''AUDITTEAM''', 'ORDER BY ParameterID'),
+('AUDITTEAM', 'ToPosition', 'To Position', 'AuditorPosition', 'SELECT ParameterID, Description FROM M_SystemParameter WHERE ParameterType = ''AUDITTEAM''', 'ORDER BY ParameterID'),
+('SUBCATEGORY', 'CompanyID', 'Company Name', 'CompanyID', 'SELECT CompanyID, CompanyName FROM M_CompanyProfile', ''),
+('SUBCATEGORY', 'FromCategory', 'From MainCategory', 'CategoryID', 'SELECT CategoryID, Description FROM M_MainCategory', 'ORDER BY CategoryID'),
+('SUBCATEGORY', 'ToCategory', 'To MainCategory', 'CategoryID', 'SELECT CategoryID, Description FROM M_MainCategory', 'ORDER BY CategoryID'),
+('ITEMDESC', 'CompanyID', 'Company Name', 'CompanyID', 'SELECT CompanyID, CompanyName FROM M_CompanyProfile', ''),
+('ITEMDESC', 'GroupType', 'Schedule', 'GroupType', 'SELECT A.GroupType, A.GroupType FROM M_AccCode A', 'GROUP BY A.GroupType ORDER BY A.GroupType'),
+('CARATE', 'CompanyID', 'Company Name', 'CompanyID', 'SELECT CompanyID, CompanyName FROM M_CompanyProfile', ''),
+('CARATE', 'FiscalYear', 'Fiscal Year', 'FiscalYear', 'SELECT FiscalYear, FiscalYear FROM M_Year', '');
 
 -- ---------------------------------------------------------------------------------------------
 -- Company tables in the order an import fills them (Fin_UpdateSeq: masters before details) and

@@ -6,8 +6,10 @@
 -- @sShowAllSubCat is 1, or of every main category when @sShowAllMainCat is 1) with the cost
 -- figures (CodeType CSR) the depreciation for period @sPeriod is computed from, for the
 -- qualifying and the non-qualifying part:
---   Add_  = additions of the year up to and including the period,
---   Dis_  = disposals of the year up to and including the period,
+--   Add_  = additions of the period (left out of the base when the company profile gives no
+--           full depreciation in the period of acquisition),
+--   Dis_  = disposals of the period (added back when it gives full depreciation in the period
+--           of disposal),
 --   cf_   = cost carried forward at the end of the period: the closing row (FiscalMonth 99) of
 --           the previous year, plus historical adjustments, additions and transfers in, less
 --           disposals and transfers out, of the year up to and including the period.
@@ -50,15 +52,15 @@ SELECT Sub.CategoryID, Sub.SubCategoryID, @sPeriod AS FiscalMonth, Sub.CatDesc, 
                  AND CAST(Q.FiscalMonth AS INTEGER) = CAST(@sPeriod AS INTEGER) AND IFNULL(Q.FinanceType, '') <> ''
                LIMIT 1), Sub.TypeOfFinancingCode) AS FinanceType,
        CAST(IFNULL((SELECT SUM(C.Addition) FROM Cur C
-                    WHERE C.SubCategoryID = Sub.SubCategoryID AND C.DataType = 'QUALIFYING' AND C.Period <> 99), 0) AS REAL) AS Add_Quanlifying,
+                    WHERE C.SubCategoryID = Sub.SubCategoryID AND C.DataType = 'QUALIFYING' AND C.Period = CAST(@sPeriod AS INTEGER)), 0) AS REAL) AS Add_Quanlifying,
        CAST(IFNULL((SELECT SUM(C.Disposal) FROM Cur C
-                    WHERE C.SubCategoryID = Sub.SubCategoryID AND C.DataType = 'QUALIFYING' AND C.Period <> 99), 0) AS REAL) AS Dis_Quanlifying,
+                    WHERE C.SubCategoryID = Sub.SubCategoryID AND C.DataType = 'QUALIFYING' AND C.Period = CAST(@sPeriod AS INTEGER)), 0) AS REAL) AS Dis_Quanlifying,
        CAST(IFNULL((SELECT SUM(C.HA + C.Addition - C.Disposal + C.Transfer) FROM Cur C
                     WHERE C.SubCategoryID = Sub.SubCategoryID AND C.DataType = 'QUALIFYING'), 0) AS REAL) AS cf_Quanlifying,
        CAST(IFNULL((SELECT SUM(C.Addition) FROM Cur C
-                    WHERE C.SubCategoryID = Sub.SubCategoryID AND C.DataType = 'NONQUALIFYING' AND C.Period <> 99), 0) AS REAL) AS Add_NonQuanlifying,
+                    WHERE C.SubCategoryID = Sub.SubCategoryID AND C.DataType = 'NONQUALIFYING' AND C.Period = CAST(@sPeriod AS INTEGER)), 0) AS REAL) AS Add_NonQuanlifying,
        CAST(IFNULL((SELECT SUM(C.Disposal) FROM Cur C
-                    WHERE C.SubCategoryID = Sub.SubCategoryID AND C.DataType = 'NONQUALIFYING' AND C.Period <> 99), 0) AS REAL) AS Dis_NonQuanlifying,
+                    WHERE C.SubCategoryID = Sub.SubCategoryID AND C.DataType = 'NONQUALIFYING' AND C.Period = CAST(@sPeriod AS INTEGER)), 0) AS REAL) AS Dis_NonQuanlifying,
        CAST(IFNULL((SELECT SUM(C.HA + C.Addition - C.Disposal + C.Transfer) FROM Cur C
                     WHERE C.SubCategoryID = Sub.SubCategoryID AND C.DataType = 'NONQUALIFYING'), 0) AS REAL) AS cf_NonQuanlifying
 FROM Sub

@@ -1,0 +1,11 @@
+-- Finproc_Trx_ReinvestmentAllowanceInsert: adds the figures of the reinvestment allowance (Schedule
+-- J-2) for a period (Trx_ReinvestmentAllowance): historical adjustment, current year (the allowance
+-- of the period), amount forfeited, other adjustment, utilised and the remarks (Description).
+-- Caller: clsReinvestmentAllowance.vb gf_SaveRecord, when the period has no row yet, with
+-- CompanyID, FiscalYear, FiscalMonth (a number) and the figures as texts of numbers.
+INSERT INTO Trx_ReinvestmentAllowance (CompanyID, FiscalYear, FiscalMonth, HistoricalAdjustment, CurrentYear,
+    AmountForfeithed, OtherAdjustment, Utilised, Description)
+VALUES (@CompanyID, @FiscalYear, @FiscalMonth,
+    CAST(IFNULL(NULLIF(@HistoricalAdjustment, ''), 0) AS REAL), CAST(IFNULL(NULLIF(@CurrentYear, ''), 0) AS REAL),
+    CAST(IFNULL(NULLIF(@AmountForfeithed, ''), 0) AS REAL), CAST(IFNULL(NULLIF(@OtherAdjustment, ''), 0) AS REAL),
+    CAST(IFNULL(NULLIF(@Utilised, ''), 0) AS REAL), IFNULL(@Description, ''));
