@@ -113,7 +113,7 @@ Public Class Trx_CurrentTaxLiabilities
         If mblnInitialize <> clsData.FormInitialize.InitializeStart Then
 
             If sender.Equals(cmbPeriod) = True Then
-                pclsCurrentTaxLiabilities.gf_RetrieveRecord(Me, cmbYear.SelectedValue, cmbPeriod.SelectedValue, "")
+                pclsCurrentTaxLiabilities.gf_RetrieveRecord(Me, cmbYear.SelectedValue, (cmbPeriod.SelectedValue), "")
             End If
 
         End If
@@ -154,7 +154,7 @@ Public Class Trx_CurrentTaxLiabilities
                 sFPeriod = ""
 
             Case 1
-                pclsCurrentTaxLiabilities.gf_RetrieveRecord(Me, cmbYear.SelectedValue, cmbPeriod.SelectedValue, "NextPeriod")
+                pclsCurrentTaxLiabilities.gf_RetrieveRecord(Me, cmbYear.SelectedValue, (cmbPeriod.SelectedValue), "NextPeriod")
                 mblnDirty = clsData.Modified.Clean
 
         End Select

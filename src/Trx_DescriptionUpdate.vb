@@ -37,15 +37,15 @@ Public Class Trx_DescriptionUpdate
             Case "SaveToolStripButton"
                 Call pclsDescriptionUpdate.gf_SaveRecord(Me, sUpdateFormName, sUpdateFormField, sSubCat, sUpdateHeader)
                 mblnDirty = clsData.Modified.Clean
-                Me.Dispose()
+                Me.Close()
                 ' Read from the helper, not from txtNewDesc, so the value is still available after
-                ' Dispose above.
+                ' Close above.
                 Me.NewDesc = pclsDescriptionUpdate.NewDesc
             Case "CloseToolStripButton"
                 If mblnDirty = clsData.Modified.Dirty Then
                     intAnswer = MessageBox.Show("Save the changes?", "", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Information)
                     If intAnswer = DialogResult.No Then
-                        Me.Dispose()
+                        Me.Close()
                     ElseIf intAnswer = DialogResult.Cancel Then
                         ' Cancel leaves the form open with edits kept.
                         Me.Show()

@@ -601,8 +601,8 @@ Public Class clsBalancingAllowanceCharges : Inherits clsData
                 ' goes to the new clsTransfer. bExcludeDisposal is True, so dTotalBalance is the
                 ' brought-forward figure plus transfers plus this period's CSR qualifying
                 ' disposals.
-                Call retrieveCFQualiAndNon(inForm.cmbCatOfAsset.SelectedValue, inForm.cmbPeriod.SelectedValue, dTotalBalance, True)
-                Call .RetrieveSubCategoryThreshold(inForm.cmbCatOfAsset.SelectedValue, bThresholdActive, dThreshold)
+                Call retrieveCFQualiAndNon((inForm.cmbCatOfAsset.SelectedValue), (inForm.cmbPeriod.SelectedValue), dTotalBalance, True)
+                Call .RetrieveSubCategoryThreshold((inForm.cmbCatOfAsset.SelectedValue), bThresholdActive, dThreshold)
             End With
             ' Set after the lookups. If CDbl fails on the cost text below, the handler runs and
             ' the result stays True.

@@ -61,6 +61,10 @@ Public Class clsDescriptionUpdate
                          "' WHERE CompanyID='" & gCompanyID & "' AND " & sUpdateField & "='" & sOrgDescSql & "'"
                     Call gf_ExecuteDataset(sSql)
 
+                    ' The item's HA and CF rows are keyed by its description too.
+                    Call gf_ExecuteStoredProcedure(CommandType.Text, "Update Trx_EquityComponents_Details SET " & sUpdateField & "=@NewDesc WHERE CompanyID=@CompanyID AND " & sUpdateField & "=@OrgDesc", _
+                         New SqlParameter("@NewDesc", inform.txtNewDesc.Text), New SqlParameter("@CompanyID", gCompanyID), New SqlParameter("@OrgDesc", inform.txtOrgDesc.Text))
+
                 Case "M_Transfer"
                     sSql = "Update M_QualifyingAndNon_Details SET " & sUpdateField & "='" & sNewDescSql & _
                          "' WHERE CompanyID='" & gCompanyID & "' AND " & sUpdateField & "='" & sOrgDescSql & "'"

@@ -121,6 +121,21 @@ Namespace FMergeControl
 
     Public Class FMerge_DatePicker
         Inherits DateTimePicker
+
+        ''' <summary>Takes any date text, as the Windows control does.</summary>
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(ByVal value As String)
+                Dim dtValue As Date
+                If Date.TryParse(value, dtValue) Then
+                    Me.Value = dtValue
+                Else
+                    MyBase.Text = value
+                End If
+            End Set
+        End Property
     End Class
 
     Public Class FMerge_DatePickerThm

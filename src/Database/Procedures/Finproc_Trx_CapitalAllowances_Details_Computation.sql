@@ -9,9 +9,9 @@
 --   sResBF = residual expenditure brought forward: the same of its RESIDUAL rows (the closing row
 --            of a year holds what is left after that year's allowances).
 -- The item is @sItemNo (its header and description); in the previous year it is the item of the
--- same sub category, header and description. A company that keeps one transaction a year
--- (@sTransactionType YEAR) has no earlier period, so only the closing row counts. 0 when the item
--- has nothing before the period.
+-- same sub category, header and description. 0 when the item has nothing before the period. A
+-- company that keeps one transaction a year (@sTransactionType YEAR) enters everything in its last
+-- period, so the same rule gives it the closing row alone.
 WITH Co AS (
     SELECT (SELECT Y.FiscalYear FROM M_Year Y
             WHERE Y.CompanyID = @sCompanyID AND CAST(Y.FiscalYear AS INTEGER) < CAST(@sYear AS INTEGER)
@@ -23,7 +23,7 @@ Rows_ AS (
     SELECT S.DataType, IFNULL(S.HistoricalAdjustment, 0) + IFNULL(S.Additions, 0) - IFNULL(S.Disposal, 0) AS Amount
     FROM Trx_CapitalAllowance_SubDetail S, Co
     WHERE S.CompanyID = @sCompanyID AND S.ItemNo = @sItemNo AND S.FiscalYear = @sYear
-      AND CAST(S.FiscalMonth AS INTEGER) < CAST(@sMonth AS INTEGER) AND IFNULL(@sTransactionType, '') <> 'YEAR'
+      AND CAST(S.FiscalMonth AS INTEGER) < CAST(@sMonth AS INTEGER)
     UNION ALL
     SELECT S.DataType, IFNULL(S.HistoricalAdjustment, 0) + IFNULL(S.Additions, 0) - IFNULL(S.Disposal, 0)
     FROM Trx_CapitalAllowance_Main M
