@@ -78,8 +78,8 @@ Public Class Trx_ExpendituresUnrealisedGain
                 AccCode = "0"
                 sFYear = ""
                 sFPeriod = ""
-                tabExpendUnrealised.SelectTab("tabpNewExpendUnrealised")
                 pclsExpendituresUnrealisedGain.gf_ClearForm(Me)
+                tabExpendUnrealised.SelectTab("tabpNewExpendUnrealised")
                 mblnDirty = clsData.Modified.Clean
 
             Case "DeleteToolStripButton"

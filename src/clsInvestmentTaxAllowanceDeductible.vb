@@ -308,7 +308,7 @@ Public Class clsInvestmentTaxAllowanceDeductible
 
 
             PeriodID = clsExtended.retrieveMaxPeriod("")
-            sSQL = "select MAX(CAST(FiscalMonth AS int)) As MaxMonth FROM Trx_InvestmentTaxAllowance WHERE CompanyID ='" & gCompanyID & "' AND FiscalYear ='" & gCurrentYear & "'"
+            sSQL = "select MAX(CAST(FiscalMonth AS int)) As MaxMonth FROM Trx_InvestmentTaxAllowance_Deductible WHERE CompanyID ='" & gCompanyID & "' AND FiscalYear ='" & gCurrentYear & "'"
 
             DS = clsConnection.gf_ExecuteDataset(sSQL)
 

@@ -671,6 +671,57 @@ SELECT F.CompanyID, F.FiscalYear, F.FiscalMonth, F.SubCategoryID, F.ItemDescript
 FROM M_FinanceLeaseCreditor F
 LEFT JOIN M_SubCategory S ON S.SubCategoryID = F.SubCategoryID AND S.CompanyID = F.CompanyID;
 
+-- The capital allowance of each period of a year, as the Capital Allowance Summary shows it
+-- (Finproc_Rpt_SummaryeCapitalAllowances, Finproc_Rpt_UtilisationCapitalAllowance, the year end
+-- closing row): initial and annual allowance from the Capital Allowance Detail rows of the period
+-- (qualifying additions x the class's initial rate; historical adjustment + additions - disposal
+-- x its annual rate, percent), the Tax Written Down allowances (its RESIDUAL row), the balancing
+-- allowances less charges of the period's disposals (as the Balancing Allowance/Charges screen
+-- works them out) and what is entered on the summary; Movement is what the period adds to the
+-- allowance carried forward.
+CREATE VIEW Select_CapitalAllowancePeriod AS
+SELECT V.*, V.HistoricalAdjustment + V.InitialAllowance + V.AnnualAllowance + V.InitialAllowanceTWD + V.AnnualAllowanceTWD
+       + V.NetBalancingAllowance - V.CapitalAllowanceForfeithed + V.OtherAdjustment - V.CapitalAllowanceUtilised - V.IBAUtilised AS Movement
+FROM (
+    SELECT P.CompanyID, P.FiscalYear, P.FiscalMonth, CAST(P.FiscalMonth AS INTEGER) AS Period,
+           IFNULL((SELECT SUM(IFNULL(E.HistoricalAdjustment, 0)) FROM Trx_CapitalAllowanceSummary E WHERE E.CompanyID = P.CompanyID
+                   AND E.FiscalYear = P.FiscalYear AND CAST(E.FiscalMonth AS INTEGER) = CAST(P.FiscalMonth AS INTEGER)), 0) AS HistoricalAdjustment,
+           IFNULL((SELECT SUM(IFNULL(S.Additions, 0) * IFNULL((SELECT R.InitialAllowanceRate FROM M_RateOfCapitalAllowance R WHERE R.CompanyID = S.CompanyID AND R.ClassID = D.ClassID AND R.FiscalYear = S.FiscalYear),
+                              IFNULL((SELECT R.InitialAllowanceRate FROM M_RateOfCapitalAllowance R WHERE R.CompanyID = S.CompanyID AND R.ClassID = D.ClassID LIMIT 1), 0)) / 100.0)
+                   FROM Trx_CapitalAllowance_SubDetail S
+                   INNER JOIN Trx_CapitalAllowance_Detail D ON D.TrxID = S.TrxID AND D.ItemNo = S.ItemNo AND D.CompanyID = S.CompanyID
+                   WHERE S.CompanyID = P.CompanyID AND S.FiscalYear = P.FiscalYear AND S.DataType = 'EXPENDITURE'
+                     AND CAST(S.FiscalMonth AS INTEGER) = CAST(P.FiscalMonth AS INTEGER)), 0) AS InitialAllowance,
+           IFNULL((SELECT SUM((IFNULL(S.HistoricalAdjustment, 0) + IFNULL(S.Additions, 0) - IFNULL(S.Disposal, 0))
+                              * IFNULL((SELECT R.AnnualAllowanceRate FROM M_RateOfCapitalAllowance R WHERE R.CompanyID = S.CompanyID AND R.ClassID = D.ClassID AND R.FiscalYear = S.FiscalYear),
+                              IFNULL((SELECT R.AnnualAllowanceRate FROM M_RateOfCapitalAllowance R WHERE R.CompanyID = S.CompanyID AND R.ClassID = D.ClassID LIMIT 1), 0)) / 100.0)
+                   FROM Trx_CapitalAllowance_SubDetail S
+                   INNER JOIN Trx_CapitalAllowance_Detail D ON D.TrxID = S.TrxID AND D.ItemNo = S.ItemNo AND D.CompanyID = S.CompanyID
+                   WHERE S.CompanyID = P.CompanyID AND S.FiscalYear = P.FiscalYear AND S.DataType = 'EXPENDITURE'
+                     AND CAST(S.FiscalMonth AS INTEGER) = CAST(P.FiscalMonth AS INTEGER)), 0) AS AnnualAllowance,
+           IFNULL((SELECT SUM(IFNULL(T.InitialAllowance, 0)) FROM Trx_TaxWrittenDown T WHERE T.CompanyID = P.CompanyID AND T.FiscalYear = P.FiscalYear
+                   AND CAST(T.FiscalMonth AS INTEGER) = CAST(P.FiscalMonth AS INTEGER) AND T.DataType = 'RESIDUAL'), 0) AS InitialAllowanceTWD,
+           IFNULL((SELECT SUM(IFNULL(T.AnnualAllowance, 0)) FROM Trx_TaxWrittenDown T WHERE T.CompanyID = P.CompanyID AND T.FiscalYear = P.FiscalYear
+                   AND CAST(T.FiscalMonth AS INTEGER) = CAST(P.FiscalMonth AS INTEGER) AND T.DataType = 'RESIDUAL'), 0) AS AnnualAllowanceTWD,
+           -IFNULL((SELECT SUM(CASE WHEN M.Clawback = 1 THEN IFNULL(B.Cost, 0) - IFNULL(B.TWDV, 0) - IFNULL(B.NotionAllowance, 0)
+                                    WHEN B.DataType = 'QUALIFYING' THEN MIN(IFNULL(B.DisposalProceed, 0) - IFNULL(B.TWDV, 0),
+                                                                           IFNULL(B.Cost, 0) - IFNULL(B.TWDV, 0) - IFNULL(B.NotionAllowance, 0))
+                                    ELSE IFNULL(B.DisposalProceed, 0) - IFNULL(B.TWDV, 0) END)
+                    FROM Trx_BalanceAllowanceCharges_Details B
+                    INNER JOIN Trx_BalanceAllowanceCharges_Main M ON M.TrxID = B.TrxID AND M.CompanyID = B.CompanyID
+                    WHERE B.CompanyID = P.CompanyID AND B.FiscalYear = P.FiscalYear
+                      AND CAST(B.FiscalMonth AS INTEGER) = CAST(P.FiscalMonth AS INTEGER)), 0) AS NetBalancingAllowance,
+           IFNULL((SELECT SUM(IFNULL(E.CapitalAllowanceForfeithed, 0)) FROM Trx_CapitalAllowanceSummary E WHERE E.CompanyID = P.CompanyID
+                   AND E.FiscalYear = P.FiscalYear AND CAST(E.FiscalMonth AS INTEGER) = CAST(P.FiscalMonth AS INTEGER)), 0) AS CapitalAllowanceForfeithed,
+           IFNULL((SELECT SUM(IFNULL(E.OtherAdjustment, 0)) FROM Trx_CapitalAllowanceSummary E WHERE E.CompanyID = P.CompanyID
+                   AND E.FiscalYear = P.FiscalYear AND CAST(E.FiscalMonth AS INTEGER) = CAST(P.FiscalMonth AS INTEGER)), 0) AS OtherAdjustment,
+           IFNULL((SELECT SUM(IFNULL(E.CapitalAllowanceUtilised, 0)) FROM Trx_CapitalAllowanceSummary E WHERE E.CompanyID = P.CompanyID
+                   AND E.FiscalYear = P.FiscalYear AND CAST(E.FiscalMonth AS INTEGER) = CAST(P.FiscalMonth AS INTEGER)), 0) AS CapitalAllowanceUtilised,
+           IFNULL((SELECT SUM(IFNULL(E.IBAUtilised, 0)) FROM Trx_CapitalAllowanceSummary E WHERE E.CompanyID = P.CompanyID
+                   AND E.FiscalYear = P.FiscalYear AND CAST(E.FiscalMonth AS INTEGER) = CAST(P.FiscalMonth AS INTEGER)), 0) AS IBAUtilised
+    FROM M_Period P
+) V;
+
 -- Equity components with their tax base rows (clsEquityComponent.vb lists its item descriptions).
 CREATE VIEW Select_EquityMovement AS
 SELECT M.CompanyID, M.FiscalYear, M.FiscalMonth, M.ItemDescription, M.GroupType,

@@ -37,12 +37,14 @@ Public Class AdjustedIncomeTests
     End Function
 
     ''' <summary>
-    ''' On an allowance screen: New, period 12, this period's allowance and the amount utilised; returns
-    ''' the balance carried forward the screen shows, then saves.
+    ''' On an allowance screen: New, the period (12 unless given), its historical adjustment (period 1),
+    ''' this period's allowance and the amount utilised; returns the balance carried forward the screen
+    ''' shows, then saves.
     ''' </summary>
-    Private Shared Function Allowance(ByVal screen As Form, ByVal carryForward As String, ByVal current As String, ByVal utilised As String, Optional ByVal remarks As String = "") As String
+    Private Shared Function Allowance(ByVal screen As Form, ByVal carryForward As String, ByVal current As String, ByVal utilised As String, Optional ByVal remarks As String = "", Optional ByVal period As String = "12", Optional ByVal historical As String = Nothing) As String
         M(screen, "NewToolStripButton").PerformClick()
-        M(screen, "cmbPeriod").SelectedValue = "12"
+        M(screen, "cmbPeriod").SelectedValue = period
+        If historical IsNot Nothing Then Type(M(screen, "txtHistoricalAdj"), historical)
         Type(M(screen, "txtCurrentYear"), current)
         Type(M(screen, "txtUtilised"), utilised)
         M(screen, "txtRemarks").Text = remarks
@@ -155,22 +157,28 @@ Public Class AdjustedIncomeTests
         Assert.Empty(Ui.Seen)
     End Sub
 
+    ''' <summary>After New, the next period brings forward the closing balance of the one before.</summary>
     <Fact>
     Public Sub ExpendituresUnrealisedGain_SavedThenDeleted()
         TestProgram.StartWithCompany()
         Dim saved As String() = Nothing
+        Dim shown As String() = Nothing
         Ui.Run(Sub()
                    Dim screen As Trx_ExpendituresUnrealisedGain = Open(Of Trx_ExpendituresUnrealisedGain)("Trx_ExpendituresUnrealisedGain")
-                   Enter(screen, "Unrealised FX gain", "12", "txtClosingBalance", "8000")
+                   Enter(screen, "Unrealised FX gain", "5", "txtClosingBalance", "8000")
+                   screen.SaveToolStripButton.PerformClick()
+                   Enter(screen, "Unrealised FX gain", "6", "txtClosingBalance", "6500")
+                   shown = New String() {screen.txtBalBf.Text, screen.txtMovement.Text}
                    screen.SaveToolStripButton.PerformClick()
                    saved = Rows("SELECT FiscalYear, FiscalMonth, AccCode, HistoricalAdjustment, ClosingBalance FROM Trx_ExpendituresUnrealizedGain")
                    TestProgram.ClickCell(screen.dgExpendUnRealised, 0, 0)
                    TestProgram.Raise(screen.dgExpendUnRealised, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, 0))
                    screen.DeleteToolStripButton.PerformClick()
                End Sub, Ui.Press(DialogResult.Yes))
-        Assert.Equal(New String() {"2025|12|1|0|8000"}, saved)
+        Assert.Equal(New String() {"8000", "-1500"}, shown)
+        Assert.Equal(New String() {"2025|5|1|0|8000", "2025|6|1|0|6500"}, saved)
         Assert.Equal(New String() {"MessageBoxForm:Do you want to delete this information?"}, Ui.Seen.ToArray())
-        Assert.Empty(Rows("SELECT * FROM Trx_ExpendituresUnrealizedGain"))
+        Assert.Equal(1, Rows("SELECT * FROM Trx_ExpendituresUnrealizedGain").Length)
         Assert.Equal(New String() {"1|Unrealised FX gain|D"}, Rows("SELECT AccCode, Description, GroupType FROM M_AccCode"))
     End Sub
 
@@ -194,73 +202,87 @@ Public Class AdjustedIncomeTests
         Assert.Empty(Ui.Seen)
     End Sub
 
+    ''' <summary>The second period brings forward the first's carry-forward, its historical adjustment included.</summary>
     <Fact>
     Public Sub IndustrialAdjustmentAllowance_PeriodSavedWithItsCarryForward()
         TestProgram.StartWithCompany()
-        Dim carryForward As String = Nothing
+        Dim carryForward As String() = Nothing
         Ui.Run(Sub()
                    Dim screen As Trx_IndustrialAdjustmentAllowance = Open(Of Trx_IndustrialAdjustmentAllowance)("Trx_IndustrialAdjustmentAllowance")
-                   carryForward = Allowance(screen, "txtGroupTotal3", "50000", "20000")
+                   carryForward = {Allowance(screen, "txtGroupTotal3", "50000", "20000", period:="1", historical:="5000"),
+                                   Allowance(screen, "txtGroupTotal3", "10000", "4000", period:="2")}
                    ' Delete on a period without a row.
                    screen.NewToolStripButton.PerformClick()
                    screen.cmbPeriod.SelectedValue = "11"
                    screen.DeleteToolStripButton.PerformClick()
                End Sub)
-        Assert.Equal("30000", carryForward)
-        Assert.Equal(New String() {"2025|12|0|50000|0|0|20000"}, Rows(AllowanceRow & "Trx_IndustrialAdjustmentAllowance"))
+        Assert.Equal(New String() {"35000", "41000"}, carryForward)
+        Assert.Equal(New String() {"2025|1|5000|50000|0|0|20000", "2025|2|0|10000|0|0|4000"}, Rows(AllowanceRow & "Trx_IndustrialAdjustmentAllowance"))
         Assert.Equal(New String() {"MessageBoxForm:New record,unable to delete."}, Ui.Seen.ToArray())
     End Sub
 
     <Fact>
     Public Sub IndustrialAdjustmentAllowanceDeductible_PeriodSavedWithItsCarryForward()
         TestProgram.StartWithCompany()
-        Dim carryForward As String = Nothing
-        Ui.Run(Sub() carryForward = Allowance(Open(Of Trx_IndustrialAdjustmentAllowance_Deductible)("Trx_IndustrialAdjustmentAllowance_Deductible"), "txtGroupTotal3", "50000", "20000"))
-        Assert.Equal("30000", carryForward)
-        Assert.Equal(New String() {"2025|12|0|50000|0|0|20000"}, Rows(AllowanceRow & "Trx_IndustrialAdjustmentAllowance_Deductible"))
+        Dim carryForward As String() = Nothing
+        Ui.Run(Sub()
+                   Dim screen As Form = Open(Of Trx_IndustrialAdjustmentAllowance_Deductible)("Trx_IndustrialAdjustmentAllowance_Deductible")
+                   carryForward = {Allowance(screen, "txtGroupTotal3", "30000", "10000", period:="1", historical:="2000"),
+                                   Allowance(screen, "txtGroupTotal3", "5000", "8000", period:="2")}
+               End Sub)
+        Assert.Equal(New String() {"22000", "19000"}, carryForward)
+        Assert.Equal(New String() {"2025|1|2000|30000|0|0|10000", "2025|2|0|5000|0|0|8000"}, Rows(AllowanceRow & "Trx_IndustrialAdjustmentAllowance_Deductible"))
         Assert.Empty(Ui.Seen)
     End Sub
 
     <Fact>
     Public Sub InvestmentTaxAllowance_PeriodSavedThenDeleted()
         TestProgram.StartWithCompany()
-        Dim carryForward As String = Nothing
+        Dim carryForward As String() = Nothing
         Dim saved As String() = Nothing
         Ui.Run(Sub()
                    Dim screen As Trx_InvestmentTaxAllowance = Open(Of Trx_InvestmentTaxAllowance)("Trx_InvestmentTaxAllowance")
-                   carryForward = Allowance(screen, "txtGroupTot3", "100000", "30000")
+                   carryForward = {Allowance(screen, "txtGroupTot3", "100000", "30000", period:="1", historical:="6000"),
+                                   Allowance(screen, "txtGroupTot3", "20000", "15000", period:="2")}
                    saved = Rows(AllowanceRow & "Trx_InvestmentTaxAllowance")
                    screen.NewToolStripButton.PerformClick()
+                   screen.cmbPeriod.SelectedValue = "2"
                    screen.DeleteToolStripButton.PerformClick()
                End Sub, Ui.Press(DialogResult.Yes))
-        Assert.Equal("70000", carryForward)
-        Assert.Equal(New String() {"2025|12|0|100000|0|0|30000"}, saved)
+        Assert.Equal(New String() {"76000", "81000"}, carryForward)
+        Assert.Equal(New String() {"2025|1|6000|100000|0|0|30000", "2025|2|0|20000|0|0|15000"}, saved)
         Assert.Equal(New String() {"MessageBoxForm:Do you want to delete this information?"}, Ui.Seen.ToArray())
-        Assert.Empty(Rows(AllowanceRow & "Trx_InvestmentTaxAllowance"))
+        Assert.Equal(saved.Take(1).ToArray(), Rows(AllowanceRow & "Trx_InvestmentTaxAllowance"))
     End Sub
 
-    ''' <summary>The period opened again shows its own figures and remarks.</summary>
+    ''' <summary>New offers the period after the saved one; a period opened again shows its own figures and remarks.</summary>
     <Fact>
     Public Sub InvestmentTaxAllowanceDeductible_PeriodSavedAndOpenedAgain()
         TestProgram.StartWithCompany()
         Dim shown As String() = Nothing
         Ui.Run(Sub()
                    Dim screen As Trx_InvestmentTaxAllowance_Deductible = Open(Of Trx_InvestmentTaxAllowance_Deductible)("Trx_InvestmentTaxAllowance_Deductible")
-                   Dim carryForward As String = Allowance(screen, "txtGroupTot3", "100000", "30000", "Pioneer status")
+                   Dim first As String = Allowance(screen, "txtGroupTot3", "60000", "25000", "Pioneer status", "1", "1500")
                    screen.NewToolStripButton.PerformClick()
-                   screen.cmbPeriod.SelectedValue = "12"
-                   shown = New String() {carryForward, screen.txtGroupTot3.Text, screen.txtRemarks.Text}
+                   Dim offered As String = CStr(screen.cmbPeriod.SelectedValue)
+                   Type(screen.txtCurrentYear, "9000")
+                   Type(screen.txtUtilised, "7000")
+                   Dim second As String = screen.txtGroupTot3.Text
+                   screen.SaveToolStripButton.PerformClick()
+                   screen.NewToolStripButton.PerformClick()
+                   screen.cmbPeriod.SelectedValue = "1"
+                   shown = New String() {first, offered, second, screen.txtGroupTot3.Text, screen.txtRemarks.Text}
                    screen.SaveToolStripButton.PerformClick()
                End Sub)
-        Assert.Equal(New String() {"70000", "70000", "Pioneer status"}, shown)
-        Assert.Equal(New String() {"2025|12|0|100000|0|0|30000|Pioneer status"}, Rows(AllowanceRow.Replace(" FROM", ", Description FROM") & "Trx_InvestmentTaxAllowance_Deductible"))
+        Assert.Equal(New String() {"36500", "2", "38500", "36500", "Pioneer status"}, shown)
+        Assert.Equal(New String() {"2025|1|1500|60000|0|0|25000|Pioneer status", "2025|2|0|9000|0|0|7000|"}, Rows(AllowanceRow.Replace(" FROM", ", Description FROM") & "Trx_InvestmentTaxAllowance_Deductible"))
         Assert.Empty(Ui.Seen)
     End Sub
 
     <Fact>
     Public Sub ReinvestmentAllowance_PeriodSavedAndNegativeRefused()
         TestProgram.StartWithCompany()
-        Dim carryForward As String = Nothing
+        Dim carryForward As String() = Nothing
         Dim negative As String = Nothing
         Ui.Run(Sub()
                    Dim screen As Trx_ReinvestmentAllowance = Open(Of Trx_ReinvestmentAllowance)("Trx_ReinvestmentAllowance")
@@ -270,21 +292,26 @@ Public Class AdjustedIncomeTests
                    screen.txtUtilised.Text = "-1"
                    screen.SaveToolStripButton.PerformClick()
                    negative = ErrorOf(screen.txtUtilised)
-                   carryForward = Allowance(screen, "txtGrpAmt3", "40000", "10000")
+                   carryForward = {Allowance(screen, "txtGrpAmt3", "40000", "10000", period:="1", historical:="3000"),
+                                   Allowance(screen, "txtGrpAmt3", "8000", "6000", period:="2")}
                End Sub)
         Assert.Equal(clsError.resourcesError.GetString("NegativeValue"), negative)
-        Assert.Equal("30000", carryForward)
-        Assert.Equal(New String() {"2025|12|0|40000|0|0|10000"}, Rows(AllowanceRow & "Trx_ReinvestmentAllowance"))
+        Assert.Equal(New String() {"33000", "35000"}, carryForward)
+        Assert.Equal(New String() {"2025|1|3000|40000|0|0|10000", "2025|2|0|8000|0|0|6000"}, Rows(AllowanceRow & "Trx_ReinvestmentAllowance"))
         Assert.Empty(Ui.Seen)
     End Sub
 
     <Fact>
     Public Sub ReinvestmentAllowanceDeductible_PeriodSavedWithItsCarryForward()
         TestProgram.StartWithCompany()
-        Dim carryForward As String = Nothing
-        Ui.Run(Sub() carryForward = Allowance(Open(Of Trx_ReinvestmentAllowance_Deductible)("Trx_ReinvestmentAllowance_Deductible"), "txtGrpAmt3", "40000", "10000"))
-        Assert.Equal("30000", carryForward)
-        Assert.Equal(New String() {"2025|12|0|40000|0|0|10000"}, Rows(AllowanceRow & "Trx_ReinvestmentAllowance_Deductible"))
+        Dim carryForward As String() = Nothing
+        Ui.Run(Sub()
+                   Dim screen As Form = Open(Of Trx_ReinvestmentAllowance_Deductible)("Trx_ReinvestmentAllowance_Deductible")
+                   carryForward = {Allowance(screen, "txtGrpAmt3", "45000", "12000", period:="1", historical:="2500"),
+                                   Allowance(screen, "txtGrpAmt3", "7000", "9000", period:="2")}
+               End Sub)
+        Assert.Equal(New String() {"35500", "33500"}, carryForward)
+        Assert.Equal(New String() {"2025|1|2500|45000|0|0|12000", "2025|2|0|7000|0|0|9000"}, Rows(AllowanceRow & "Trx_ReinvestmentAllowance_Deductible"))
         Assert.Empty(Ui.Seen)
     End Sub
 

@@ -189,29 +189,44 @@ Public Class CapitalAllowanceTests
         Assert.Equal(New String() {"MessageBoxForm:New record,unable to delete.", "MessageBoxForm:Do you want to delete this information?"}, Ui.Seen.ToArray())
     End Sub
 
-    ''' <summary>The period's allowances come from the tax written down entries; a negative forfeited amount is refused.</summary>
+    ''' <summary>
+    ''' The period's allowances come from the detail rows of the period and the tax written down entries;
+    ''' the next period brings forward its balance; a negative forfeited amount is refused.
+    ''' </summary>
     <Fact>
     Public Sub CapitalAllowanceSum_UtilisationSavedAgainstThePeriodsAllowances()
         TestProgram.StartWithCompany()
-        Execute("INSERT INTO Trx_TaxWrittenDown VALUES ('1', '2025', '12', 'EXPENDITURE', 0, 120000, 0, 0, 0)",
-                "INSERT INTO Trx_TaxWrittenDown VALUES ('1', '2025', '12', 'RESIDUAL', 0, 120000, 0, 24000, 16800)")
+        Execute("INSERT INTO M_RateOfCapitalAllowance (CompanyID, ClassID, FiscalYear, Description, InitialAllowanceRate, AnnualAllowanceRate) VALUES ('1', '1', '2025', 'Computer', 20, 40)",
+                "INSERT INTO Trx_CapitalAllowance_Main VALUES ('1', '1', '1', '2025', '4', 'Computers')",
+                "INSERT INTO Trx_CapitalAllowance_Detail VALUES ('1', '1', '1', '2025', '4', '1', '1', 'Dell Laptop', '2025', 1)",
+                "INSERT INTO Trx_CapitalAllowance_SubDetail VALUES ('1', '1', '1', '2025', '4', '1', 'EXPENDITURE', 0, 15000, 0), ('1', '1', '1', '2025', '7', '1', 'EXPENDITURE', 0, 0, 5000)",
+                "INSERT INTO Trx_TaxWrittenDown VALUES ('1', '2025', '4', 'RESIDUAL', 0, 0, 0, 1000, 500)")
         Dim shown As String() = Nothing
+        Dim later As String() = Nothing
         Dim negative As String = Nothing
         Ui.Run(Sub()
                    Dim screen As Trx_CapitalAllowanceSum = Open(Of Trx_CapitalAllowanceSum)("Trx_CapitalAllowanceSum")
                    screen.NewToolStripButton.PerformClick()
-                   screen.cmbPeriod.SelectedValue = "12"
+                   screen.cmbPeriod.SelectedValue = "4"
                    ' A negative forfeited amount saved before the box is left.
                    screen.txtForfeithed1.Text = "-5"
                    screen.SaveToolStripButton.PerformClick()
                    negative = ErrorOf(screen.txtForfeithed1)
-                   Type(screen.txtForfeithed1, "1000")
-                   shown = New String() {screen.txtInitialAllowance.Text, screen.txtAnnualAllowance.Text, screen.txtManualTotal2.Text, screen.txtManualTotal3.Text}
+                   Type(screen.txtForfeithed1, "200")
+                   Type(screen.txtCAUtilised1, "9000")
+                   shown = New String() {screen.txtCAInitialAllowance.Text, screen.txtCAAnnualAllowance.Text, screen.txtInitialAllowance.Text, screen.txtAnnualAllowance.Text, screen.txtManualTotal3.Text}
                    screen.SaveToolStripButton.PerformClick()
+                   screen.NewToolStripButton.PerformClick()
+                   screen.cmbPeriod.SelectedValue = "5"
+                   later = New String() {screen.txtCABF.Text, Nothing, Nothing}
+                   screen.cmbPeriod.SelectedValue = "7"
+                   later(1) = screen.txtCAAnnualAllowance.Text
+                   later(2) = screen.txtManualTotal3.Text
                End Sub)
         Assert.Equal(Text("NegativeValue"), negative)
-        Assert.Equal(New String() {"24000", "16800", "39800", "39800"}, shown)
-        Assert.Equal(New String() {"1|2025|12|0|0|24000|16800|1000|0|0|0|0|0"}, Rows("SELECT * FROM Trx_CapitalAllowanceSummary"))
+        Assert.Equal(New String() {"3000", "6000", "1000", "500", "1300"}, shown)
+        Assert.Equal(New String() {"1300", "-2000", "-700"}, later)
+        Assert.Equal(New String() {"1|2025|4|0|0|1000|500|200|0|9000|0|0|0"}, Rows("SELECT * FROM Trx_CapitalAllowanceSummary"))
         Assert.Empty(Ui.Seen)
     End Sub
 

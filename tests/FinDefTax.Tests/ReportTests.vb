@@ -51,7 +51,7 @@ Public Class ReportTests
         Sql("INSERT INTO M_TaxRate (CompanyID, FiscalYear, AboveTaxRate) VALUES ('1', '2025', 24)",
             "INSERT INTO Trx_GeneralValue (CompanyID, FiscalYear, FiscalMonth, Code, Amount) VALUES ('1', '2025', '3', 'PLBEFORETAX', 10000)",
             "INSERT INTO Trx_NonDeductableExpensesPD (CompanyID, FiscalYear, FiscalMonth, AccCode, Amount) VALUES ('1', '2025', '3', 1, 2000)",
-            "INSERT INTO Trx_CapitalAllowanceSummary (CompanyID, FiscalYear, FiscalMonth, InitialAllowance, AnnualAllowance, CapitalAllowanceUtilised) VALUES ('1', '2025', '3', 1000, 600, 1500)",
+            "INSERT INTO Trx_CapitalAllowanceSummary (CompanyID, FiscalYear, FiscalMonth, InitialAllowance, AnnualAllowance, CapitalAllowanceUtilised) VALUES ('1', '2025', '3', 1000, 600, 1500), ('1', '2025', '4', 0, 0, 0)",
             "INSERT INTO Trx_TaxWrittenDown (CompanyID, FiscalYear, FiscalMonth, DataType, Additions, InitialAllowance, AnnualAllowance) VALUES ('1', '2025', '3', 'EXPENDITURE', 5000, 0, 0), ('1', '2025', '3', 'RESIDUAL', 5000, 1000, 600)",
             "INSERT INTO Trx_GroupRelief (GroupReliefCode, CompanyID, FiscalYear, GroupReliefType, Amount) VALUES (1, '1', '2025', 'CLAIM', 1000)",
             "INSERT INTO Trx_UnderOverProvision (CompanyID, FiscalYear, FiscalMonth, GroupType, Amount) VALUES ('1', '2025', '3', 'PAYMENTRECOVERY', 500)",
@@ -81,7 +81,9 @@ Public Class ReportTests
         Dim writtenDown As DataTable = Report(Of Rpt_TaxWrittenDownSummary)("RptCapitalAllowance", Sub(s) Process(s.cmbFromPeriod, s.ProcessStripButton))
         Assert.Equal(New Object() {5000.0, 3400.0}, {writtenDown.Rows(0)("QualifyingExpenditureCF"), writtenDown.Rows(0)("ResidualExpenditureCF")})
         Dim utilised As DataTable = Report(Of Rpt_CapitalAllowanceSum)("RptCapitalAllowance", Sub(s) Process(s.cmbFromPeriod, s.ProcessStripButton))
-        Assert.Equal(New Object() {12000.0, 100.0}, {utilised.Rows(0)("AdjustedIncome"), utilised.Rows(0)("CapitalAllowanceCF")})
+        ' Period 4 adds the 200 initial and 140 annual allowance of the lathe, as the summary screen does.
+        Assert.Equal(New Object() {12000.0, 100.0, 100.0, 200.0, 440.0}, {utilised.Rows(0)("AdjustedIncome"), utilised.Rows(0)("CapitalAllowanceCF"),
+                                                                  utilised.Rows(1)("CapitalAllowanceBF"), utilised.Rows(1)("InitialAllowance"), utilised.Rows(1)("CapitalAllowanceCF")})
         Dim allowances As DataTable() = {
             Report(Of Rpt_IndustrialAdjustmentAllowanceSummary)("RptAllowances", Sub(s) Process(s.cmbFromPeriod, s.ProcessStripButton)),
             Report(Of Rpt_IndustrialAdjustmentAllowanceDeductibleSummary)("RptAllowances", Sub(s) Process(s.cmbFromPeriod, s.ProcessStripButton)),

@@ -8,7 +8,9 @@
 -- allowance utilised, and the allowance carried forward (brought forward + historical adjustment
 -- + net balancing allowance + initial + annual allowance + other adjustment - forfeited - utilised
 -- - IBA utilised). The allowance brought forward into the year is the closing row (FiscalMonth
--- 99) of the previous year, summed the same way.
+-- 99) of the previous year, summed the same way. The figures of a period are those the Capital
+-- Allowance Summary shows (view Select_CapitalAllowancePeriod): its initial and annual allowance
+-- are those of the capital allowance schedule and of the tax written down together.
 -- Adjusted income of a period = profit/(loss) before taxation (Trx_GeneralValue PLBEFORETAX)
 --   + non-deductible expenses, permanent difference (Schedule B-1)
 --   + movement of non-deductible expenses, temporary difference (B-2), and of deferred income (B-3)
@@ -77,25 +79,22 @@ Opening AS (
     WHERE S.CompanyID = @sCompanyID AND S.FiscalYear = Co.PrevYear AND CAST(S.FiscalMonth AS INTEGER) = 99
 ),
 Mov AS (
-    SELECT CAST(S.FiscalMonth AS INTEGER) AS Period, S.*,
-           IFNULL(S.HistoricalAdjustment, 0) + IFNULL(S.NetBalancingAllowance, 0) + IFNULL(S.InitialAllowance, 0)
-           + IFNULL(S.AnnualAllowance, 0) + IFNULL(S.OtherAdjustment, 0) - IFNULL(S.CapitalAllowanceForfeithed, 0)
-           - IFNULL(S.CapitalAllowanceUtilised, 0) - IFNULL(S.IBAUtilised, 0) AS Movement
-    FROM Trx_CapitalAllowanceSummary S
-    WHERE S.CompanyID = @sCompanyID AND S.FiscalYear = @sYear
-      AND CAST(S.FiscalMonth AS INTEGER) BETWEEN 1 AND CAST(@sPeriod AS INTEGER)
+    SELECT V.* FROM Select_CapitalAllowancePeriod V
+    WHERE V.CompanyID = @sCompanyID AND V.FiscalYear = @sYear AND V.Period BETWEEN 1 AND CAST(@sPeriod AS INTEGER)
 )
 SELECT M.FiscalYear, M.FiscalMonth,
        CAST(IFNULL((SELECT SUM(A.Amount) FROM Adj A WHERE A.Period = M.Period), 0) AS REAL) AS AdjustedIncome,
        CAST(O.Amount + IFNULL((SELECT SUM(P.Movement) FROM Mov P WHERE P.Period < M.Period), 0) AS REAL) AS CapitalAllowanceBF,
-       CAST(IFNULL(M.HistoricalAdjustment, 0) AS REAL) AS HistoricalAdjustment,
-       CAST(IFNULL(M.NetBalancingAllowance, 0) AS REAL) AS NetBalancingAllowance,
-       CAST(IFNULL(M.InitialAllowance, 0) AS REAL) AS InitialAllowance,
-       CAST(IFNULL(M.AnnualAllowance, 0) AS REAL) AS AnnualAllowance,
-       CAST(IFNULL(M.OtherAdjustment, 0) AS REAL) AS OtherAdjustment,
-       CAST(IFNULL(M.CapitalAllowanceForfeithed, 0) AS REAL) AS CapitalAllowanceForfeithed,
-       CAST(IFNULL(M.CapitalAllowanceUtilised, 0) AS REAL) AS CapitalAllowanceUtilised,
-       CAST(IFNULL(M.IBAUtilised, 0) AS REAL) AS IBAUtilised,
+       CAST(M.HistoricalAdjustment AS REAL) AS HistoricalAdjustment,
+       CAST(M.NetBalancingAllowance AS REAL) AS NetBalancingAllowance,
+       CAST(M.InitialAllowance + M.InitialAllowanceTWD AS REAL) AS InitialAllowance,
+       CAST(M.AnnualAllowance + M.AnnualAllowanceTWD AS REAL) AS AnnualAllowance,
+       CAST(M.OtherAdjustment AS REAL) AS OtherAdjustment,
+       CAST(M.CapitalAllowanceForfeithed AS REAL) AS CapitalAllowanceForfeithed,
+       CAST(M.CapitalAllowanceUtilised AS REAL) AS CapitalAllowanceUtilised,
+       CAST(M.IBAUtilised AS REAL) AS IBAUtilised,
        CAST(O.Amount + (SELECT SUM(P.Movement) FROM Mov P WHERE P.Period <= M.Period) AS REAL) AS CapitalAllowanceCF
 FROM Mov M, Opening O
+WHERE EXISTS (SELECT 1 FROM Trx_CapitalAllowanceSummary S WHERE S.CompanyID = @sCompanyID AND S.FiscalYear = @sYear
+              AND CAST(S.FiscalMonth AS INTEGER) = M.Period)
 ORDER BY M.Period;

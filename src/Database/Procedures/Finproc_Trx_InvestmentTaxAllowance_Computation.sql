@@ -11,7 +11,8 @@
 --     (Trx_IndustrialAdjustmentAllowance and its deductible part), as for the reinvestment allowance.
 --   nBalanceBF = the allowance brought forward: the closing row (FiscalMonth 99) of the previous
 --     year in Trx_InvestmentTaxAllowance, i.e. its historical adjustment + current year + other
---     adjustment - forfeited - utilised, as the screen totals a period.
+--     adjustment - forfeited - utilised, as the screen totals a period,
+--     plus the historical adjustments of the periods of @sYear before @sPeriod.
 --   cbf* = the sums of the periods of @sYear before @sPeriod in Trx_InvestmentTaxAllowance; the
 --     plain HistoricalAdjustment .. Utilised = the row of period @sPeriod (0 when there is none). The
 --     screen adds each cbf sum to the period's figure.
@@ -102,7 +103,10 @@ SELECT
        CAST(IFNULL((SELECT SUM(IFNULL(B.HistoricalAdjustment, 0) + IFNULL(B.CurrentYear, 0) + IFNULL(B.OtherAdjustment, 0)
                                - IFNULL(B.AmountForfeithed, 0) - IFNULL(B.Utilised, 0))
                     FROM Trx_InvestmentTaxAllowance B, Co
-                    WHERE B.CompanyID = @sCompanyID AND B.FiscalYear = Co.PrevYear AND CAST(B.FiscalMonth AS INTEGER) = 99), 0) AS REAL) AS nBalanceBF,
+                    WHERE B.CompanyID = @sCompanyID AND B.FiscalYear = Co.PrevYear AND CAST(B.FiscalMonth AS INTEGER) = 99), 0)
+          + IFNULL((SELECT SUM(IFNULL(H.HistoricalAdjustment, 0)) FROM Trx_InvestmentTaxAllowance H
+                    WHERE H.CompanyID = @sCompanyID AND H.FiscalYear = @sYear
+                      AND CAST(H.FiscalMonth AS INTEGER) < CAST(@sPeriod AS INTEGER)), 0) AS REAL) AS nBalanceBF,
        CAST(IFNULL((SELECT SUM(HistoricalAdjustment) FROM Own WHERE CAST(FiscalMonth AS INTEGER) < CAST(@sPeriod AS INTEGER)), 0) AS REAL) AS cbfHistoricalAdjustment,
        CAST(IFNULL((SELECT SUM(CurrentYear) FROM Own WHERE CAST(FiscalMonth AS INTEGER) < CAST(@sPeriod AS INTEGER)), 0) AS REAL) AS cbfCurrentYear,
        CAST(IFNULL((SELECT SUM(OtherAdjustment) FROM Own WHERE CAST(FiscalMonth AS INTEGER) < CAST(@sPeriod AS INTEGER)), 0) AS REAL) AS cbfOtherAdjustment,

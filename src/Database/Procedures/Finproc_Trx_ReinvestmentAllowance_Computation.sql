@@ -9,7 +9,8 @@
 --     deductible part).
 --   nBalanceBF = the allowance brought forward: the closing row (FiscalMonth 99) of the previous
 --     year in Trx_ReinvestmentAllowance, i.e. its historical adjustment + current year +
---     other adjustment - forfeited - utilised, as the screen totals a period.
+--     other adjustment - forfeited - utilised, as the screen totals a period,
+--     plus the historical adjustments of the periods of @sYear before @sPeriod.
 -- Adjusted income of a period = profit/(loss) before taxation (Trx_GeneralValue PLBEFORETAX)
 --   + non-deductible expenses, permanent difference (Schedule B-1)
 --   + movement of non-deductible expenses, temporary difference (B-2), and of deferred income (B-3)
@@ -85,5 +86,8 @@ SELECT CAST(Adj.AdjustedIncome
        CAST(IFNULL((SELECT SUM(IFNULL(R.HistoricalAdjustment, 0) + IFNULL(R.CurrentYear, 0) + IFNULL(R.OtherAdjustment, 0)
                                - IFNULL(R.AmountForfeithed, 0) - IFNULL(R.Utilised, 0))
                     FROM Trx_ReinvestmentAllowance R, Co
-                    WHERE R.CompanyID = @sCompanyID AND R.FiscalYear = Co.PrevYear AND CAST(R.FiscalMonth AS INTEGER) = 99), 0) AS REAL) AS nBalanceBF
+                    WHERE R.CompanyID = @sCompanyID AND R.FiscalYear = Co.PrevYear AND CAST(R.FiscalMonth AS INTEGER) = 99), 0)
+          + IFNULL((SELECT SUM(IFNULL(H.HistoricalAdjustment, 0)) FROM Trx_ReinvestmentAllowance H
+                    WHERE H.CompanyID = @sCompanyID AND H.FiscalYear = @sYear
+                      AND CAST(H.FiscalMonth AS INTEGER) < CAST(@sPeriod AS INTEGER)), 0) AS REAL) AS nBalanceBF
 FROM Adj;

@@ -10,7 +10,8 @@
 --     balance at the end of @FiscalYear: qualifying and non-qualifying expenditure
 --     (M_QualifyingAndNon_Main per sub category, type and code; M_QualifyingAndNon_Details per
 --     transfer route), finance lease creditors (per sub category, item, type and code), the
---     capital allowance summary (Trx_TaxWrittenDown per type, Trx_CapitalAllowanceSummary), the
+--     capital allowance summary (Trx_TaxWrittenDown per type; Trx_CapitalAllowanceSummary with
+--     the periods' figures as the summary shows them, view Select_CapitalAllowancePeriod), the
 --     reinvestment, investment tax and industrial adjustment allowances and their deductible
 --     parts, and the section 108 tax credit. Non-business income rows hold a closing balance:
 --     its closing row holds that of the last period of the year (or of the year before when the
@@ -72,11 +73,16 @@ INSERT INTO Trx_CapitalAllowanceSummary (CompanyID, FiscalYear, FiscalMonth, His
     ResidualExpenditureBF, ResidualExpenditureCF, IBAUtilised)
 SELECT @CompanyID, @FiscalYear, '99', SUM(IFNULL(HistoricalAdjustment, 0)), SUM(IFNULL(NetBalancingAllowance, 0)),
        SUM(IFNULL(InitialAllowance, 0)), SUM(IFNULL(AnnualAllowance, 0)), SUM(IFNULL(CapitalAllowanceForfeithed, 0)),
-       SUM(IFNULL(OtherAdjustment, 0)), SUM(IFNULL(CapitalAllowanceUtilised, 0)), SUM(IFNULL(ResidualExpenditureBF, 0)),
-       SUM(IFNULL(ResidualExpenditureCF, 0)), SUM(IFNULL(IBAUtilised, 0))
-FROM Trx_CapitalAllowanceSummary, YE_Year
-WHERE CompanyID = @CompanyID AND ((FiscalYear = @FiscalYear AND CAST(FiscalMonth AS INTEGER) <> 99)
-                                  OR (FiscalYear = PrevYear AND CAST(FiscalMonth AS INTEGER) = 99))
+       SUM(IFNULL(OtherAdjustment, 0)), SUM(IFNULL(CapitalAllowanceUtilised, 0)), 0, 0, SUM(IFNULL(IBAUtilised, 0))
+FROM (SELECT HistoricalAdjustment, NetBalancingAllowance, InitialAllowance, AnnualAllowance, CapitalAllowanceForfeithed,
+             OtherAdjustment, CapitalAllowanceUtilised, IBAUtilised
+      FROM Trx_CapitalAllowanceSummary, YE_Year
+      WHERE CompanyID = @CompanyID AND FiscalYear = PrevYear AND CAST(FiscalMonth AS INTEGER) = 99
+      UNION ALL
+      SELECT HistoricalAdjustment, NetBalancingAllowance, InitialAllowance + InitialAllowanceTWD, AnnualAllowance + AnnualAllowanceTWD,
+             CapitalAllowanceForfeithed, OtherAdjustment, CapitalAllowanceUtilised, IBAUtilised
+      FROM Select_CapitalAllowancePeriod
+      WHERE CompanyID = @CompanyID AND FiscalYear = @FiscalYear)
 HAVING COUNT(*) > 0;
 
 DELETE FROM Trx_Sec108TaxCredit WHERE CompanyID = @CompanyID AND FiscalYear = @FiscalYear AND CAST(FiscalMonth AS INTEGER) = 99;
