@@ -671,6 +671,85 @@ SELECT F.CompanyID, F.FiscalYear, F.FiscalMonth, F.SubCategoryID, F.ItemDescript
 FROM M_FinanceLeaseCreditor F
 LEFT JOIN M_SubCategory S ON S.SubCategoryID = F.SubCategoryID AND S.CompanyID = F.CompanyID;
 
+-- The income of each period of a year and what is set against it, as the computation screens and
+-- reports work it out: profit/(loss) before taxation (Trx_GeneralValue PLBEFORETAX), non-deductible
+-- expenses (permanent difference, B-1), the movements of non-deductible expenses and deferred income
+-- (temporary difference, B-2 and B-3), double deduction items and non-taxable income (C), the
+-- movement of deferred expenditures and unrealised gains (D), non-business income (E), the capital
+-- and industrial building allowances utilised (Trx_CapitalAllowanceSummary) and the industrial
+-- adjustment, reinvestment and investment tax allowances utilised, each also recognised as a deferred
+-- tax asset (the _Deductible tables).
+--   AdjustedIncome = PL + B1 + B2 + B3 - C - D - E (non-business income is taxed apart);
+--   StatutoryIncome = AdjustedIncome - CA - IBA;
+--   AggregateIncome = StatutoryIncome - the six incentive allowances + E.
+-- The movement of a temporary difference is its closing balance less its historical adjustment less
+-- the closing balance it starts from: that of the period before, or, for the first period and in a
+-- company that keeps one transaction a year, that of the last period of the previous year.
+-- Entries is 1 when anything of the above is entered for the period.
+CREATE VIEW Select_PeriodIncome AS
+SELECT W.*, W.PL + W.B1 + W.B2 + W.B3 - W.C - W.D - W.E AS AdjustedIncome,
+       W.PL + W.B1 + W.B2 + W.B3 - W.C - W.D - W.E - W.CA - W.IBA AS StatutoryIncome,
+       W.PL + W.B1 + W.B2 + W.B3 - W.C - W.D - W.CA - W.IBA - W.IAA - W.IAAD - W.RA - W.RAD - W.ITA - W.ITAD AS AggregateIncome
+FROM (
+    SELECT V.CompanyID, V.FiscalYear, V.FiscalMonth, V.Period,
+           IFNULL(V.PL, 0) AS PL, IFNULL(V.B1, 0) AS B1, IFNULL(V.B2, 0) AS B2, IFNULL(V.B3, 0) AS B3, IFNULL(V.C, 0) AS C, IFNULL(V.D, 0) AS D, IFNULL(V.E, 0) AS E,
+           IFNULL(V.CA, 0) AS CA, IFNULL(V.IBA, 0) AS IBA, IFNULL(V.IAA, 0) AS IAA, IFNULL(V.IAAD, 0) AS IAAD, IFNULL(V.RA, 0) AS RA, IFNULL(V.RAD, 0) AS RAD, IFNULL(V.ITA, 0) AS ITA, IFNULL(V.ITAD, 0) AS ITAD,
+           COALESCE(V.PL, V.B1, V.B2, V.B3, V.C, V.D, V.E, V.CA, V.IBA, V.IAA, V.IAAD, V.RA, V.RAD, V.ITA, V.ITAD) IS NOT NULL AS Entries
+    FROM (
+        SELECT O.CompanyID, O.FiscalYear, O.FiscalMonth, O.Period,
+               (SELECT SUM(IFNULL(G.Amount, 0)) FROM Trx_GeneralValue G WHERE G.CompanyID = O.CompanyID AND G.FiscalYear = O.FiscalYear AND G.Code = 'PLBEFORETAX'
+                       AND CAST(G.FiscalMonth AS INTEGER) = O.Period) AS PL,
+               (SELECT SUM(IFNULL(B.Amount, 0)) FROM Trx_NonDeductableExpensesPD B WHERE B.CompanyID = O.CompanyID AND B.FiscalYear = O.FiscalYear
+                       AND CAST(B.FiscalMonth AS INTEGER) = O.Period) AS B1,
+               (SELECT SUM(IFNULL(T.ClosingBalance, 0) - IFNULL(T.HistoricalAdjustment, 0)
+                            - IFNULL((SELECT X.ClosingBalance FROM Trx_NonDeductableExpensesTD X WHERE X.CompanyID = T.CompanyID AND X.AccCode = T.AccCode
+                                        AND X.FiscalYear = O.OpenYear AND CAST(X.FiscalMonth AS INTEGER) = O.OpenMonth), 0))
+                    FROM Trx_NonDeductableExpensesTD T WHERE T.CompanyID = O.CompanyID AND T.FiscalYear = O.FiscalYear AND CAST(T.FiscalMonth AS INTEGER) = O.Period) AS B2,
+               (SELECT SUM(IFNULL(T.ClosingBalance, 0) - IFNULL(T.HistoricalAdjustment, 0)
+                            - IFNULL((SELECT X.ClosingBalance FROM Trx_DeferredIncomeTD X WHERE X.CompanyID = T.CompanyID AND X.AccCode = T.AccCode
+                                        AND X.FiscalYear = O.OpenYear AND CAST(X.FiscalMonth AS INTEGER) = O.OpenMonth), 0))
+                    FROM Trx_DeferredIncomeTD T WHERE T.CompanyID = O.CompanyID AND T.FiscalYear = O.FiscalYear AND CAST(T.FiscalMonth AS INTEGER) = O.Period) AS B3,
+               (SELECT SUM(IFNULL(C.Amount, 0)) FROM Trx_DoubleDeductNonTaxPD C WHERE C.CompanyID = O.CompanyID AND C.FiscalYear = O.FiscalYear
+                       AND CAST(C.FiscalMonth AS INTEGER) = O.Period) AS C,
+               (SELECT SUM(IFNULL(T.ClosingBalance, 0) - IFNULL(T.HistoricalAdjustment, 0)
+                            - IFNULL((SELECT X.ClosingBalance FROM Trx_ExpendituresUnrealizedGain X WHERE X.CompanyID = T.CompanyID AND X.AccCode = T.AccCode
+                                        AND X.FiscalYear = O.OpenYear AND CAST(X.FiscalMonth AS INTEGER) = O.OpenMonth), 0))
+                    FROM Trx_ExpendituresUnrealizedGain T WHERE T.CompanyID = O.CompanyID AND T.FiscalYear = O.FiscalYear AND CAST(T.FiscalMonth AS INTEGER) = O.Period) AS D,
+               (SELECT SUM(IFNULL(E.IncomeCurrentYear, 0)) FROM Trx_NonBusinessIncome E WHERE E.CompanyID = O.CompanyID AND E.FiscalYear = O.FiscalYear
+                       AND CAST(E.FiscalMonth AS INTEGER) = O.Period) AS E,
+               (SELECT SUM(IFNULL(S.CapitalAllowanceUtilised, 0)) FROM Trx_CapitalAllowanceSummary S WHERE S.CompanyID = O.CompanyID AND S.FiscalYear = O.FiscalYear
+                       AND CAST(S.FiscalMonth AS INTEGER) = O.Period) AS CA,
+               (SELECT SUM(IFNULL(S.IBAUtilised, 0)) FROM Trx_CapitalAllowanceSummary S WHERE S.CompanyID = O.CompanyID AND S.FiscalYear = O.FiscalYear
+                       AND CAST(S.FiscalMonth AS INTEGER) = O.Period) AS IBA,
+               (SELECT SUM(IFNULL(A.Utilised, 0)) FROM Trx_IndustrialAdjustmentAllowance A WHERE A.CompanyID = O.CompanyID AND A.FiscalYear = O.FiscalYear
+                       AND CAST(A.FiscalMonth AS INTEGER) = O.Period) AS IAA,
+               (SELECT SUM(IFNULL(A.Utilised, 0)) FROM Trx_IndustrialAdjustmentAllowance_Deductible A WHERE A.CompanyID = O.CompanyID AND A.FiscalYear = O.FiscalYear
+                       AND CAST(A.FiscalMonth AS INTEGER) = O.Period) AS IAAD,
+               (SELECT SUM(IFNULL(A.Utilised, 0)) FROM Trx_ReinvestmentAllowance A WHERE A.CompanyID = O.CompanyID AND A.FiscalYear = O.FiscalYear
+                       AND CAST(A.FiscalMonth AS INTEGER) = O.Period) AS RA,
+               (SELECT SUM(IFNULL(A.Utilised, 0)) FROM Trx_ReinvestmentAllowance_Deductible A WHERE A.CompanyID = O.CompanyID AND A.FiscalYear = O.FiscalYear
+                       AND CAST(A.FiscalMonth AS INTEGER) = O.Period) AS RAD,
+               (SELECT SUM(IFNULL(A.Utilised, 0)) FROM Trx_InvestmentTaxAllowance A WHERE A.CompanyID = O.CompanyID AND A.FiscalYear = O.FiscalYear
+                       AND CAST(A.FiscalMonth AS INTEGER) = O.Period) AS ITA,
+               (SELECT SUM(IFNULL(A.Utilised, 0)) FROM Trx_InvestmentTaxAllowance_Deductible A WHERE A.CompanyID = O.CompanyID AND A.FiscalYear = O.FiscalYear
+                       AND CAST(A.FiscalMonth AS INTEGER) = O.Period) AS ITAD
+        FROM (
+            SELECT Y.*, CASE WHEN Y.Period > 1 AND Y.TransType <> 'YEAR' THEN Y.FiscalYear ELSE Y.PrevYear END AS OpenYear,
+                   CASE WHEN Y.Period > 1 AND Y.TransType <> 'YEAR' THEN Y.Period - 1
+                        ELSE (SELECT MAX(CAST(X.FiscalMonth AS INTEGER)) FROM M_Period X
+                              WHERE X.CompanyID = Y.CompanyID AND X.FiscalYear = Y.PrevYear) END AS OpenMonth
+            FROM (
+                SELECT P.CompanyID, P.FiscalYear, P.FiscalMonth, CAST(P.FiscalMonth AS INTEGER) AS Period,
+                       IFNULL((SELECT C.ParameterID FROM M_CompanyProfile C WHERE C.CompanyID = P.CompanyID), '') AS TransType,
+                       (SELECT Y.FiscalYear FROM M_Year Y
+                        WHERE Y.CompanyID = P.CompanyID AND CAST(Y.FiscalYear AS INTEGER) < CAST(P.FiscalYear AS INTEGER)
+                        ORDER BY CAST(Y.FiscalYear AS INTEGER) DESC LIMIT 1) AS PrevYear
+                FROM M_Period P
+            ) Y
+        ) O
+    ) V
+) W;
+
 -- The capital allowance of each period of a year, as the Capital Allowance Summary shows it
 -- (Finproc_Rpt_SummaryeCapitalAllowances, Finproc_Rpt_UtilisationCapitalAllowance, the year end
 -- closing row): initial and annual allowance from the Capital Allowance Detail rows of the period

@@ -33,101 +33,28 @@
 --     CLAIM).
 -- The tax rate is M_TaxRate.AboveTaxRate of @sYear, a percentage.
 WITH Co AS (
-    SELECT IFNULL((SELECT C.ParameterID FROM M_CompanyProfile C WHERE C.CompanyID = @sCompanyID), '') AS TransType,
-           (SELECT Y.FiscalYear FROM M_Year Y
+    SELECT (SELECT Y.FiscalYear FROM M_Year Y
             WHERE Y.CompanyID = @sCompanyID AND CAST(Y.FiscalYear AS INTEGER) < CAST(@sYear AS INTEGER)
             ORDER BY CAST(Y.FiscalYear AS INTEGER) DESC LIMIT 1) AS PrevYear
 ),
 Per AS (
-    SELECT CAST(P.FiscalMonth AS INTEGER) AS Period,
-           CASE WHEN CAST(P.FiscalMonth AS INTEGER) > 1 AND Co.TransType <> 'YEAR' THEN @sYear ELSE Co.PrevYear END AS OpenYear,
-           CASE WHEN CAST(P.FiscalMonth AS INTEGER) > 1 AND Co.TransType <> 'YEAR' THEN CAST(P.FiscalMonth AS INTEGER) - 1
-                ELSE (SELECT MAX(CAST(X.FiscalMonth AS INTEGER)) FROM M_Period X
-                      WHERE X.CompanyID = @sCompanyID AND X.FiscalYear = Co.PrevYear) END AS OpenMonth
-    FROM M_Period P, Co
+    SELECT CAST(P.FiscalMonth AS INTEGER) AS Period FROM M_Period P
     WHERE P.CompanyID = @sCompanyID AND P.FiscalYear = @sYear
       AND CAST(P.FiscalMonth AS INTEGER) BETWEEN 1 AND CAST(@sPeriod AS INTEGER)
 ),
-Part AS (
-    SELECT 'B2' AS Kind, IFNULL(T.ClosingBalance, 0) - IFNULL(T.HistoricalAdjustment, 0)
-           - IFNULL((SELECT O.ClosingBalance FROM Trx_NonDeductableExpensesTD O
-                     WHERE O.CompanyID = T.CompanyID AND O.AccCode = T.AccCode AND O.FiscalYear = Per.OpenYear
-                       AND CAST(O.FiscalMonth AS INTEGER) = Per.OpenMonth), 0) AS Amount
-    FROM Trx_NonDeductableExpensesTD T INNER JOIN Per ON CAST(T.FiscalMonth AS INTEGER) = Per.Period
-    WHERE T.CompanyID = @sCompanyID AND T.FiscalYear = @sYear
-    UNION ALL
-    SELECT 'B3', IFNULL(T.ClosingBalance, 0) - IFNULL(T.HistoricalAdjustment, 0)
-           - IFNULL((SELECT O.ClosingBalance FROM Trx_DeferredIncomeTD O
-                     WHERE O.CompanyID = T.CompanyID AND O.AccCode = T.AccCode AND O.FiscalYear = Per.OpenYear
-                       AND CAST(O.FiscalMonth AS INTEGER) = Per.OpenMonth), 0)
-    FROM Trx_DeferredIncomeTD T INNER JOIN Per ON CAST(T.FiscalMonth AS INTEGER) = Per.Period
-    WHERE T.CompanyID = @sCompanyID AND T.FiscalYear = @sYear
-    UNION ALL
-    SELECT 'D', IFNULL(T.ClosingBalance, 0) - IFNULL(T.HistoricalAdjustment, 0)
-           - IFNULL((SELECT O.ClosingBalance FROM Trx_ExpendituresUnrealizedGain O
-                     WHERE O.CompanyID = T.CompanyID AND O.AccCode = T.AccCode AND O.FiscalYear = Per.OpenYear
-                       AND CAST(O.FiscalMonth AS INTEGER) = Per.OpenMonth), 0)
-    FROM Trx_ExpendituresUnrealizedGain T INNER JOIN Per ON CAST(T.FiscalMonth AS INTEGER) = Per.Period
-    WHERE T.CompanyID = @sCompanyID AND T.FiscalYear = @sYear
-    UNION ALL
-    SELECT 'PL', IFNULL(G.Amount, 0) FROM Trx_GeneralValue G INNER JOIN Per ON CAST(G.FiscalMonth AS INTEGER) = Per.Period
-    WHERE G.CompanyID = @sCompanyID AND G.FiscalYear = @sYear AND G.Code = 'PLBEFORETAX'
-    UNION ALL
-    SELECT 'B1', IFNULL(B.Amount, 0) FROM Trx_NonDeductableExpensesPD B INNER JOIN Per ON CAST(B.FiscalMonth AS INTEGER) = Per.Period
-    WHERE B.CompanyID = @sCompanyID AND B.FiscalYear = @sYear
-    UNION ALL
-    SELECT 'C', IFNULL(D.Amount, 0) FROM Trx_DoubleDeductNonTaxPD D INNER JOIN Per ON CAST(D.FiscalMonth AS INTEGER) = Per.Period
-    WHERE D.CompanyID = @sCompanyID AND D.FiscalYear = @sYear
-    UNION ALL
-    SELECT 'E', IFNULL(E.IncomeCurrentYear, 0) FROM Trx_NonBusinessIncome E INNER JOIN Per ON CAST(E.FiscalMonth AS INTEGER) = Per.Period
-    WHERE E.CompanyID = @sCompanyID AND E.FiscalYear = @sYear
-    UNION ALL
-    SELECT 'CA', IFNULL(S.CapitalAllowanceUtilised, 0) FROM Trx_CapitalAllowanceSummary S INNER JOIN Per ON CAST(S.FiscalMonth AS INTEGER) = Per.Period
-    WHERE S.CompanyID = @sCompanyID AND S.FiscalYear = @sYear
-    UNION ALL
-    SELECT 'IBA', IFNULL(S.IBAUtilised, 0) FROM Trx_CapitalAllowanceSummary S INNER JOIN Per ON CAST(S.FiscalMonth AS INTEGER) = Per.Period
-    WHERE S.CompanyID = @sCompanyID AND S.FiscalYear = @sYear
-    UNION ALL
-    SELECT 'IAA', IFNULL(A.Utilised, 0) FROM Trx_IndustrialAdjustmentAllowance A INNER JOIN Per ON CAST(A.FiscalMonth AS INTEGER) = Per.Period
-    WHERE A.CompanyID = @sCompanyID AND A.FiscalYear = @sYear
-    UNION ALL
-    SELECT 'IAAD', IFNULL(A.Utilised, 0) FROM Trx_IndustrialAdjustmentAllowance_Deductible A INNER JOIN Per ON CAST(A.FiscalMonth AS INTEGER) = Per.Period
-    WHERE A.CompanyID = @sCompanyID AND A.FiscalYear = @sYear
-    UNION ALL
-    SELECT 'RA', IFNULL(A.Utilised, 0) FROM Trx_ReinvestmentAllowance A INNER JOIN Per ON CAST(A.FiscalMonth AS INTEGER) = Per.Period
-    WHERE A.CompanyID = @sCompanyID AND A.FiscalYear = @sYear
-    UNION ALL
-    SELECT 'RAD', IFNULL(A.Utilised, 0) FROM Trx_ReinvestmentAllowance_Deductible A INNER JOIN Per ON CAST(A.FiscalMonth AS INTEGER) = Per.Period
-    WHERE A.CompanyID = @sCompanyID AND A.FiscalYear = @sYear
-    UNION ALL
-    SELECT 'ITA', IFNULL(A.Utilised, 0) FROM Trx_InvestmentTaxAllowance A INNER JOIN Per ON CAST(A.FiscalMonth AS INTEGER) = Per.Period
-    WHERE A.CompanyID = @sCompanyID AND A.FiscalYear = @sYear
-    UNION ALL
-    SELECT 'ITAD', IFNULL(A.Utilised, 0) FROM Trx_InvestmentTaxAllowance_Deductible A INNER JOIN Per ON CAST(A.FiscalMonth AS INTEGER) = Per.Period
-    WHERE A.CompanyID = @sCompanyID AND A.FiscalYear = @sYear
-    UNION ALL
-    SELECT 'GR', IFNULL(R.Amount, 0) FROM Trx_GroupRelief R
+Sums AS (
+    SELECT IFNULL(SUM(V.AggregateIncome), 0) AS Aggregate, IFNULL(MAX(V.Entries), 0) AS Entries
+    FROM Select_PeriodIncome V
+    WHERE V.CompanyID = @sCompanyID AND V.FiscalYear = @sYear AND V.Period BETWEEN 1 AND CAST(@sPeriod AS INTEGER)
+),
+Claim AS (
+    SELECT COUNT(*) AS Claims, IFNULL(SUM(IFNULL(R.Amount, 0)), 0) AS GR FROM Trx_GroupRelief R
     WHERE R.CompanyID = @sCompanyID AND R.FiscalYear = @sYear AND R.GroupReliefType = 'CLAIM'
 ),
-Sums AS (
-    SELECT SUM(CASE WHEN Kind = 'PL' THEN Amount ELSE 0 END) AS PL, SUM(CASE WHEN Kind = 'B1' THEN Amount ELSE 0 END) AS B1,
-           SUM(CASE WHEN Kind = 'B2' THEN Amount ELSE 0 END) AS B2, SUM(CASE WHEN Kind = 'B3' THEN Amount ELSE 0 END) AS B3,
-           SUM(CASE WHEN Kind = 'C' THEN Amount ELSE 0 END) AS C, SUM(CASE WHEN Kind = 'D' THEN Amount ELSE 0 END) AS D,
-           SUM(CASE WHEN Kind = 'E' THEN Amount ELSE 0 END) AS E, SUM(CASE WHEN Kind = 'CA' THEN Amount ELSE 0 END) AS CA,
-           SUM(CASE WHEN Kind = 'IBA' THEN Amount ELSE 0 END) AS IBA,
-           SUM(CASE WHEN Kind = 'IAA' THEN Amount ELSE 0 END) AS IAA, SUM(CASE WHEN Kind = 'IAAD' THEN Amount ELSE 0 END) AS IAAD,
-           SUM(CASE WHEN Kind = 'RA' THEN Amount ELSE 0 END) AS RA, SUM(CASE WHEN Kind = 'RAD' THEN Amount ELSE 0 END) AS RAD,
-           SUM(CASE WHEN Kind = 'ITA' THEN Amount ELSE 0 END) AS ITA, SUM(CASE WHEN Kind = 'ITAD' THEN Amount ELSE 0 END) AS ITAD,
-           SUM(CASE WHEN Kind = 'GR' THEN Amount ELSE 0 END) AS GR
-    FROM Part
-),
 Income AS (
-    SELECT S.*, S.PL + S.B1 + S.B2 + S.B3 - S.C - S.D - S.E AS Adjusted,
-           S.PL + S.B1 + S.B2 + S.B3 - S.C - S.D - S.E - S.CA - S.IBA AS Statutory,
-           S.PL + S.B1 + S.B2 + S.B3 - S.C - S.D - S.E - S.CA - S.IBA - S.IAA - S.IAAD - S.RA - S.RAD - S.ITA - S.ITAD + S.E AS Aggregate,
-           S.PL + S.B1 + S.B2 + S.B3 - S.C - S.D - S.E - S.CA - S.IBA - S.IAA - S.IAAD - S.RA - S.RAD - S.ITA - S.ITAD + S.E - S.GR AS Chargeable,
+    SELECT S.*, C.GR, S.Aggregate - C.GR AS Chargeable, S.Entries OR C.Claims > 0 AS Entered,
            IFNULL((SELECT R.AboveTaxRate FROM M_TaxRate R WHERE R.CompanyID = @sCompanyID AND R.FiscalYear = @sYear), 0) AS Rate
-    FROM Sums S
+    FROM Sums S, Claim C
 )
 , Other AS (
     SELECT IFNULL((SELECT SUM(IFNULL(G.Amount, 0)) FROM Trx_GeneralValue G, Co
@@ -152,9 +79,9 @@ Line AS (
 )
 SELECT @sYear AS FiscalYear, @sPeriod AS FiscalMonth, L.LineNo, L.Description, CAST(IFNULL(L.Amount, 0) AS REAL) AS Amount
 FROM Line L
-WHERE EXISTS (SELECT 1 FROM Per) AND (EXISTS (SELECT 1 FROM Part) OR EXISTS (SELECT 1 FROM Other WHERE BalanceBF <> 0 OR HistoricalAdjustment <> 0 OR UnderOver <> 0 OR TaxAtSource <> 0 OR PaymentRecovery <> 0))
+WHERE EXISTS (SELECT 1 FROM Per) AND ((SELECT Entered FROM Income) OR EXISTS (SELECT 1 FROM Other WHERE BalanceBF <> 0 OR HistoricalAdjustment <> 0 OR UnderOver <> 0 OR TaxAtSource <> 0 OR PaymentRecovery <> 0))
 UNION ALL
 SELECT @sYear, @sPeriod, 7, 'Balance Carried Forward', CAST(IFNULL(SUM(L.Amount), 0) AS REAL)
 FROM Line L
-HAVING EXISTS (SELECT 1 FROM Per) AND (EXISTS (SELECT 1 FROM Part) OR EXISTS (SELECT 1 FROM Other WHERE BalanceBF <> 0 OR HistoricalAdjustment <> 0 OR UnderOver <> 0 OR TaxAtSource <> 0 OR PaymentRecovery <> 0))
+HAVING EXISTS (SELECT 1 FROM Per) AND ((SELECT Entered FROM Income) OR EXISTS (SELECT 1 FROM Other WHERE BalanceBF <> 0 OR HistoricalAdjustment <> 0 OR UnderOver <> 0 OR TaxAtSource <> 0 OR PaymentRecovery <> 0))
 ORDER BY 3;
