@@ -6,15 +6,9 @@
 Public Class ExpenditureTests
     Implements IDisposable
 
-    ''' <summary>
-    ''' Closes the screens a test leaves open while its database is still the one in use, discarding
-    ''' their changes, and frees their fonts before the next test builds screens (these screens hold
-    ''' many; libgdiplus under Mono now and then crashed the test host freeing them later).
-    ''' </summary>
+    ''' <summary>Closes the screens a test leaves open while its database is still the one in use, discarding their changes.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         Ui.Run(Sub() TestProgram.CloseScreens(), Ui.Press(DialogResult.No))
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
     End Sub
 
     Private Shared Function Rows(ByVal sql As String) As String()

@@ -51,6 +51,10 @@ Public NotInheritable Class Ui
                                                 err = ex
                                             Finally
                                                 pAnswer = Nothing
+                                                ' libgdiplus is not safe to free fonts from the finalizer thread while this
+                                                ' thread draws: finalize what the step left while this thread waits.
+                                                GC.Collect()
+                                                GC.WaitForPendingFinalizers()
                                                 done.Set()
                                             End Try
                                         End Sub))
