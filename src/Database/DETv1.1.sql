@@ -1,4 +1,4 @@
--- DETv1.1: the FinDefTax database, written as plain SQLite statements.
+﻿-- DETv1.1: the FinDefTax database, written as plain SQLite statements.
 -- The stand-in for SQL Server (stubs/SqlHelper.vb) creates a new database file by running this
 -- script, as attaching the shipped database would. It holds the schema and the rows the program
 -- needs to start: menu, first administrator groups and users, group access template, system
@@ -763,42 +763,46 @@ SELECT V.*, V.HistoricalAdjustment + V.InitialAllowance + V.AnnualAllowance + V.
        + V.NetBalancingAllowance - V.CapitalAllowanceForfeithed + V.OtherAdjustment - V.CapitalAllowanceUtilised - V.IBAUtilised AS Movement
 FROM (
     SELECT P.CompanyID, P.FiscalYear, P.FiscalMonth, CAST(P.FiscalMonth AS INTEGER) AS Period,
-           IFNULL((SELECT SUM(IFNULL(E.HistoricalAdjustment, 0)) FROM Trx_CapitalAllowanceSummary E WHERE E.CompanyID = P.CompanyID
-                   AND E.FiscalYear = P.FiscalYear AND CAST(E.FiscalMonth AS INTEGER) = CAST(P.FiscalMonth AS INTEGER)), 0) AS HistoricalAdjustment,
-           IFNULL((SELECT SUM(IFNULL(S.Additions, 0) * IFNULL((SELECT R.InitialAllowanceRate FROM M_RateOfCapitalAllowance R WHERE R.CompanyID = S.CompanyID AND R.ClassID = D.ClassID AND R.FiscalYear = S.FiscalYear),
-                              IFNULL((SELECT R.InitialAllowanceRate FROM M_RateOfCapitalAllowance R WHERE R.CompanyID = S.CompanyID AND R.ClassID = D.ClassID LIMIT 1), 0)) / 100.0)
-                   FROM Trx_CapitalAllowance_SubDetail S
-                   INNER JOIN Trx_CapitalAllowance_Detail D ON D.TrxID = S.TrxID AND D.ItemNo = S.ItemNo AND D.CompanyID = S.CompanyID
-                   WHERE S.CompanyID = P.CompanyID AND S.FiscalYear = P.FiscalYear AND S.DataType = 'EXPENDITURE'
-                     AND CAST(S.FiscalMonth AS INTEGER) = CAST(P.FiscalMonth AS INTEGER)), 0) AS InitialAllowance,
-           IFNULL((SELECT SUM((IFNULL(S.HistoricalAdjustment, 0) + IFNULL(S.Additions, 0) - IFNULL(S.Disposal, 0))
-                              * IFNULL((SELECT R.AnnualAllowanceRate FROM M_RateOfCapitalAllowance R WHERE R.CompanyID = S.CompanyID AND R.ClassID = D.ClassID AND R.FiscalYear = S.FiscalYear),
-                              IFNULL((SELECT R.AnnualAllowanceRate FROM M_RateOfCapitalAllowance R WHERE R.CompanyID = S.CompanyID AND R.ClassID = D.ClassID LIMIT 1), 0)) / 100.0)
-                   FROM Trx_CapitalAllowance_SubDetail S
-                   INNER JOIN Trx_CapitalAllowance_Detail D ON D.TrxID = S.TrxID AND D.ItemNo = S.ItemNo AND D.CompanyID = S.CompanyID
-                   WHERE S.CompanyID = P.CompanyID AND S.FiscalYear = P.FiscalYear AND S.DataType = 'EXPENDITURE'
-                     AND CAST(S.FiscalMonth AS INTEGER) = CAST(P.FiscalMonth AS INTEGER)), 0) AS AnnualAllowance,
-           IFNULL((SELECT SUM(IFNULL(T.InitialAllowance, 0)) FROM Trx_TaxWrittenDown T WHERE T.CompanyID = P.CompanyID AND T.FiscalYear = P.FiscalYear
-                   AND CAST(T.FiscalMonth AS INTEGER) = CAST(P.FiscalMonth AS INTEGER) AND T.DataType = 'RESIDUAL'), 0) AS InitialAllowanceTWD,
-           IFNULL((SELECT SUM(IFNULL(T.AnnualAllowance, 0)) FROM Trx_TaxWrittenDown T WHERE T.CompanyID = P.CompanyID AND T.FiscalYear = P.FiscalYear
-                   AND CAST(T.FiscalMonth AS INTEGER) = CAST(P.FiscalMonth AS INTEGER) AND T.DataType = 'RESIDUAL'), 0) AS AnnualAllowanceTWD,
-           -IFNULL((SELECT SUM(CASE WHEN M.Clawback = 1 THEN IFNULL(B.Cost, 0) - IFNULL(B.TWDV, 0) - IFNULL(B.NotionAllowance, 0)
-                                    WHEN B.DataType = 'QUALIFYING' THEN MIN(IFNULL(B.DisposalProceed, 0) - IFNULL(B.TWDV, 0),
-                                                                           IFNULL(B.Cost, 0) - IFNULL(B.TWDV, 0) - IFNULL(B.NotionAllowance, 0))
-                                    ELSE IFNULL(B.DisposalProceed, 0) - IFNULL(B.TWDV, 0) END)
-                    FROM Trx_BalanceAllowanceCharges_Details B
-                    INNER JOIN Trx_BalanceAllowanceCharges_Main M ON M.TrxID = B.TrxID AND M.CompanyID = B.CompanyID
-                    WHERE B.CompanyID = P.CompanyID AND B.FiscalYear = P.FiscalYear
-                      AND CAST(B.FiscalMonth AS INTEGER) = CAST(P.FiscalMonth AS INTEGER)), 0) AS NetBalancingAllowance,
-           IFNULL((SELECT SUM(IFNULL(E.CapitalAllowanceForfeithed, 0)) FROM Trx_CapitalAllowanceSummary E WHERE E.CompanyID = P.CompanyID
-                   AND E.FiscalYear = P.FiscalYear AND CAST(E.FiscalMonth AS INTEGER) = CAST(P.FiscalMonth AS INTEGER)), 0) AS CapitalAllowanceForfeithed,
-           IFNULL((SELECT SUM(IFNULL(E.OtherAdjustment, 0)) FROM Trx_CapitalAllowanceSummary E WHERE E.CompanyID = P.CompanyID
-                   AND E.FiscalYear = P.FiscalYear AND CAST(E.FiscalMonth AS INTEGER) = CAST(P.FiscalMonth AS INTEGER)), 0) AS OtherAdjustment,
-           IFNULL((SELECT SUM(IFNULL(E.CapitalAllowanceUtilised, 0)) FROM Trx_CapitalAllowanceSummary E WHERE E.CompanyID = P.CompanyID
-                   AND E.FiscalYear = P.FiscalYear AND CAST(E.FiscalMonth AS INTEGER) = CAST(P.FiscalMonth AS INTEGER)), 0) AS CapitalAllowanceUtilised,
-           IFNULL((SELECT SUM(IFNULL(E.IBAUtilised, 0)) FROM Trx_CapitalAllowanceSummary E WHERE E.CompanyID = P.CompanyID
-                   AND E.FiscalYear = P.FiscalYear AND CAST(E.FiscalMonth AS INTEGER) = CAST(P.FiscalMonth AS INTEGER)), 0) AS IBAUtilised
+           IFNULL(E.HistoricalAdjustment, 0) AS HistoricalAdjustment,
+           IFNULL(A.InitialAllowance, 0) AS InitialAllowance, IFNULL(A.AnnualAllowance, 0) AS AnnualAllowance,
+           IFNULL(T.InitialAllowance, 0) AS InitialAllowanceTWD, IFNULL(T.AnnualAllowance, 0) AS AnnualAllowanceTWD,
+           -IFNULL(B.Net, 0) AS NetBalancingAllowance,
+           IFNULL(E.CapitalAllowanceForfeithed, 0) AS CapitalAllowanceForfeithed, IFNULL(E.OtherAdjustment, 0) AS OtherAdjustment,
+           IFNULL(E.CapitalAllowanceUtilised, 0) AS CapitalAllowanceUtilised, IFNULL(E.IBAUtilised, 0) AS IBAUtilised
     FROM M_Period P
+    LEFT JOIN (SELECT S.CompanyID, S.FiscalYear, S.Period, SUM(IFNULL(S.Additions, 0) * S.InitialAllowanceRate / 100.0) AS InitialAllowance,
+                      SUM((IFNULL(S.HistoricalAdjustment, 0) + IFNULL(S.Additions, 0) - IFNULL(S.Disposal, 0)) * S.AnnualAllowanceRate / 100.0) AS AnnualAllowance
+               FROM (SELECT S.*, CAST(S.FiscalMonth AS INTEGER) AS Period,
+                            IFNULL((SELECT R.InitialAllowanceRate FROM M_RateOfCapitalAllowance R WHERE R.CompanyID = S.CompanyID AND R.ClassID = D.ClassID AND R.FiscalYear = S.FiscalYear),
+                                   IFNULL((SELECT R.InitialAllowanceRate FROM M_RateOfCapitalAllowance R WHERE R.CompanyID = S.CompanyID AND R.ClassID = D.ClassID LIMIT 1), 0)) AS InitialAllowanceRate,
+                            IFNULL((SELECT R.AnnualAllowanceRate FROM M_RateOfCapitalAllowance R WHERE R.CompanyID = S.CompanyID AND R.ClassID = D.ClassID AND R.FiscalYear = S.FiscalYear),
+                                   IFNULL((SELECT R.AnnualAllowanceRate FROM M_RateOfCapitalAllowance R WHERE R.CompanyID = S.CompanyID AND R.ClassID = D.ClassID LIMIT 1), 0)) AS AnnualAllowanceRate
+                     FROM Trx_CapitalAllowance_SubDetail S
+                     INNER JOIN Trx_CapitalAllowance_Detail D ON D.TrxID = S.TrxID AND D.ItemNo = S.ItemNo AND D.CompanyID = S.CompanyID
+                     WHERE S.DataType = 'EXPENDITURE') S
+               GROUP BY S.CompanyID, S.FiscalYear, S.Period) A
+           ON A.CompanyID = P.CompanyID AND A.FiscalYear = P.FiscalYear AND A.Period = CAST(P.FiscalMonth AS INTEGER)
+    LEFT JOIN (SELECT T.CompanyID, T.FiscalYear, CAST(T.FiscalMonth AS INTEGER) AS Period,
+                      SUM(IFNULL(T.InitialAllowance, 0)) AS InitialAllowance, SUM(IFNULL(T.AnnualAllowance, 0)) AS AnnualAllowance
+               FROM Trx_TaxWrittenDown T WHERE T.DataType = 'RESIDUAL'
+               GROUP BY T.CompanyID, T.FiscalYear, CAST(T.FiscalMonth AS INTEGER)) T
+           ON T.CompanyID = P.CompanyID AND T.FiscalYear = P.FiscalYear AND T.Period = CAST(P.FiscalMonth AS INTEGER)
+    LEFT JOIN (SELECT B.CompanyID, B.FiscalYear, CAST(B.FiscalMonth AS INTEGER) AS Period,
+                      SUM(CASE WHEN M.Clawback = 1 THEN IFNULL(B.Cost, 0) - IFNULL(B.TWDV, 0) - IFNULL(B.NotionAllowance, 0)
+                               WHEN B.DataType = 'QUALIFYING' THEN MIN(IFNULL(B.DisposalProceed, 0) - IFNULL(B.TWDV, 0),
+                                                                      IFNULL(B.Cost, 0) - IFNULL(B.TWDV, 0) - IFNULL(B.NotionAllowance, 0))
+                               ELSE IFNULL(B.DisposalProceed, 0) - IFNULL(B.TWDV, 0) END) AS Net
+               FROM Trx_BalanceAllowanceCharges_Details B
+               INNER JOIN Trx_BalanceAllowanceCharges_Main M ON M.TrxID = B.TrxID AND M.CompanyID = B.CompanyID
+               GROUP BY B.CompanyID, B.FiscalYear, CAST(B.FiscalMonth AS INTEGER)) B
+           ON B.CompanyID = P.CompanyID AND B.FiscalYear = P.FiscalYear AND B.Period = CAST(P.FiscalMonth AS INTEGER)
+    LEFT JOIN (SELECT E.CompanyID, E.FiscalYear, CAST(E.FiscalMonth AS INTEGER) AS Period,
+                      SUM(IFNULL(E.HistoricalAdjustment, 0)) AS HistoricalAdjustment, SUM(IFNULL(E.CapitalAllowanceForfeithed, 0)) AS CapitalAllowanceForfeithed,
+                      SUM(IFNULL(E.OtherAdjustment, 0)) AS OtherAdjustment, SUM(IFNULL(E.CapitalAllowanceUtilised, 0)) AS CapitalAllowanceUtilised,
+                      SUM(IFNULL(E.IBAUtilised, 0)) AS IBAUtilised
+               FROM Trx_CapitalAllowanceSummary E
+               GROUP BY E.CompanyID, E.FiscalYear, CAST(E.FiscalMonth AS INTEGER)) E
+           ON E.CompanyID = P.CompanyID AND E.FiscalYear = P.FiscalYear AND E.Period = CAST(P.FiscalMonth AS INTEGER)
 ) V;
 
 -- Equity components with their tax base rows (clsEquityComponent.vb lists its item descriptions).
