@@ -750,6 +750,27 @@ FROM (
     ) V
 ) W;
 
+-- The income of a year from its first period to each period (Select_PeriodIncome summed), with the
+-- group relief claimed in the year (Trx_GroupRelief CLAIM), the chargeable income (aggregate income
+-- less that relief) and the year's tax rate (M_TaxRate.AboveTaxRate, a percentage), as the
+-- computation of income, Schedule O and the current taxation liabilities reports show them.
+-- Entered is 1 when anything of the income is entered or a claim is made.
+CREATE VIEW Select_ChargeableIncome AS
+SELECT S.*, IFNULL(C.GR, 0) AS GR, S.Aggregate - IFNULL(C.GR, 0) AS Chargeable, S.Entries OR IFNULL(C.Claims, 0) > 0 AS Entered,
+       IFNULL((SELECT R.AboveTaxRate FROM M_TaxRate R WHERE R.CompanyID = S.CompanyID AND R.FiscalYear = S.FiscalYear), 0) AS Rate
+FROM (
+    SELECT P.CompanyID, P.FiscalYear, P.Period,
+           SUM(V.PL) AS PL, SUM(V.B1) AS B1, SUM(V.B2) AS B2, SUM(V.B3) AS B3, SUM(V.C) AS C, SUM(V.D) AS D, SUM(V.E) AS E,
+           SUM(V.AdjustedIncome) AS Adjusted, SUM(V.CA) AS CA, SUM(V.IBA) AS IBA, SUM(V.StatutoryIncome) AS Statutory,
+           SUM(V.IAA) AS IAA, SUM(V.IAAD) AS IAAD, SUM(V.RA) AS RA, SUM(V.RAD) AS RAD, SUM(V.ITA) AS ITA, SUM(V.ITAD) AS ITAD,
+           SUM(V.AggregateIncome) AS Aggregate, MAX(V.Entries) AS Entries
+    FROM (SELECT DISTINCT M.CompanyID, M.FiscalYear, CAST(M.FiscalMonth AS INTEGER) AS Period FROM M_Period M) P
+    INNER JOIN Select_PeriodIncome V ON V.CompanyID = P.CompanyID AND V.FiscalYear = P.FiscalYear AND V.Period BETWEEN 1 AND P.Period
+    GROUP BY P.CompanyID, P.FiscalYear, P.Period
+) S
+LEFT JOIN (SELECT R.CompanyID, R.FiscalYear, COUNT(*) AS Claims, SUM(IFNULL(R.Amount, 0)) AS GR FROM Trx_GroupRelief R
+           WHERE R.GroupReliefType = 'CLAIM' GROUP BY R.CompanyID, R.FiscalYear) C ON C.CompanyID = S.CompanyID AND C.FiscalYear = S.FiscalYear;
+
 -- The capital allowance of each period of a year, as the Capital Allowance Summary shows it
 -- (Finproc_Rpt_SummaryeCapitalAllowances, Finproc_Rpt_UtilisationCapitalAllowance, the year end
 -- closing row): initial and annual allowance from the Capital Allowance Detail rows of the period

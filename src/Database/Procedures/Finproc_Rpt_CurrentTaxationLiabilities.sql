@@ -42,19 +42,10 @@ Per AS (
     WHERE P.CompanyID = @sCompanyID AND P.FiscalYear = @sYear
       AND CAST(P.FiscalMonth AS INTEGER) BETWEEN 1 AND CAST(@sPeriod AS INTEGER)
 ),
-Sums AS (
-    SELECT IFNULL(SUM(V.AggregateIncome), 0) AS Aggregate, IFNULL(MAX(V.Entries), 0) AS Entries
-    FROM Select_PeriodIncome V
-    WHERE V.CompanyID = @sCompanyID AND V.FiscalYear = @sYear AND V.Period BETWEEN 1 AND CAST(@sPeriod AS INTEGER)
-),
-Claim AS (
-    SELECT COUNT(*) AS Claims, IFNULL(SUM(IFNULL(R.Amount, 0)), 0) AS GR FROM Trx_GroupRelief R
-    WHERE R.CompanyID = @sCompanyID AND R.FiscalYear = @sYear AND R.GroupReliefType = 'CLAIM'
-),
 Income AS (
-    SELECT S.*, C.GR, S.Aggregate - C.GR AS Chargeable, S.Entries OR C.Claims > 0 AS Entered,
-           IFNULL((SELECT R.AboveTaxRate FROM M_TaxRate R WHERE R.CompanyID = @sCompanyID AND R.FiscalYear = @sYear), 0) AS Rate
-    FROM Sums S, Claim C
+    SELECT * FROM Select_ChargeableIncome
+    WHERE CompanyID = @sCompanyID AND FiscalYear = @sYear AND Period <= CAST(@sPeriod AS INTEGER)
+    ORDER BY Period DESC LIMIT 1
 )
 , Other AS (
     SELECT IFNULL((SELECT SUM(IFNULL(G.Amount, 0)) FROM Trx_GeneralValue G, Co
