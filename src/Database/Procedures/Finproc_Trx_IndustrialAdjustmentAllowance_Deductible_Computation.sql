@@ -45,9 +45,7 @@ SELECT
                                - IFNULL(B.AmountForfeithed, 0) - IFNULL(B.Utilised, 0))
                     FROM Trx_IndustrialAdjustmentAllowance_Deductible B, Co
                     WHERE B.CompanyID = @sCompanyID AND B.FiscalYear = Co.PrevYear AND CAST(B.FiscalMonth AS INTEGER) = 99), 0)
-          + IFNULL((SELECT SUM(IFNULL(H.HistoricalAdjustment, 0)) FROM Trx_IndustrialAdjustmentAllowance_Deductible H
-                    WHERE H.CompanyID = @sCompanyID AND H.FiscalYear = @sYear
-                      AND CAST(H.FiscalMonth AS INTEGER) < CAST(@sPeriod AS INTEGER)), 0) AS REAL) AS nBalanceBF,
+          + IFNULL((SELECT SUM(HistoricalAdjustment) FROM Own WHERE CAST(FiscalMonth AS INTEGER) < CAST(@sPeriod AS INTEGER)), 0) AS REAL) AS nBalanceBF,
        CAST(IFNULL((SELECT SUM(HistoricalAdjustment) FROM Own WHERE CAST(FiscalMonth AS INTEGER) < CAST(@sPeriod AS INTEGER)), 0) AS REAL) AS cbfHistoricalAdjustment,
        CAST(IFNULL((SELECT SUM(CurrentYear) FROM Own WHERE CAST(FiscalMonth AS INTEGER) < CAST(@sPeriod AS INTEGER)), 0) AS REAL) AS cbfCurrentYear,
        CAST(IFNULL((SELECT SUM(OtherAdjustment) FROM Own WHERE CAST(FiscalMonth AS INTEGER) < CAST(@sPeriod AS INTEGER)), 0) AS REAL) AS cbfOtherAdjustment,
