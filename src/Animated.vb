@@ -40,7 +40,7 @@ Public Class Animated
     Private Sub Animated_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.DoubleBuffered = True
         Me.AllowTransparency = True
-        Me.Opacity = 90
+        Me.Opacity = 0.9
         ' Places the 227x42 form near the bottom-right of the primary screen; a 1920x1040 working
         ' area gives (1690, 970).
         Me.Location = New System.Drawing.Point(Screen.PrimaryScreen.WorkingArea.Width - 230, Screen.PrimaryScreen.WorkingArea.Height - 70)
