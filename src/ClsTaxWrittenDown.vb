@@ -281,9 +281,11 @@ Public Class clsTaxWrittenDown
                 Else
                     ' When the period has no stored rows, the entry boxes start from zero so that
                     ' the totals below add only brought-forward amounts.
+                    inForm.txtQualiHistoricalAdj.Text = 0
                     inForm.txtQualiAdditions.Text = 0
                     inForm.txtQualiDisposal.Text = 0
 
+                    inForm.txtResidualHistoricalAdj.Text = 0
                     inForm.txtResidualAdditions.Text = 0
                     inForm.txtResidualDisposal.Text = 0
                     inForm.txtResidualIA.Text = 0
