@@ -464,10 +464,9 @@ Public Class clsTransfer
             If bSubCatgoryExists Then
                 If inForm.cmbToAtCost2.SelectedValue = "QUALIFYING" Then
                     ' The comparison is strictly greater than. Balance 8,000 + amount 3,000 =
-                    ' 11,000 against a threshold of 10,000 fails, but exactly 10,000 passes. Text
-                    ' that is not numeric throws here, and the method then returns the bValidate
-                    ' value reached so far.
-                    If dtQualifyingBal + inForm.txtAmountAtCost2.Text > dtThresholdAmt Then
+                    ' 11,000 against a threshold of 10,000 fails, but exactly 10,000 passes. If
+                    ' any check raises an error, the method returns False.
+                    If dtQualifyingBal + IsDBNumberNull(inForm.txtAmountAtCost2.Text) > dtThresholdAmt Then
                         mdiMain.ErrorProvider.SetError(inForm.txtAmountAtCost2, resourcesError.GetString("RestrictTransferToThreshold"))
                         bValidate = False
                     End If
@@ -486,9 +485,14 @@ Public Class clsTransfer
                 mdiMain.ErrorProvider.SetError(inForm.txtAmountDepreciation1, resourcesError.GetString("NegValueValidation"))
                 bValidate = False
             End If
+            If IsDBNumberNull(inForm.txtAmountDepreciation2.Text) < 0 Then
+                mdiMain.ErrorProvider.SetError(inForm.txtAmountDepreciation2, resourcesError.GetString("NegValueValidation"))
+                bValidate = False
+            End If
 
         Catch ex As Exception
             gclsError.gf_ErrorHandler(ex, False)
+            bValidate = False
         End Try
 
         ' The result is assigned after Try, so it is returned even when the Catch ran.
@@ -596,6 +600,8 @@ Public Class clsTransfer
                 Next iCount
             End With
 
+            QualiDepBalCF = QualiDepBalBF + dQualiAdj + dQualiAddition - dQualiDisposal + dNonQualiAPAddBF
+
             NonQualiDepBalCF = NonQualiDepBalBF + dNonQualiAdj + dNonQualiAddition - dNonQualiDisposal + dQualiAPAddBF
 
             QualiACBalCF = QualiACBalBF + dQualiTrfInBalBF + dQualiAPAdd - dQualiTrfOutBalBF + dNonQualiTrfInCurr
@@ -665,8 +671,8 @@ Public Class clsTransfer
                 " FROM M_QualifyingAndNon_Details " & _
                 "  WHERE (FiscalYear='" & SqlEscape(sPreviousYear) & "' AND CAST(FiscalMonth AS int) ='99') AND ToSubCategoryID='" & SqlEscape(sSubCategory) & "' AND CompanyID='" & SqlEscape(gCompanyID) & "' " & _
                 " GROUP BY CodeType, DataType"
-        ' The second query writes into the same variables as the first, so for a matching CodeType
-        ' and DataType its value is the one kept.
+        ' The second query adds into the same variables as the first, so for a matching CodeType
+        ' and DataType both values are kept.
         dsMyDataSet.Dispose()
         dsMyDataSet = gf_ExecuteDataset(sSQL)
         With dsMyDataSet.Tables(0)
@@ -674,28 +680,28 @@ Public Class clsTransfer
                 If .Rows(iCount).Item("CodeType") = "AP" Then
                     'Depreciation - Transfer-In
                     If .Rows(iCount).Item("DataType") = "QUALIFYING" Then
-                        dQualiDepTrfOutBalBF = .Rows(iCount).Item("TrfBF")
+                        dQualiDepTrfOutBalBF += .Rows(iCount).Item("TrfBF")
                     Else
-                        dNonQualiDepTrfOutBalBF = .Rows(iCount).Item("TrfBF")
+                        dNonQualiDepTrfOutBalBF += .Rows(iCount).Item("TrfBF")
                     End If
                 Else
                     'At Cost(CSR) Value
                     If .Rows(iCount).Item("DataType") = "QUALIFYING" Then
-                        dQualiTrfOutBalBF = .Rows(iCount).Item("TrfBF")
+                        dQualiTrfOutBalBF += .Rows(iCount).Item("TrfBF")
                     Else
-                        dNonQualiTrfOutBalBF = .Rows(iCount).Item("TrfBF")
+                        dNonQualiTrfOutBalBF += .Rows(iCount).Item("TrfBF")
                     End If
                 End If
             Next iCount
         End With
 
         'Retrieve the LAST YEAR total Qualifying & Non Qualifying
-        sSQL = "SELECT DataType, CodeType, ISNULL(SUM(Addition) + SUM(Disposal) + SUM(HistoricalAdjustment),0) As PrvBF" & _
+        sSQL = "SELECT DataType, CodeType, ISNULL(SUM(Addition),0) + ISNULL(SUM(Disposal),0) + ISNULL(SUM(HistoricalAdjustment),0) As PrvBF" & _
                 " FROM Select_QualifyingandNon WHERE (FiscalYear='" & SqlEscape(sPreviousYear) & "' AND CAST(FiscalMonth AS int) ='99') AND SubCategoryID='" & SqlEscape(sSubCategory) & "' AND CompanyID='" & SqlEscape(gCompanyID) & "' " & _
                 " GROUP BY CodeType, DataType"
 
-        ' In the query above, ISNULL wraps the whole sum. If any one of the three SUMs is NULL,
-        ' the result is 0; for example, additions of 500 with all-NULL disposals give 0.
+        ' In the query above, ISNULL wraps each SUM, so a NULL SUM counts as 0; for example,
+        ' additions of 500 with all-NULL disposals give 500.
         dsMyDataSet.Dispose()
         dsMyDataSet = gf_ExecuteDataset(sSQL)
 
@@ -721,7 +727,7 @@ Public Class clsTransfer
 
         ' The cast makes this a numeric comparison, so for sFiscalMonth "10" periods 1 to 9 are
         ' included. As strings, "9" < "10" would be false.
-        sSQL = "SELECT DataType, CodeType, ISNULL(SUM(Addition) + SUM(Disposal) + SUM(HistoricalAdjustment),0) As PrvBF" & _
+        sSQL = "SELECT DataType, CodeType, ISNULL(SUM(Addition),0) + ISNULL(SUM(Disposal),0) + ISNULL(SUM(HistoricalAdjustment),0) As PrvBF" & _
                 " FROM Select_QualifyingandNon WHERE (FiscalYear='" & SqlEscape(gCurrentYear) & "' AND CAST(FiscalMonth AS int) <'" & SqlEscape(sFiscalMonth) & "') AND SubCategoryID='" & SqlEscape(sSubCategory) & "' AND CompanyID='" & SqlEscape(gCompanyID) & "' " & _
                 " GROUP BY CodeType, DataType"
 
