@@ -46,6 +46,7 @@ Public Class M_AuditTeam
         End If
       Case "NewToolStripButton"
         sAuditTeamCode = ""
+        DeleteDirty = 0
         Call pclsAuditTeam.gf_ClearForm(Me)
         Me.tabInfo.SelectTab("tabpDetails")
         mblnDirty = clsData.Modified.Clean
@@ -62,11 +63,10 @@ Public Class M_AuditTeam
 
       Case "CloseToolStripButton"
         If clsData.gf_CloseForm(Me, mblnDirty) = Windows.Forms.DialogResult.Yes Then
-          ' Saves, then re-enters as Close; the flag is cleared first so the second pass passes
-          ' Clean to gf_CloseForm.
+          ' Saves, then re-enters as Close; a successful save leaves the flag Clean so the second
+          ' pass passes Clean to gf_CloseForm.
           Call ToolBar_Click(SaveToolStripButton, e)
-          mblnDirty = clsData.Modified.Clean
-          Call ToolBar_Click(CloseToolStripButton, e)
+          If mblnDirty = clsData.Modified.Clean Then Call ToolBar_Click(CloseToolStripButton, e)
         End If
     End Select
   End Sub
