@@ -24,11 +24,13 @@ Public Class M_CompanyProfile
                 If clsData.gf_DeleteInfo(clsData.Modified.Dirty, True) = Windows.Forms.DialogResult.Yes Then
                     pclsCompanyprofile.gf_DeleteRecord(gCompanyID)
                     pclsCompanyprofile.gf_IntializeForm(Me)
+                    mblnDirty = clsData.Modified.Clean
                 End If
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = System.Windows.Forms.DialogResult.Yes Then
                     ' Marks the form clean before calling Close again, so the repeated close check
                     ' does not prompt a second time.
+                    If pclsCompanyprofile.gf_Validate(Me) = False Then Exit Sub
                     ToolBar_Click(SaveToolStripButton, e)
                     mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
