@@ -95,7 +95,7 @@ Public Class M_ComputationDepreciation
 
     Private Sub chkAll_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAllPeriod.CheckedChanged, chkAllSubCat.CheckedChanged, chkMainCategory.CheckedChanged
 
-        If Me.chkAllSubCat.Checked Then
+        If Me.chkAllSubCat.Checked AndAlso Not (sender.Equals(Me.chkMainCategory) AndAlso Me.chkMainCategory.Checked) Then
             Me.cboMCat.Enabled = False
             Me.cboSCat.Enabled = False
 
