@@ -190,6 +190,8 @@ Public Class M_FinanceLeaseCreditor
                     ' passes Clean to gf_CloseForm instead of the dirty state.
                     ToolBar_Click(SaveToolStripButton, e)
 
+                    If mblnDirty <> clsData.Modified.Clean Then Exit Sub
+
                     mblnDirty = clsData.Modified.Clean
 
                     ToolBar_Click(CloseToolStripButton, e)
@@ -442,7 +444,7 @@ Public Class M_FinanceLeaseCreditor
     Private Sub txtQualiPPBalCF_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtQualiPPHistoricalAdj.Validated, txtQualiPPBalBF.Validated, txtQualiPPAdditions.Validated
 
         ' Negative additions are reset to 0 before the balance is worked out.
-        If CDbl(txtQualiPPAdditions.Text) < 0 Then
+        If txtQualiPPAdditions.Text <> "" AndAlso CDbl(txtQualiPPAdditions.Text) < 0 Then
 
             txtQualiPPAdditions.Text = "0"
 
@@ -450,11 +452,11 @@ Public Class M_FinanceLeaseCreditor
 
         'Calculate Balance B/F plus or subtract all the additons and disposal on a month basis and get balance
 
-        txtQualiPPBalCF.Text = CStr(IIf(txtQualiPPBalBF.Text <> "", CDbl(txtQualiPPBalBF.Text), 0) + _
-                            IIf(txtQualiPPHistoricalAdj.Text <> "", CDbl(txtQualiPPHistoricalAdj.Text), 0) + _
-                            IIf(txtQualiPPAdditions.Text <> "", CDbl(txtQualiPPAdditions.Text), 0) - _
-                                IIf(txtQualiPPRepayment.Text <> "", CDbl(txtQualiPPRepayment.Text), 0) - _
-                            IIf(txtQualiPPSettlement.Text <> "", CDbl(txtQualiPPSettlement.Text), 0))
+        txtQualiPPBalCF.Text = CStr(If(txtQualiPPBalBF.Text <> "", CDbl(txtQualiPPBalBF.Text), 0) + _
+                            If(txtQualiPPHistoricalAdj.Text <> "", CDbl(txtQualiPPHistoricalAdj.Text), 0) + _
+                            If(txtQualiPPAdditions.Text <> "", CDbl(txtQualiPPAdditions.Text), 0) - _
+                                If(txtQualiPPRepayment.Text <> "", CDbl(txtQualiPPRepayment.Text), 0) - _
+                            If(txtQualiPPSettlement.Text <> "", CDbl(txtQualiPPSettlement.Text), 0))
 
     End Sub
 
@@ -463,7 +465,7 @@ Public Class M_FinanceLeaseCreditor
     ''' </summary>
     Private Sub txtNonPPBalCF_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNonPPHistoricalAdj.Validated, txtNonPPBalBF.Validated, txtNonPPAdditions.Validated
 
-        If CDbl(txtNonPPAdditions.Text) < 0 Then
+        If txtNonPPAdditions.Text <> "" AndAlso CDbl(txtNonPPAdditions.Text) < 0 Then
 
             txtNonPPAdditions.Text = "0"
 
@@ -471,11 +473,11 @@ Public Class M_FinanceLeaseCreditor
 
         'Calculate Balance B/F plus or subtract all the additons and disposal on a month basis and get balance
 
-        txtNonPPBalCF.Text = CStr(IIf(txtNonPPBalBF.Text <> "", CDbl(txtNonPPBalBF.Text), 0) + _
-                            IIf(txtNonPPHistoricalAdj.Text <> "", CDbl(txtNonPPHistoricalAdj.Text), 0) + _
-                            IIf(txtNonPPAdditions.Text <> "", CDbl(txtNonPPAdditions.Text), 0) - _
-                            IIf(txtNonPPRepayment.Text <> "", CDbl(txtNonPPRepayment.Text), 0) - _
-                            IIf(txtNonPPSettlement.Text <> "", CDbl(txtNonPPSettlement.Text), 0))
+        txtNonPPBalCF.Text = CStr(If(txtNonPPBalBF.Text <> "", CDbl(txtNonPPBalBF.Text), 0) + _
+                            If(txtNonPPHistoricalAdj.Text <> "", CDbl(txtNonPPHistoricalAdj.Text), 0) + _
+                            If(txtNonPPAdditions.Text <> "", CDbl(txtNonPPAdditions.Text), 0) - _
+                            If(txtNonPPRepayment.Text <> "", CDbl(txtNonPPRepayment.Text), 0) - _
+                            If(txtNonPPSettlement.Text <> "", CDbl(txtNonPPSettlement.Text), 0))
 
     End Sub
 
@@ -484,7 +486,7 @@ Public Class M_FinanceLeaseCreditor
     ''' </summary>
     Private Sub txtQualiISBalCF_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtQualiISHistoricalAdj.Validated, txtQualiISBalBF.Validated, txtQualiISAdditions.Validated
 
-        If CDbl(txtQualiISAdditions.Text) < 0 Then
+        If txtQualiISAdditions.Text <> "" AndAlso CDbl(txtQualiISAdditions.Text) < 0 Then
 
             txtQualiISAdditions.Text = "0"
 
@@ -492,11 +494,11 @@ Public Class M_FinanceLeaseCreditor
 
         'Calculate Balance B/F plus or subtract all the additons and disposal on a month basis and get balance
 
-        txtQualiISBalCF.Text = CStr(IIf(txtQualiISBalBF.Text <> "", CDbl(txtQualiISBalBF.Text), 0) + _
-                                    IIf(txtQualiISHistoricalAdj.Text <> "", CDbl(txtQualiISHistoricalAdj.Text), 0) + _
-                            IIf(txtQualiISAdditions.Text <> "", CDbl(txtQualiISAdditions.Text), 0) - _
-                                    IIf(txtQualiISRepayment.Text <> "", CDbl(txtQualiISRepayment.Text), 0) - _
-                            IIf(txtQualiISSettlement.Text <> "", CDbl(txtQualiISSettlement.Text), 0))
+        txtQualiISBalCF.Text = CStr(If(txtQualiISBalBF.Text <> "", CDbl(txtQualiISBalBF.Text), 0) + _
+                                    If(txtQualiISHistoricalAdj.Text <> "", CDbl(txtQualiISHistoricalAdj.Text), 0) + _
+                            If(txtQualiISAdditions.Text <> "", CDbl(txtQualiISAdditions.Text), 0) - _
+                                    If(txtQualiISRepayment.Text <> "", CDbl(txtQualiISRepayment.Text), 0) - _
+                            If(txtQualiISSettlement.Text <> "", CDbl(txtQualiISSettlement.Text), 0))
 
     End Sub
 
@@ -506,7 +508,7 @@ Public Class M_FinanceLeaseCreditor
     ''' </summary>
     Private Sub txtNonISBalCF_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNonQualiISHistoricalAdj.Validated, txtNonQualiISBalBF.Validated, txtNonQualiISAdditions.Validated
 
-        If CDbl(txtNonQualiISAdditions.Text) < 0 Then
+        If txtNonQualiISAdditions.Text <> "" AndAlso CDbl(txtNonQualiISAdditions.Text) < 0 Then
 
             txtNonQualiISAdditions.Text = "0"
 
@@ -514,11 +516,11 @@ Public Class M_FinanceLeaseCreditor
 
         'Calculate Balance B/F plus or subtract all the additons and disposal on a month basis and get balance
 
-        txtNonQualiISBalCF.Text = CStr(IIf(txtNonQualiISBalBF.Text <> "", CDbl(txtNonQualiISBalBF.Text), 0) + _
-                                        IIf(txtNonQualiISHistoricalAdj.Text <> "", CDbl(txtNonQualiISHistoricalAdj.Text), 0) + _
-                            IIf(txtNonQualiISAdditions.Text <> "", CDbl(txtNonQualiISAdditions.Text), 0) - _
-                                        IIf(txtNonISRepayment.Text <> "", CDbl(txtNonISRepayment.Text), 0) - _
-                            IIf(txtNonISSettlement.Text <> "", CDbl(txtNonISSettlement.Text), 0))
+        txtNonQualiISBalCF.Text = CStr(If(txtNonQualiISBalBF.Text <> "", CDbl(txtNonQualiISBalBF.Text), 0) + _
+                                        If(txtNonQualiISHistoricalAdj.Text <> "", CDbl(txtNonQualiISHistoricalAdj.Text), 0) + _
+                            If(txtNonQualiISAdditions.Text <> "", CDbl(txtNonQualiISAdditions.Text), 0) - _
+                                        If(txtNonISRepayment.Text <> "", CDbl(txtNonISRepayment.Text), 0) - _
+                            If(txtNonISSettlement.Text <> "", CDbl(txtNonISSettlement.Text), 0))
 
     End Sub
 
@@ -641,6 +643,7 @@ Public Class M_FinanceLeaseCreditor
         'End Modify 23 Dec 2010
 
         cmbItemDesc.Text = Transactionupdate.NewDesc
+        Transactionupdate.Dispose()
 
     End Sub
 
