@@ -49,7 +49,7 @@ Public Class M_GroupAccess
                     End If
                 End If
             End If
-            mblnDirty = clsData.Modified.Dirty
+            mblnDirty = clsData.Modified.Clean
 
         End If
         ' Cleared after every selection change so the next prompt reflects only later grid edits.
@@ -96,6 +96,7 @@ Public Class M_GroupAccess
                 If iResponse = Windows.Forms.DialogResult.Yes Then
 
                     ToolBar_Click(SaveToolStripButton, e)
+                    If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                     mblnDirty = clsData.Modified.Clean
 
                     ToolBar_Click(CloseToolStripButton, e)
@@ -149,7 +150,7 @@ Public Class M_GroupAccess
             Next
         Else
             For intCtr As Integer = 0 To dgSubMenu.Rows.Count - 1
-                dgSubMenu.Rows(intCtr).Cells(5).Value = True
+                dgSubMenu.Rows(intCtr).Cells(5).Value = False
                 dgSubMenu.Rows(intCtr).Cells(6).Value = False
                 dgSubMenu.Rows(intCtr).Cells(7).Value = False
                 dgSubMenu.Rows(intCtr).Cells(8).Value = False
@@ -181,7 +182,7 @@ Public Class M_GroupAccess
             If iResponse = System.Windows.Forms.DialogResult.Yes Then
                 ToolBar_Click(SaveToolStripButton, e)
             End If
-            mblnDirty = clsData.Modified.Dirty
+            mblnDirty = clsData.Modified.Clean
         End If
     End Sub
 End Class
