@@ -47,6 +47,7 @@ Public Class M_MainCategory
                 ' An empty ID keeps a later save or delete from using the previously retrieved
                 ' record.
                 sCategoryID = ""
+                DeleteDirty = 0
                 Call pclsMainCategory.gf_ClearForm(Me)
                 tabMainCategory.SelectTab("tabpMainCat")
                 ' Set after clearing, so any TextChanged raised while clearing does not leave the
@@ -69,8 +70,11 @@ Public Class M_MainCategory
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = System.Windows.Forms.DialogResult.Yes Then
                     ' Save returns without saving on the summary tab, when Save is disabled, or
-                    ' when validation fails. The flag below is cleared in every case.
+                    ' when validation fails. The form closes only when the save left the flag clean.
                     Call ToolBar_Click(SaveToolStripButton, e)
+                    If mblnDirty <> clsData.Modified.Clean Then
+                        Exit Sub
+                    End If
                     mblnDirty = clsData.Modified.Clean 'make it unchanged so as not to ask the closing question twice
                     Call ToolBar_Click(CloseToolStripButton, e)
                 End If
@@ -136,6 +140,5 @@ Public Class M_MainCategory
         If clsData.gf_CloseForm(mblnDirty) = Windows.Forms.DialogResult.Yes Then
             Call ToolBar_Click(SaveToolStripButton, e)
         End If
-        mblnDirty = clsData.Modified.Dirty
     End Sub
 End Class
