@@ -44,16 +44,17 @@ Public Class M_Percent
     '
     '**************************************************************************************************
     Private Sub btnCompute_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCompute.Click
-        ' The rate must lie from 0 to 100 inclusive. CDbl throws on text that does not parse as a
-        ' number.
-        If CDbl(txtPercent.Text) < 0 Or CDbl(txtPercent.Text) > 100 Then
+        ' The rate must lie from 0 to 100 inclusive. Text that does not parse as a number is
+        ' rejected.
+        If Not IsNumeric(txtPercent.Text) OrElse CDbl(txtPercent.Text) < 0 OrElse CDbl(txtPercent.Text) > 100 Then
             mdiMain.ErrorProvider.SetError(txtPercent, clsError.resourcesError.GetString("PercentErr"))
             Exit Sub
         End If
-        ' Only negative values are rejected here. Zero passes.
-        If CDbl(txtDenominator.Text) < 0 Then
+        ' Negative values are rejected. The caller divides by the numerator, so zero is rejected
+        ' there too.
+        If Not IsNumeric(txtDenominator.Text) OrElse CDbl(txtDenominator.Text) < 0 Then
             mdiMain.ErrorProvider.SetError(txtDenominator, clsError.resourcesError.GetString("CompanyDivideZero"))
-        ElseIf CDbl(txtNumerator.Text) < 0 Then
+        ElseIf Not IsNumeric(txtNumerator.Text) OrElse CDbl(txtNumerator.Text) <= 0 Then
             mdiMain.ErrorProvider.SetError(txtNumerator, clsError.resourcesError.GetString("CompanyDivideZero"))
         Else
             ' Fields change only after every check passes, just before closing.
