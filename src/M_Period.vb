@@ -71,13 +71,13 @@ Public Class M_Period
                     mblnDirty = clsData.Modified.Clean
                     Me.tabPeriod.SelectTab("tabpSummary")
                 End If
-            ' If the user answers Yes, the handler saves, marks the form clean and then runs this
-            ' case again with the clean flag. On the Summary tab the Save case exits without
+            ' If the user answers Yes, the handler saves and, only when the save has marked the
+            ' form clean, runs this case again. On the Summary tab the Save case exits without
             ' saving.
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = Windows.Forms.DialogResult.Yes Then
                     ToolBar_Click(Me.SaveToolStripButton, e)
-                    mblnDirty = clsData.Modified.Clean
+                    If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                     ToolBar_Click(Me.CloseToolStripButton, e)
                 End If
         End Select
@@ -126,10 +126,11 @@ Public Class M_Period
                 If .Rows(iRowIndex).Cells(2).Value = cmbQuater.SelectedValue Then
                     .Rows(iRowIndex).Cells(3).Value = dtQuaterStart.Value
                     .Rows(iRowIndex).Cells(4).Value = dtQuaterEnd.Value
+                    bIsFound = True
                     Exit For
                 End If
             Next
-            dgQuater.Rows.Add(gCompanyID, txtFiscalYear.Text, cmbQuater.SelectedValue, dtQuaterStart.Value, dtQuaterEnd.Value)
+            If Not bIsFound Then dgQuater.Rows.Add(gCompanyID, txtFiscalYear.Text, cmbQuater.SelectedValue, dtQuaterStart.Value, dtQuaterEnd.Value)
         End With
 
         Dim iMonth As Integer
@@ -265,10 +266,10 @@ Public Class M_Period
             Return False
         ElseIf dtQuaterStart.Value >= dtQuaterEnd.Value Then
             gclsError.gf_ErrorHandler("InvalidEndDate", MessageBoxButtons.OK, MessageBoxIcon.Error, True)
-            ' The year end is set to the day before the year start plus three months. For example,
+            ' The quarter end is set to the day before the quarter start plus three months. For example,
             ' a 1 Apr start gives 30 Jun.
-            Dim dtOrginalEndDate As Date = DateAdd("d", -1, dtStartDate.Value)
-            dtEndDate.Value = DateAdd("m", 3, dtOrginalEndDate)
+            Dim dtOrginalEndDate As Date = DateAdd("d", -1, dtQuaterStart.Value)
+            dtQuaterEnd.Value = DateAdd("m", 3, dtOrginalEndDate)
             Return False
         End If
 
@@ -317,7 +318,7 @@ Public Class M_Period
             If clsData.gf_CloseForm(mblnDirty) = Windows.Forms.DialogResult.Yes Then
                 ToolBar_Click(Me.SaveToolStripButton, e)
             End If
-            mblnDirty = clsData.Modified.Dirty
+            mblnDirty = clsData.Modified.Clean
         End If
 
     End Sub
