@@ -85,6 +85,8 @@ Partial Public Class M_QualifyingAndNon
 				If clsData.gf_CloseForm(Me, mblnDirty) = System.Windows.Forms.DialogResult.Yes Then
 					'update,add record if dirty =1.
 					ToolBar_Click(SaveToolStripButton, e)
+					' keep the form open when nothing was saved
+					If mblnDirty <> clsData.Modified.Clean Then Exit Sub
 					' if closing dirty flag =0, not updaterecord
 					mblnDirty = clsData.Modified.Clean
 					' close form
