@@ -90,7 +90,11 @@ Partial Public Class M_QualifyingAndNon
 
         Dim lintRow As Integer
         ' An empty grid has no row to open.
-        If dgNonDeductibleExpenses.RowCount <= 0 Then Exit Sub
+        If dgNonDeductibleExpenses.RowCount <= 0 Then
+            gSubCategory = ""
+            gPeriod = ""
+            Exit Sub
+        End If
         ' When gSubCategory is set, the row is found by SubCategoryID rather than by the current
         ' row. If no row matches, sSubCat keeps its previous value.
         If gSubCategory <> "" Then
@@ -171,6 +175,7 @@ Partial Public Class M_QualifyingAndNon
                 ' kept.
                 If SubClick <> 0 Then
                     If cmbSubCat.SelectedValue Is Nothing Then
+                        mblnInitialize = FormInitialize.InitializeEnd
                         Exit Sub
                     End If
                     pclsQualifyingAndNon.gf_RetrieveRecord(Me, cmbSubCat.SelectedValue, "", SubClick, "FormData", "NextPeriod")
@@ -231,7 +236,7 @@ Partial Public Class M_QualifyingAndNon
                 ' button uses.
                 ToolBar_Click(SaveToolStripButton, e)
             End If
-            mblnDirty = Modified.Dirty
+            mblnDirty = Modified.Clean
         End If
     End Sub
 
