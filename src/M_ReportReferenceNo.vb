@@ -50,12 +50,13 @@ Public Class M_ReportReferenceNo
                 End If
 
             Case "CloseToolStripButton"
-                ' A Yes answer runs the Save branch first, then marks the record clean and
-                ' re-enters this branch to close.
+                ' A Yes answer runs the Save branch first, then re-enters this branch to close
+                ' only when the save left the record clean.
                 If clsData.gf_CloseForm(Me, mblnDirty) = DialogResult.Yes Then
                     ToolBar_Click(SaveToolStripButton, e)
-                    mblnDirty = clsData.Modified.Clean
-                    ToolBar_Click(CloseToolStripButton, e)
+                    If mblnDirty = clsData.Modified.Clean Then
+                        ToolBar_Click(CloseToolStripButton, e)
+                    End If
                 End If
         End Select
     End Sub
