@@ -53,6 +53,7 @@ Public Class M_SubCategory
                 End If
                 ' An empty ID is what New and the summary tab leave behind before the next save.
                 sSubCategoryID = ""
+                DeleteDirty = 0
                 pclsSubCategory.gf_ClearForm(Me)
                 Me.tabSubCategory.SelectTab("tabpSubCategory")
                 mblnDirty = clsData.Modified.Clean
@@ -74,11 +75,12 @@ Public Class M_SubCategory
                 End If
             Case "CloseToolStripButton" 'close form
                 If clsData.gf_CloseForm(Me, mblnDirty) = Windows.Forms.DialogResult.Yes Then
-                    ' The flag is cleared before re-entering the Close case, so the second
-                    ' gf_CloseForm call sees a clean form.
+                    ' The Close case is re-entered only once the save has left the form clean, so
+                    ' the second gf_CloseForm call sees a clean form.
                     ToolBar_Click(Me.SaveToolStripButton, e)
-                    mblnDirty = clsData.Modified.Clean
-                    ToolBar_Click(Me.CloseToolStripButton, e)
+                    If mblnDirty = clsData.Modified.Clean Then
+                        ToolBar_Click(Me.CloseToolStripButton, e)
+                    End If
                 End If
         End Select
     End Sub
@@ -128,7 +130,7 @@ Public Class M_SubCategory
             If clsData.gf_CloseForm(mblnDirty) = Windows.Forms.DialogResult.Yes Then
                 ToolBar_Click(Me.SaveToolStripButton, e)
             End If
-            mblnDirty = clsData.Modified.Dirty
+            mblnDirty = clsData.Modified.Clean
         End If
     End Sub
 
