@@ -62,12 +62,11 @@ Public Class M_TaxRate
             Case "CloseToolStripButton"
 
                 If clsData.gf_CloseForm(Me, mblnDirty) = Windows.Forms.DialogResult.Yes Then
-                    ' Saving and then marking the form clean before re-entering Close means the
+                    ' A successful save marks the form clean, and Close is re-entered only then, so the
                     ' second gf_CloseForm call sees a clean form.
                     ToolBar_Click(SaveToolStripButton, e)
 
-                    mblnDirty = clsData.Modified.Clean
-                    ToolBar_Click(CloseToolStripButton, e)
+                    If mblnDirty = clsData.Modified.Clean Then ToolBar_Click(CloseToolStripButton, e)
                 End If
 
         End Select
@@ -125,7 +124,7 @@ Public Class M_TaxRate
         mdiMain.ErrorProvider.Clear()
 
         If clsExtended.IsDBNumberNull(txtToChargeIncome.Text) < 0 Then
-            mdiMain.ErrorProvider.SetError(txtFromTaxRate, clsError.resourcesError.GetString("InvalidTaxRateToChargeIncome"))
+            mdiMain.ErrorProvider.SetError(txtToChargeIncome, clsError.resourcesError.GetString("InvalidTaxRateToChargeIncome"))
         End If
         ' The Above band starts where the To band ends, e.g. To 500000 makes Above 500000. It is
         ' copied even when an error was just flagged.
@@ -153,7 +152,7 @@ Public Class M_TaxRate
             If clsData.gf_CloseForm(mblnDirty) = Windows.Forms.DialogResult.Yes Then
                 ToolBar_Click(SaveToolStripButton, e)
             End If
-            mblnDirty = clsData.Modified.Dirty
+            mblnDirty = clsData.Modified.Clean
         End If
 
     End Sub
