@@ -98,6 +98,7 @@ Public Class M_Transfer
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = DialogResult.Yes Then
                     ToolBar_Click(SaveToolStripButton, e)
+                    If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                     mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
@@ -113,7 +114,7 @@ Public Class M_Transfer
                             cmbToSubCat.SelectedIndexChanged, cmbPeriod.SelectedIndexChanged, _
                             txtRemarks.TextChanged, cmbYear.SelectedIndexChanged, _
                             txtAmountDepreciation2.TextChanged, txtAmountDepreciation1.TextChanged, _
-                            cmbToDepreciation2.SelectedIndexChanged, cmbToDepreciation2.SelectedIndexChanged, _
+                            cmbToDepreciation2.SelectedIndexChanged, cmbFromDepreciation2.SelectedIndexChanged, _
                             cmbToDepreciation1.SelectedIndexChanged, cmbFromDepreciation1.SelectedIndexChanged, _
                             txtAmountAtCost2.TextChanged, txtAmountAtCost1.TextChanged, _
                             cmbToAtCost2.SelectedIndexChanged, cmbFromAtCost2.SelectedIndexChanged, _
@@ -245,6 +246,7 @@ Public Class M_Transfer
             ' new remarks.
             Me.txtRemarks.Text = ufrmDescEdit.NewDesc
         End If
+        ufrmDescEdit.Dispose()
 
     End Sub
 
