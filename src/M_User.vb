@@ -70,6 +70,7 @@ Public Class M_User
                     ' The save goes through the Save case, so it is skipped on the Summary tab or
                     ' while Save is disabled.
                     Call ToolBar_Click(SaveToolStripButton, e)
+                    If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                     mblnDirty = clsData.Modified.Clean
                     Call ToolBar_Click(CloseToolStripButton, e)
                 End If
@@ -96,7 +97,7 @@ Public Class M_User
             If clsData.gf_CloseForm(mblnDirty) = Windows.Forms.DialogResult.Yes Then
                 Call ToolBar_Click(SaveToolStripButton, e)
             End If
-            mblnDirty = clsData.Modified.Dirty
+            mblnDirty = clsData.Modified.Clean
 
         End If
     End Sub
