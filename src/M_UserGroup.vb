@@ -59,10 +59,11 @@ Public Class M_UserGroup
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = System.Windows.Forms.DialogResult.Yes Then
                     ToolBar_Click(SaveToolStripButton, e)
-                    mblnDirty = clsData.Modified.Clean
-                    ' Re-enters the Close case with the flag already Clean, so this second
-                    ' gf_CloseForm call sees no pending changes.
-                    ToolBar_Click(CloseToolStripButton, e)
+                    If mblnDirty = clsData.Modified.Clean Then
+                        ' Re-enters the Close case only once the save has left the flag Clean,
+                        ' so this second gf_CloseForm call sees no pending changes.
+                        ToolBar_Click(CloseToolStripButton, e)
+                    End If
 
                 End If
         End Select
@@ -110,7 +111,7 @@ Public Class M_UserGroup
         If clsData.gf_CloseForm(mblnDirty) = System.Windows.Forms.DialogResult.Yes Then
             ToolBar_Click(SaveToolStripButton, e)
         End If
-        mblnDirty = clsData.Modified.Dirty
+        mblnDirty = clsData.Modified.Clean
     End Sub
 
 End Class
