@@ -29,8 +29,8 @@ Public Class Rpt_CapitalAllowanceSum
         '----------------------------------------------------------------------------------------
 
         'Code for using New Background Process
+        Dim newThread As New System.Threading.Thread(AddressOf BackgroundProcessSaveXML)
         Try
-            Dim newThread As New System.Threading.Thread(AddressOf BackgroundProcessSaveXML)
             newThread.Priority = Threading.ThreadPriority.Highest
             ' A background thread does not keep the process alive when the application exits.
             newThread.IsBackground = True
@@ -46,6 +46,7 @@ Public Class Rpt_CapitalAllowanceSum
                     newThread.Abort()
 
                 Case "ViewStripButton"
+                    newThread.Abort()
 
                 Case "CloseStripButton"
                     newThread.Abort()
@@ -59,7 +60,10 @@ Public Class Rpt_CapitalAllowanceSum
             mdiMain.Enabled = True
 
         Catch ex As Exception
-
+            newThread.Abort()
+            Cursor = Cursors.Default
+            mdiMain.Enabled = True
+            gclsError.gf_ErrorHandler(ex, False)
         End Try
 
     End Sub
