@@ -45,7 +45,10 @@ Public Class Rpt_ChargeableIncome
             Me.Cursor = Cursors.Default
             mdiMain.Enabled = True
         Catch ex As Exception
-
+            thdUpdateXML.Abort()
+            Me.Cursor = Cursors.Default
+            mdiMain.Enabled = True
+            gclsError.gf_ErrorHandler(ex, False)
         End Try
     End Sub
 
