@@ -5,10 +5,10 @@ Public Class Rpt_CurrentTaxationLiabilities
     Dim mblnDirty As clsData.Modified
 
     Private Sub ToolBar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ViewStripButton.Click, ProcessStripButton.Click, CloseStripButton.Click
+        ' Start the log in a separate thread. During this time the screen should be disabled. Only one
+        ' report can be opened at a time
+        Dim t As New Thread(AddressOf BackgroundProcessSaveXML)
         Try
-            ' Start the log in a separate thread. During this time the screen should be disabled. Only one
-            ' report can be opened at a time
-            Dim t As New Thread(AddressOf BackgroundProcessSaveXML)
             t.Priority = ThreadPriority.Highest
             t.IsBackground = True
             t.Start()
@@ -20,7 +20,7 @@ Public Class Rpt_CurrentTaxationLiabilities
                     ' The background thread is aborted only after the report load returns.
                     t.Abort()
                 Case "ViewStripButton"
-
+                    t.Abort()
                 Case "CloseStripButton"
                     t.Abort()
                     clsData.gf_CloseForm(Me, clsData.Modified.Clean)
@@ -30,6 +30,10 @@ Public Class Rpt_CurrentTaxationLiabilities
             ' pressed.
             mdiMain.Enabled = True
         Catch ex As Exception
+            t.Abort()
+            Me.Cursor = Cursors.Default
+            mdiMain.Enabled = True
+            gclsError.gf_ErrorHandler(ex, False)
         End Try
 
     End Sub
