@@ -63,6 +63,7 @@ Public Class Rpt_DeferredIncome
                     thrBackgroundThread.Abort()
 
                 Case "ViewStripButton"
+                    thrBackgroundThread.Abort()
 
 
                 Case "CloseStripButton"
@@ -78,6 +79,9 @@ Public Class Rpt_DeferredIncome
             My.Forms.mdiMain.Enabled = True
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            My.Forms.mdiMain.Enabled = True
+            gclsError.gf_ErrorHandler(ex, False)
 
         End Try
 
