@@ -3,10 +3,11 @@ Public Class Rpt_DeferredTaxationSum
     Private mblnDirty As clsData.Modified
 
     Private Sub ToolBar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProcessStripButton.Click, CloseStripButton.Click, ViewStripButton.Click
+        Dim BackgroundDoProcess As Threading.Thread = Nothing
         Try
             ' Started before the choice of button, so every case must abort it once its own work
             ' is done.
-            Dim BackgroundDoProcess As New Threading.Thread(AddressOf globalModule.BackgroundProcessSaveXML)
+            BackgroundDoProcess = New Threading.Thread(AddressOf globalModule.BackgroundProcessSaveXML)
             BackgroundDoProcess.Priority = Threading.ThreadPriority.Highest
             BackgroundDoProcess.IsBackground = True
             BackgroundDoProcess.Start()
@@ -34,7 +35,10 @@ Public Class Rpt_DeferredTaxationSum
             Me.Cursor = Cursors.Default
             mdiMain.Enabled = True
         Catch ex As Exception
-
+            If BackgroundDoProcess IsNot Nothing Then BackgroundDoProcess.Abort()
+            Me.Cursor = Cursors.Default
+            mdiMain.Enabled = True
+            gclsError.gf_ErrorHandler(ex, False)
         End Try
     End Sub
 
