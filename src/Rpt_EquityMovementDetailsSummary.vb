@@ -16,10 +16,12 @@ Public Class Rpt_EquityMovementDetailsSummary
     Private Sub ToolBar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseStripButton.Click _
                                                                                             , ViewStripButton.Click _
                                                                                             , ProcessStripButton.Click
+        Dim loThread As System.Threading.Thread = Nothing
+
         Try
 
-            ' A save thread starts on every click, View included; only Process and Close abort it.
-            Dim loThread As New System.Threading.Thread(AddressOf BackgroundProcessSaveXML)
+            ' A save thread starts on every click and each case aborts it.
+            loThread = New System.Threading.Thread(AddressOf BackgroundProcessSaveXML)
 
             loThread.Priority = Threading.ThreadPriority.Highest
             loThread.IsBackground = True
@@ -39,6 +41,7 @@ Public Class Rpt_EquityMovementDetailsSummary
                 Case "ViewStripButton"
 
                     'Deleted No further use
+                    loThread.Abort()
 
                 Case "CloseStripButton"
 
@@ -50,9 +53,13 @@ Public Class Rpt_EquityMovementDetailsSummary
 
         Catch ex As Exception
 
+            If loThread IsNot Nothing Then loThread.Abort()
+
+            gclsError.gf_ErrorHandler(ex, False)
+
         Finally
 
-            ' Runs even when an exception is swallowed, so the cursor and main window are always
+            ' Runs even when an exception is raised, so the cursor and main window are always
             ' restored.
             Me.Cursor = System.Windows.Forms.Cursors.Default
             mdiMain.Enabled = True
