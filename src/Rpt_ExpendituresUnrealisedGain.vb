@@ -24,7 +24,7 @@ Public Class Rpt_ExpendituresUnrealisedGain
         Dim objThread As System.Threading.Thread
         Try
             ' Started before dispatch so saving runs alongside the report load; every button
-            ' starts one, and only Process and Close abort it.
+            ' starts one, and each case aborts it.
             objThread = New System.Threading.Thread(AddressOf BackgroundProcessSaveXML)
             objThread.Priority = Threading.ThreadPriority.Highest
             objThread.IsBackground = True
@@ -36,6 +36,7 @@ Public Class Rpt_ExpendituresUnrealisedGain
                     pclsReport.gf_LoadReport(Me)
                     objThread.Abort()
                 Case "ViewStripButton"
+                    objThread.Abort()
                 Case "CloseStripButton"
                     objThread.Abort()
                     clsData.gf_CloseForm(Me, clsData.Modified.Clean)
@@ -44,6 +45,10 @@ Public Class Rpt_ExpendituresUnrealisedGain
             mdiMain.Enabled = True
 
         Catch ex As Exception
+            objThread.Abort()
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+            mdiMain.Enabled = True
+            gclsError.gf_ErrorHandler(ex, False)
         End Try
     End Sub
 
