@@ -13,8 +13,8 @@ Public Class Rpt_IndustrialAdjustmentAllowanceDeductibleSummary
 
     Private Sub ToolBar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProcessStripButton.Click, ViewStripButton.Click, CloseStripButton.Click
 
-        ' The main window stays disabled until the Select below finishes without an exception; the
-        ' empty Catch skips re-enabling it.
+        ' The main window stays disabled until the Select below finishes; the Catch also
+        ' re-enables it.
         My.Forms.mdiMain.Enabled = False
 
         'Temp Field Updation
@@ -34,6 +34,7 @@ Public Class Rpt_IndustrialAdjustmentAllowanceDeductibleSummary
                     ThreadProcessSaveXML.Abort()
 
                 Case "ViewStripButton"
+                    ThreadProcessSaveXML.Abort()
 
                 Case "CloseStripButton"
                     ThreadProcessSaveXML.Abort()
@@ -44,6 +45,10 @@ Public Class Rpt_IndustrialAdjustmentAllowanceDeductibleSummary
             Me.Cursor = Cursors.Default
             My.Forms.mdiMain.Enabled = True
         Catch ex As Exception
+            ThreadProcessSaveXML.Abort()
+            Me.Cursor = Cursors.Default
+            My.Forms.mdiMain.Enabled = True
+            gclsError.gf_ErrorHandler(ex, False)
         End Try
     End Sub
 
