@@ -31,6 +31,7 @@ Public Class Rpt_IndustrialAdjustmentAllowanceSummary
                     ThreadProcessSaveXML.Abort()
 
                 Case "ViewStripButton"
+                    ThreadProcessSaveXML.Abort()
 
                 Case "CloseStripButton"
                     ThreadProcessSaveXML.Abort()
@@ -39,10 +40,13 @@ Public Class Rpt_IndustrialAdjustmentAllowanceSummary
             End Select
 
             Me.Cursor = Cursors.Default
-            ' Reached only when no step throws; the empty Catch leaves the main window's Enabled
-            ' state unchanged.
+            ' The Catch also restores the cursor and the main window.
             My.Forms.mdiMain.Enabled = True
         Catch ex As Exception
+            ThreadProcessSaveXML.Abort()
+            Me.Cursor = Cursors.Default
+            My.Forms.mdiMain.Enabled = True
+            gclsError.gf_ErrorHandler(ex, False)
         End Try
     End Sub
 
