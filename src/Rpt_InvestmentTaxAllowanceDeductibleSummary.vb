@@ -31,6 +31,7 @@ Public Class Rpt_InvestmentTaxAllowanceDeductibleSummary
                     pclsReport.gf_LoadReport(Me)
                     thdBackgroundProcess.Abort()
                 Case "ViewStripButton"
+                    thdBackgroundProcess.Abort()
                 Case "CloseStripButton"
                     ' Stop the save thread before the form is closed.
                     thdBackgroundProcess.Abort()
@@ -41,7 +42,10 @@ Public Class Rpt_InvestmentTaxAllowanceDeductibleSummary
             Cursor = Cursors.Default
             mdiMain.Enabled = True
         Catch ex As Exception
-
+            thdBackgroundProcess.Abort()
+            Cursor = Cursors.Default
+            mdiMain.Enabled = True
+            gclsError.gf_ErrorHandler(ex, False)
         End Try
     End Sub
 
