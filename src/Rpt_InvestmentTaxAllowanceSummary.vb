@@ -29,6 +29,7 @@ Public Class Rpt_InvestmentTaxAllowanceSummary
                     ' The save thread is aborted only after the report has loaded.
                     thdBackgroundProcess.Abort()
                 Case "ViewStripButton"
+                    thdBackgroundProcess.Abort()
                 Case "CloseStripButton"
                     thdBackgroundProcess.Abort()
                     clsData.gf_CloseForm(Me, clsData.Modified.Clean)
@@ -39,7 +40,10 @@ Public Class Rpt_InvestmentTaxAllowanceSummary
             Cursor = Cursors.Default
             mdiMain.Enabled = True
         Catch ex As Exception
-
+            thdBackgroundProcess.Abort()
+            Cursor = Cursors.Default
+            mdiMain.Enabled = True
+            gclsError.gf_ErrorHandler(ex, False)
         End Try
     End Sub
 
