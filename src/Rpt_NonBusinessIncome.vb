@@ -26,6 +26,7 @@ Public Class Rpt_NonBusinessIncome
                     pclsReport.gf_LoadReport(Me)
                     oThread.Abort()
                 Case "ViewStripButton"
+                    oThread.Abort()
                 Case "CloseStripButton"
                     oThread.Abort()
                     clsData.gf_CloseForm(Me, clsData.Modified.Clean)
@@ -33,7 +34,10 @@ Public Class Rpt_NonBusinessIncome
             Me.Cursor = Cursors.Default
             My.Forms.mdiMain.Enabled = True
         Catch ex As Exception
-            'Ignore error and continue
+            oThread.Abort()
+            Me.Cursor = Cursors.Default
+            My.Forms.mdiMain.Enabled = True
+            gclsError.gf_ErrorHandler(ex, False)
         End Try
     End Sub
 End Class
