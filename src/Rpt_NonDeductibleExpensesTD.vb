@@ -40,6 +40,7 @@ Public Class Rpt_NonDeductibleExpensesTD
                     pclsReport.gf_LoadReport(Me)
                     objThread.Abort()
                 Case "ViewStripButton"
+                    objThread.Abort()
                 Case "CloseStripButton"
                     objThread.Abort()
                     clsData.gf_CloseForm(Me, clsData.Modified.Clean)
@@ -49,6 +50,10 @@ Public Class Rpt_NonDeductibleExpensesTD
             My.Forms.mdiMain.Enabled = True
 
         Catch ex As Exception
+            objThread.Abort()
+            Me.Cursor = Cursors.Default
+            My.Forms.mdiMain.Enabled = True
+            gclsError.gf_ErrorHandler(ex, False)
         End Try
 
     End Sub
