@@ -70,6 +70,9 @@ Public Class Rpt_Others
 
             ' Clearing before the empty check means a report with no parameter rows leaves the
             ' panel empty, so pf_ProcessReport exits without running anything.
+            Do While pnlReportSelect.Controls.Count > 0
+                pnlReportSelect.Controls(0).Dispose()
+            Loop
             pnlReportSelect.Controls.Clear()
 
             If dsReportParameter.Tables(0).Rows.Count = 0 Then
