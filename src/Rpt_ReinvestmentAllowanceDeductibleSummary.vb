@@ -14,8 +14,8 @@ Public Class Rpt_ReinvestmentAllowanceDeductibleSummary
     Private Sub ToolBar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ProcessStripButton.Click, ViewStripButton.Click, CloseStripButton.Click
         Dim objThread As System.Threading.Thread
         Try
-            ' The main window stays disabled while the report is built and is re-enabled only if
-            ' the Select completes without an exception.
+            ' The main window stays disabled while the report is built and is re-enabled when
+            ' the Select completes or fails with an exception.
             mdiMain.Enabled = False
             objThread = New System.Threading.Thread(AddressOf BackgroundProcessSaveXML)
             objThread.Priority = System.Threading.ThreadPriority.Highest
@@ -31,6 +31,7 @@ Public Class Rpt_ReinvestmentAllowanceDeductibleSummary
                     objThread.Abort()
 
                 Case "ViewStripButton"                                              ' Preview the report
+                    objThread.Abort()
 
                 Case "CloseStripButton"                                             ' Exit the form.
                     objThread.Abort()
@@ -42,7 +43,10 @@ Public Class Rpt_ReinvestmentAllowanceDeductibleSummary
             mdiMain.Enabled = True
 
         Catch exError As Exception
-
+            objThread.Abort()
+            Me.Cursor = Cursors.Default
+            mdiMain.Enabled = True
+            gclsError.gf_ErrorHandler(exError, False)
         End Try
     End Sub 'ToolBar_Click
 End Class
