@@ -14,8 +14,7 @@ Public Class Rpt_ReinvestmentAllowanceSummary
     Private Sub ToolBar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ProcessStripButton.Click, ViewStripButton.Click, CloseStripButton.Click
         Dim objThread As System.Threading.Thread
         Try
-            ' The save thread starts for every button; Process and Close abort it, while View
-            ' leaves it running.
+            ' The save thread starts for every button, and each button aborts it.
             objThread = New System.Threading.Thread(AddressOf BackgroundProcessSaveXML)
             objThread.Priority = System.Threading.ThreadPriority.Highest
             ' As a background thread it will not keep the process alive after the forms close.
@@ -28,6 +27,7 @@ Public Class Rpt_ReinvestmentAllowanceSummary
                     objThread.Abort()
 
                 Case "ViewStripButton"                                              ' Preview the selected report.
+                    objThread.Abort()
 
                 Case "CloseStripButton"                                             ' Exit the form.
                     objThread.Abort()
@@ -39,7 +39,10 @@ Public Class Rpt_ReinvestmentAllowanceSummary
             mdiMain.Enabled = True
 
         Catch exError As Exception
-
+            objThread.Abort()
+            Me.Cursor = Cursors.Default
+            mdiMain.Enabled = True
+            gclsError.gf_ErrorHandler(exError, False)
         End Try
     End Sub 'ToolBar_Click
 End Class
