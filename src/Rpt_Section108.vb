@@ -22,7 +22,7 @@ Public Class Rpt_Section108
             ' button in the designer stops its case from matching.
             Select Case sender.name
                 Case "ProcessStripButton" : Call pclsReport.gf_LoadReport(Me) : mthXML.Abort()
-                Case "ViewStripButton"
+                Case "ViewStripButton" : mthXML.Abort()
                 Case "CloseStripButton" : mthXML.Abort() : Call clsData.gf_CloseForm(Me, clsData.Modified.Clean)
             End Select
             ' Runs after every button, Close included, so the cursor and main window are restored
@@ -30,7 +30,10 @@ Public Class Rpt_Section108
             Me.Cursor = Cursors.Default
             mdiMain.Enabled = True
         Catch ex As Exception
-
+            mthXML.Abort()
+            Me.Cursor = Cursors.Default
+            mdiMain.Enabled = True
+            gclsError.gf_ErrorHandler(ex, False)
         End Try
     End Sub
 
