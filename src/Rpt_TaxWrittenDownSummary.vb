@@ -23,10 +23,10 @@ Public Class Rpt_TaxWrittenDownSummary
                                                                                            ViewStripButton.Click, _
                                                                                            CloseStripButton.Click
 
+        Dim BackgroundThread_t As System.Threading.Thread
         Try
             mdiMain.Enabled = False
             'Call the Background thread
-            Dim BackgroundThread_t As System.Threading.Thread
             BackgroundThread_t = New System.Threading.Thread(AddressOf BackgroundProcessSaveXML)
             With BackgroundThread_t
                 'Setting the Thread priority to Highest 
@@ -47,6 +47,7 @@ Public Class Rpt_TaxWrittenDownSummary
                     BackgroundThread_t.Abort()
 
                 Case "ViewStripButton"
+                    BackgroundThread_t.Abort()
 
                 Case "CloseStripButton"
                     BackgroundThread_t.Abort()
@@ -57,7 +58,10 @@ Public Class Rpt_TaxWrittenDownSummary
             mdiMain.Enabled = True
 
         Catch ex As Exception
-
+            BackgroundThread_t.Abort()
+            Me.Cursor = Cursors.Default
+            mdiMain.Enabled = True
+            gclsError.gf_ErrorHandler(ex, False)
         End Try
     End Sub
 End Class
