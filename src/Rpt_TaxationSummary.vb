@@ -33,7 +33,10 @@ Public Class Rpt_TaxationSummary
             Me.Cursor = Cursors.Default
             mdiMain.Enabled = True
         Catch ex As Exception
-
+            objThread.Abort()
+            Me.Cursor = Cursors.Default
+            mdiMain.Enabled = True
+            gclsError.gf_ErrorHandler(ex, False)
         End Try
     End Sub
 
