@@ -64,7 +64,7 @@ Public Class T_ErrorReport
 
         ' CurrentRow is Nothing on an empty grid, so this guard must stay before any CurrentRow
         ' access.
-        If dgvResAddtions.Rows.Count <= 0 Then Exit Sub
+        If dgvResAddtions.Rows.Count <= 0 OrElse e.RowIndex < 0 Then Exit Sub
 
         ' Columns are picked by position (7 to 10) but the sub-category by name. Reordering the
         ' report's columns changes which screen each amount opens.
@@ -132,7 +132,7 @@ Public Class T_ErrorReport
             Exit Sub
         End If
 
-        If dgvCostDisposal.Rows.Count <= 0 Then Exit Sub
+        If dgvCostDisposal.Rows.Count <= 0 OrElse e.RowIndex < 0 Then Exit Sub
 
         ' Column 7 opens the disposal screen and column 8 opens the capital allowance detail
         ' screen, each filtered to the row's sub-category and period.
@@ -173,7 +173,7 @@ Public Class T_ErrorReport
             Exit Sub
         End If
 
-        If dgvResDisposal.Rows.Count <= 0 Then Exit Sub
+        If dgvResDisposal.Rows.Count <= 0 OrElse e.RowIndex < 0 Then Exit Sub
 
         ' Columns 7 and 8 share one target. A click on either opens it when either amount is
         ' non-zero, so a zero cell can still open the screen.
