@@ -61,8 +61,9 @@ Public Class T_Import
                                 ' ErrorFound is read again after checkCompanyExist; when it is set
                                 ' and no company matched, the password error is shown.
                                 If Not ErrorFound Then
-                                    pclsImport.ImportData(Me, CreateNewCo)
-                                    Application.Restart()
+                                    If pclsImport.ImportData(Me, CreateNewCo) Then
+                                        Application.Restart()
+                                    End If
                                 Else
                                     gclsError.gf_ErrorHandler("InvalidImportPassword", MessageBoxButtons.OK, MessageBoxIcon.Error, True)
                                 End If
