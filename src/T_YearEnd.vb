@@ -55,6 +55,7 @@ Public Class T_YearEnd
 
         ' The handler is attached here, but the timer only starts after the tax-rate step finishes
         ' processing.
+        RemoveHandler RestartTimer.Tick, AddressOf TimerEventProcessor
         AddHandler RestartTimer.Tick, AddressOf TimerEventProcessor
 
     End Sub
