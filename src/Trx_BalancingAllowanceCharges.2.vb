@@ -28,11 +28,15 @@ Partial Public Class Trx_BalancingAllowanceCharges
 
         Dim i As Integer
 
-        ' An empty grid exits here, leaving gSubCategory and gPeriod still set.
-        If dgBalancingAllowanceCharges.RowCount <= 0 Then Exit Sub
+        ' An empty grid exits here, clearing gSubCategory and gPeriod first.
+        If dgBalancingAllowanceCharges.RowCount <= 0 Then
+            gSubCategory = ""
+            gPeriod = ""
+            Exit Sub
+        End If
 
-        ' The preset path finds the first row whose SubCategoryID matches; if none does, sSubCat,
-        ' TransID and sFDescription keep their earlier values.
+        ' The preset path finds the first row whose SubCategoryID matches; if none does, the
+        ' presets are cleared and no record is loaded.
         If gSubCategory <> "" Then
 
             For i = 0 To dgBalancingAllowanceCharges.RowCount - 1
@@ -50,6 +54,12 @@ Partial Public Class Trx_BalancingAllowanceCharges
                 End If
 
             Next
+
+            If i >= dgBalancingAllowanceCharges.RowCount Then
+                gSubCategory = ""
+                gPeriod = ""
+                Exit Sub
+            End If
 
         Else
 
