@@ -82,6 +82,7 @@ Partial Public Class Trx_BalancingAllowanceCharges
                     ' The form is saved first, then marked Clean before this handler is re-entered
                     ' for Close. The second pass therefore sees no pending changes.
                     ToolBar_Click(Me.SaveToolStripButton, e)
+                    If mblnDirty <> Modified.Clean Then Exit Sub
                     mblnDirty = Modified.Clean
                     ToolBar_Click(Me.CloseToolStripButton, e)
                 End If
@@ -111,9 +112,9 @@ Partial Public Class Trx_BalancingAllowanceCharges
 
                         If cmbCatOfAsset.Items.Count < 0 Then Exit Select
                         pclsBalancingAllowanceCharges.gf_LoadFinanceLeaseDesc(Me)
-                        txtItemDesc.Text = cmbItemDesc.SelectedText
+                        txtItemDesc.Text = cmbItemDesc.Text
                     Case "cmbItemDesc"
-                        txtItemDesc.Text = cmbItemDesc.SelectedText
+                        txtItemDesc.Text = cmbItemDesc.Text
                 End Select
             End If
 
@@ -200,7 +201,7 @@ Partial Public Class Trx_BalancingAllowanceCharges
             txtBABC.Text = 0
             ' Unticking clawback rebuilds the figure from disposal and TWDV, so no clawback amount
             ' is left behind.
-            txtBABC.Text = IIf(txtQualiDisposal.Text <> "", CDbl(txtQualiDisposal.Text), 0) - IIf(txtQualiTWDV.Text <> "", CDbl(txtQualiTWDV.Text), 0)
+            txtBABC.Text = IsDBNumberNull(txtQualiDisposal.Text) - IsDBNumberNull(txtQualiTWDV.Text)
             If CDbl(txtBABC.Text) > CDbl(txtQualiCapitalAllowance.Text) Then
                 txtBABC.Text = txtQualiCapitalAllowance.Text
             End If
@@ -219,16 +220,16 @@ Partial Public Class Trx_BalancingAllowanceCharges
         ' Net carrying amount is cost less accumulated depreciation, and gain or loss is disposal
         ' less that amount. For example, cost 10,000 and depreciation 4,000 give 6,000; a disposal
         ' of 7,000 then gives a gain of 1,000. Empty boxes count as zero.
-        txtQualiNetCarryingAmount.Text = IIf(txtQualiCost.Text <> "", CDbl(txtQualiCost.Text), 0) - IIf(txtQualiAccDepreciation.Text <> "", CDbl(txtQualiAccDepreciation.Text), 0)
-        txtQualiGainLoss.Text = IIf(txtQualiDisposal.Text <> "", CDbl(txtQualiDisposal.Text), 0) - IIf(txtQualiNetCarryingAmount.Text <> "", CDbl(txtQualiNetCarryingAmount.Text), 0)
+        txtQualiNetCarryingAmount.Text = IsDBNumberNull(txtQualiCost.Text) - IsDBNumberNull(txtQualiAccDepreciation.Text)
+        txtQualiGainLoss.Text = IsDBNumberNull(txtQualiDisposal.Text) - IsDBNumberNull(txtQualiNetCarryingAmount.Text)
         ' The balancing figure is disposal less TWDV, capped at the capital allowance. Disposal
         ' 7,000 and TWDV 5,000 give 2,000; with an allowance of 1,500 it becomes 1,500.
-        txtBABC.Text = IIf(txtQualiDisposal.Text <> "", CDbl(txtQualiDisposal.Text), 0) - IIf(txtQualiTWDV.Text <> "", CDbl(txtQualiTWDV.Text), 0)
+        txtBABC.Text = IsDBNumberNull(txtQualiDisposal.Text) - IsDBNumberNull(txtQualiTWDV.Text)
         If CDbl(txtBABC.Text) > CDbl(txtQualiCapitalAllowance.Text) Then
             txtBABC.Text = txtQualiCapitalAllowance.Text
         End If
         ' The finance lease figure is TWDV less net carrying amount, e.g. 5,000 - 6,000 = -1,000.
-        txtFinLeaseCA.Text = IIf(txtQualiTWDV.Text <> "", CDbl(txtQualiTWDV.Text), 0) - IIf(txtQualiNetCarryingAmount.Text <> "", CDbl(txtQualiNetCarryingAmount.Text), 0)
+        txtFinLeaseCA.Text = IsDBNumberNull(txtQualiTWDV.Text) - IsDBNumberNull(txtQualiNetCarryingAmount.Text)
     End Sub
 
     Private Sub txtQualiCapitalAllowance_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtQualiCost.Validated, txtQualiTWDV.TextChanged, _
@@ -243,20 +244,20 @@ Partial Public Class Trx_BalancingAllowanceCharges
 
             ' Capital allowance is cost less TWDV less notional, e.g. 10,000 - 5,000 - 1,000 =
             ' 4,000. The balancing figures below are rebuilt from this new value.
-            txtQualiCapitalAllowance.Text = IIf(txtQualiCost.Text <> "", CDbl(txtQualiCost.Text), 0) - _
-                                            IIf(txtQualiTWDV.Text <> "", CDbl(txtQualiTWDV.Text), 0) - _
-                                            IIf(txtQualiNotional.Text <> "", CDbl(txtQualiNotional.Text), 0)
+            txtQualiCapitalAllowance.Text = IsDBNumberNull(txtQualiCost.Text) - _
+                                            IsDBNumberNull(txtQualiTWDV.Text) - _
+                                            IsDBNumberNull(txtQualiNotional.Text)
             ' With clawback ticked, the whole capital allowance is charged back. Without it, the
             ' disposal-based figure is used, capped at the allowance.
             If chkClawback.Checked = True Then
                 txtBABC.Text = txtQualiCapitalAllowance.Text
             Else
-                txtBABC.Text = IIf(txtQualiDisposal.Text <> "", CDbl(txtQualiDisposal.Text), 0) - IIf(txtQualiTWDV.Text <> "", CDbl(txtQualiTWDV.Text), 0)
+                txtBABC.Text = IsDBNumberNull(txtQualiDisposal.Text) - IsDBNumberNull(txtQualiTWDV.Text)
                 If CDbl(txtBABC.Text) > CDbl(txtQualiCapitalAllowance.Text) Then
                     txtBABC.Text = txtQualiCapitalAllowance.Text
                 End If
             End If
-            txtFinLeaseCA.Text = IIf(txtQualiTWDV.Text <> "", CDbl(txtQualiTWDV.Text), 0) - IIf(txtQualiNetCarryingAmount.Text <> "", CDbl(txtQualiNetCarryingAmount.Text), 0)
+            txtFinLeaseCA.Text = IsDBNumberNull(txtQualiTWDV.Text) - IsDBNumberNull(txtQualiNetCarryingAmount.Text)
         End If
     End Sub
 
@@ -269,8 +270,8 @@ Partial Public Class Trx_BalancingAllowanceCharges
         txtNonQualiAccDepreciation.Validated
         pclsBalancingAllowanceCharges.gf_Validate(Me)
 
-        txtNonQualiNetCarrying.Text = IIf(txtNonQualiCost.Text <> "", CDbl(txtNonQualiCost.Text), 0) - IIf(txtNonQualiAccDepreciation.Text <> "", CDbl(txtNonQualiAccDepreciation.Text), 0)
-        txtNonQualiGainLoss.Text = IIf(txtNonQualiDisposal.Text <> "", CDbl(txtNonQualiDisposal.Text), 0) - IIf(txtNonQualiNetCarrying.Text <> "", CDbl(txtNonQualiNetCarrying.Text), 0)
+        txtNonQualiNetCarrying.Text = IsDBNumberNull(txtNonQualiCost.Text) - IsDBNumberNull(txtNonQualiAccDepreciation.Text)
+        txtNonQualiGainLoss.Text = IsDBNumberNull(txtNonQualiDisposal.Text) - IsDBNumberNull(txtNonQualiNetCarrying.Text)
 
     End Sub
 
@@ -311,6 +312,7 @@ Partial Public Class Trx_BalancingAllowanceCharges
         pclsBalancingAllowanceCharges.gf_IntializeForm(Me, True)
 
         cmbItemDesc.Text = ditah.NewDesc
+        ditah.Dispose()
     End Sub
 
 #End Region
