@@ -75,10 +75,11 @@ Public Class Trx_BusinessLosses
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = DialogResult.Yes Then
                     ToolBar_Click(SaveToolStripButton, e)
-                    ' Marking clean before re-entering the close case means the second
-                    ' gf_CloseForm call sees no pending changes.
-                    mblnDirty = clsData.Modified.Clean
-                    ToolBar_Click(CloseToolStripButton, e)
+                    ' A successful save marks the form clean, so the second gf_CloseForm call
+                    ' sees no pending changes; otherwise the form stays open.
+                    If mblnDirty = clsData.Modified.Clean Then
+                        ToolBar_Click(CloseToolStripButton, e)
+                    End If
                 End If
 
         End Select
@@ -135,10 +136,10 @@ Public Class Trx_BusinessLosses
 
         pclsBusinessLosses.gf_Validate(Me)
         ' Total is B/F plus adjustment minus forfeited, e.g. 1000 + 200 - 50 = 1150.
-        txtTotal.Text = (IIf((txtBalBF.Text <> ""), CDbl(txtBalBF.Text), 0) + IIf((txtHistoricalAdjusment.Text <> ""), CDbl(txtHistoricalAdjusment.Text), 0)) - (IIf((txtForfeithed.Text) <> "", CDbl(txtForfeithed.Text), 0))
+        txtTotal.Text = (If((txtBalBF.Text <> ""), CDbl(txtBalBF.Text), 0) + If((txtHistoricalAdjusment.Text <> ""), CDbl(txtHistoricalAdjusment.Text), 0)) - (If((txtForfeithed.Text) <> "", CDbl(txtForfeithed.Text), 0))
         ' C/F is aggregate plus chargeable, e.g. 300 + 200 = 500; it does not use the total
         ' computed above.
-        txtBalCF.Text = (IIf((txtAggregate.Text) <> "", CDbl(txtAggregate.Text), 0) + IIf((txtChargeable.Text <> ""), CDbl(txtChargeable.Text), 0))
+        txtBalCF.Text = (If((txtAggregate.Text) <> "", CDbl(txtAggregate.Text), 0) + If((txtChargeable.Text <> ""), CDbl(txtChargeable.Text), 0))
 
     End Sub
 
