@@ -137,6 +137,7 @@ Public Class Trx_CapitalAllowanceDetail
             Case "CloseToolStripButton"
                 If gf_CloseForm(Me, mblnDirty) = Windows.Forms.DialogResult.Yes Then
                     Call ToolBar_Click(SaveToolStripButton, e)
+                    If mblnDirty <> Modified.Clean Then Exit Sub
                     ' Marking the form clean before calling Close again means the second pass sees
                     ' no pending changes and is not asked to save.
                     mblnDirty = Modified.Clean
@@ -234,7 +235,11 @@ Public Class Trx_CapitalAllowanceDetail
     End Sub
     Private Sub dgCapitalAllowance_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgCapitalAllowance.DoubleClick
         ' An empty grid has no CurrentRow to read.
-        If dgCapitalAllowance.RowCount <= 0 Then Exit Sub
+        If dgCapitalAllowance.RowCount <= 0 Then
+            gSubCategory = ""
+            gPeriod = ""
+            Exit Sub
+        End If
         If gSubCategory <> "" Then
             Dim Count As Integer
             'To get the Period that contains the selected Sub category
@@ -429,6 +434,7 @@ Public Class Trx_CapitalAllowanceDetail
             cmbDescription.Text = frmDescUpdate.NewDesc
             cmbHeader.Text = sNewDesc
         End If
+        frmDescUpdate.Dispose()
     End Sub
     Private Sub chkAll_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAll.CheckedChanged
         ' Show All disables the three filters and lists every entry.
