@@ -87,10 +87,12 @@ Public Class Trx_CapitalAllowanceSum
 
                 'Closing Form
                 If clsData.gf_CloseForm(Me, mblnDirty) = DialogResult.Yes Then
-                    ' The save is skipped if the Summary tab is selected or Save is disabled. The
-                    ' state is set to Clean before the second Close pass so that pass is not
+                    ' The save is skipped if the Summary tab is selected or Save is disabled. If the
+                    ' save is attempted but fails validation, the form stays open.
+                    ' The state is set to Clean before the second Close pass so that pass is not
                     ' treated as having unsaved changes.
                     ToolBar_Click(SaveToolStripButton, e)
+                    If tabCapitalAllowanceSum.SelectedIndex <> 0 And SaveToolStripButton.Enabled = True Then Exit Sub
                     mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
@@ -147,6 +149,8 @@ Public Class Trx_CapitalAllowanceSum
         pclsCapitalAllowanceSum.gf_RetrieveRecord(Me, sFPeriod, "")
         tabCapitalAllowanceSum.SelectTab("tabpCASum")
         gclsHistoricalAdjPeriod.gf_CheckHistoricalAdjPeriod(Me, sFPeriod)
+        ' Text set in code raises no Validated event, so the totals are recomputed here.
+        txtManualTotal3_Validated(Nothing, Nothing)
 
         bDoubleClick = False
         DeleteDirty = 1
