@@ -81,6 +81,7 @@ Public Class Trx_CurrentTaxLiabilities
 
                 If clsData.gf_CloseForm(Me, mblnDirty) = System.Windows.Forms.DialogResult.Yes Then
                     ToolBar_Click(SaveToolStripButton, e)
+                    If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                     ' Cleared before the repeat call so the second close check sees no pending
                     ' changes.
                     mblnDirty = clsData.Modified.Clean
@@ -166,17 +167,17 @@ Public Class Trx_CurrentTaxLiabilities
     Private Sub txtTotal_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtBalanceBF.Validated, txtHistoricalAdj.Validated
 
         ' Only Balance B/F and Historical Adjustment trigger this; the other amounts are disabled
-        ' and all are added, so their sign decides the effect. Empty text counts as 0, and
-        ' non-numeric text makes CDbl throw. Example: 1000 + (-200) = 800 total; 800 + 500 + 0 +
+        ' and all are added, so their sign decides the effect. Empty or non-numeric text counts
+        ' as 0. Example: 1000 + (-200) = 800 total; 800 + 500 + 0 +
         ' (-300) + (-100) = 900 C/F.
-        txtTotal.Text = If(txtBalanceBF.Text <> "", CDbl(txtBalanceBF.Text), 0) _
-                        + If(txtHistoricalAdj.Text <> "", CDbl(txtHistoricalAdj.Text), 0)
+        txtTotal.Text = If(IsNumeric(txtBalanceBF.Text), CDbl(txtBalanceBF.Text), 0) _
+                        + If(IsNumeric(txtHistoricalAdj.Text), CDbl(txtHistoricalAdj.Text), 0)
 
-        txtBalanceCF.Text = If(txtTotal.Text <> "", CDbl(txtTotal.Text), 0) _
-                             + If(txtCurrentYearProvision.Text <> "", CDbl(txtCurrentYearProvision.Text), 0) _
-                             + If(txtUnderProvision.Text <> "", CDbl(txtUnderProvision.Text), 0) _
-                             + If(txtTaxDeducted.Text <> "", CDbl(txtTaxDeducted.Text), 0) _
-                             + If(txtPaymentRecovery.Text <> "", CDbl(txtPaymentRecovery.Text), 0)
+        txtBalanceCF.Text = If(IsNumeric(txtTotal.Text), CDbl(txtTotal.Text), 0) _
+                             + If(IsNumeric(txtCurrentYearProvision.Text), CDbl(txtCurrentYearProvision.Text), 0) _
+                             + If(IsNumeric(txtUnderProvision.Text), CDbl(txtUnderProvision.Text), 0) _
+                             + If(IsNumeric(txtTaxDeducted.Text), CDbl(txtTaxDeducted.Text), 0) _
+                             + If(IsNumeric(txtPaymentRecovery.Text), CDbl(txtPaymentRecovery.Text), 0)
     End Sub
 
     Private Sub tabpTaxPayment_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabpTaxPayment.Leave
