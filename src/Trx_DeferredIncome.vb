@@ -130,6 +130,7 @@ Public Class Trx_DeferredIncome
                     ' After saving, the form is marked clean and Close is run again, so the second
                     ' pass sees no pending changes.
                     ToolBar_Click(SaveToolStripButton, e)
+                    If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                     mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
@@ -167,13 +168,13 @@ Public Class Trx_DeferredIncome
     Private Sub txtMovement_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtClosing.Validated, txtHistoricalAdj.Validated, txtBalanceBF.Validated
         ' A negative closing balance is reset to 0 before the movement is worked out, so the
         ' movement never starts from a negative closing.
-        If txtClosing.Text <> "" AndAlso CDbl(txtClosing.Text) < 0 Then txtClosing.Text = "0"
+        If IsNumeric(txtClosing.Text) AndAlso CDbl(txtClosing.Text) < 0 Then txtClosing.Text = "0"
         ' Movement is the closing balance less the historical adjustment and the balance B/F, with
         ' empty boxes counted as 0. For example, closing 500, adjustment 100 and B/F 300 give a
         ' movement of 100.
-        txtMovement.Text = If(txtClosing.Text <> "", CDbl(txtClosing.Text), 0) - _
-                            If(txtHistoricalAdj.Text <> "", CDbl(txtHistoricalAdj.Text), 0) - _
-                            If(txtBalanceBF.Text <> "", CDbl(txtBalanceBF.Text), 0)
+        txtMovement.Text = If(IsNumeric(txtClosing.Text), CDbl(txtClosing.Text), 0) - _
+                            If(IsNumeric(txtHistoricalAdj.Text), CDbl(txtHistoricalAdj.Text), 0) - _
+                            If(IsNumeric(txtBalanceBF.Text), CDbl(txtBalanceBF.Text), 0)
     End Sub
 
     Private Sub tabpNewDeferredIncome_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabpNewDeferredIncome.Leave
