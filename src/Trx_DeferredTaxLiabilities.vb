@@ -98,9 +98,10 @@ Public Class Trx_DeferredTaxLiabilities
 
             Case "CloseToolStripButton"   'Click Close
                 If clsData.gf_CloseForm(Me, mblnDirty) = DialogResult.Yes Then
-                    ' Save runs first, and the state is set to Clean before the Close branch is
-                    ' entered again.
+                    ' Save runs first, and the Close branch is entered again only when the save
+                    ' left the state Clean.
                     Me.ToolBar_Click(SaveToolStripButton, e)
+                    If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                     mblnDirty = clsData.Modified.Clean
 
                     Me.ToolBar_Click(CloseToolStripButton, e)
@@ -195,10 +196,10 @@ Public Class Trx_DeferredTaxLiabilities
     ''' </summary>
     Private Sub txtTotal_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBalBF.Validated, txtHistoricalAdj.Validated
         'Total=BalBf+HistoricalAdj
-        txtTotal.Text = IIf(txtBalBF.Text <> "", CDbl(txtBalBF.Text), 0) + IIf(txtHistoricalAdj.Text <> "", CDbl(txtHistoricalAdj.Text), 0)
+        txtTotal.Text = If(txtBalBF.Text <> "", CDbl(txtBalBF.Text), 0) + If(txtHistoricalAdj.Text <> "", CDbl(txtHistoricalAdj.Text), 0)
 
         'balance cf= total+current total
-        txtBalCF.Text = IIf(txtTotal.Text <> "", CDbl(txtTotal.Text), 0) + IIf(txtCurrentTotal.Text <> "", CDbl(txtCurrentTotal.Text), 0)
+        txtBalCF.Text = If(txtTotal.Text <> "", CDbl(txtTotal.Text), 0) + If(txtCurrentTotal.Text <> "", CDbl(txtCurrentTotal.Text), 0)
     End Sub
 
     Private Sub tabpDeferredTaxLiabilities_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabpDeferredTaxLiabilities.Leave
