@@ -68,7 +68,9 @@ Public Class Trx_DefferedTaxAssets
         Select Case tabDefferedTaxAssets.SelectedIndex
             Case 0
                 If clsData.gf_CloseForm(mblnDirty) = Windows.Forms.DialogResult.Yes Then
-                    Call ToolBar_Click(SaveToolStripButton, e)
+                    If SaveToolStripButton.Enabled AndAlso pclsDefferedTaxAssets.gf_Validate(Me) Then
+                        Call pclsDefferedTaxAssets.gf_SaveRecord(Me, sFPeriod)
+                    End If
                 End If
                 Call pclsDefferedTaxAssets.gf_IntializeForm(Me)
                 Call pclsDefferedTaxAssets.gf_ClearForm(Me)
@@ -178,6 +180,8 @@ Public Class Trx_DefferedTaxAssets
                 ' form.
                 If clsData.gf_CloseForm(Me, mblnDirty) = Windows.Forms.DialogResult.Yes Then
                     ToolBar_Click(SaveToolStripButton, e)
+                    ' Stay open when the save did not complete
+                    If mblnDirty = clsData.Modified.Dirty Then Exit Sub
                     ' Reset the Modified flag
                     mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
