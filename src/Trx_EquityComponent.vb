@@ -57,9 +57,10 @@ Public Class Trx_EquityComponent
                 End If
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = Windows.Forms.DialogResult.Yes Then
-                    ' The dirty flag is cleared before re-entering Close, so the second close
-                    ' check sees a clean form.
+                    ' Close is re-entered only when the save left the form clean, so the second
+                    ' close check sees a clean form.
                     ToolBar_Click(SaveToolStripButton, e)
+                    If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                     mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
@@ -119,7 +120,9 @@ Handles tabEquityComponent.Selected
         Select Case tabEquityComponent.SelectedIndex
             Case 0
                 If clsData.gf_CloseForm(mblnDirty) = Windows.Forms.DialogResult.Yes Then
-                    ToolBar_Click(SaveToolStripButton, e)
+                    If SaveToolStripButton.Enabled = True AndAlso pclsEquityComponent.gf_Validate(Me) = True Then
+                        pclsEquityComponent.gf_SaveRecord(Me, cmbItemDesc.Text, cmbPeriod.SelectedValue)
+                    End If
                 End If
                 pclsEquityComponent.gf_ClearForm(Me)
                 pclsEquityComponent.gf_IntializeForm(Me, False)
@@ -170,7 +173,6 @@ Handles tabEquityComponent.Selected
         ' parse as a number raises an exception here. Example: carrying 1000 less tax base 0 gives
         ' a temporary difference of 1000, and at a rate of 24 that gives a liability of 240.
         txtBFTempDiff.Text = txtBFCarryingAmount.Text - txtBFTaxBase.Text
-        txtBFLiabilities.Text = txtBFTempDiff.Text * (txtBFTaxRate.Text / 100)
 
         ' Each tax rate is copied before the liability line that reads it. Moving this copy below
         ' the liability would leave that liability on the old rate.
@@ -198,6 +200,7 @@ Handles tabEquityComponent.Selected
             txtBFTaxRate.Text = txtPrevTaxRate.Text
             txtChgTaxRate.Text = CDbl(((txtPrevTaxRate.Text - txtCurrentTaxRate.Text) / 100) * (CDbl(txtHATempDiff.Text) + CDbl(txtBFTempDiff.Text)))
         End If
+        txtBFLiabilities.Text = txtBFTempDiff.Text * (txtBFTaxRate.Text / 100)
         ' Movement is c/f less historical less b/f. Example: 1500 - 800 - 200 = 500.
         txtMovementTempDiff.Text = CDbl(txtCFTempDiff.Text) - CDbl(txtHATempDiff.Text) - CDbl(txtBFTempDiff.Text)
         txtMovementLiabilities.Text = CDbl(txtCFLiabilities.Text) - CDbl(txtHALiabilities.Text) - CDbl(txtBFLiabilities.Text)
@@ -241,5 +244,6 @@ Handles tabEquityComponent.Selected
         ' overwrite it.
         pclsEquityComponent.gf_IntializeForm(Me, True)
         Me.cmbItemDesc.Text = objDesc.NewDesc
+        objDesc.Dispose()
     End Sub
 End Class
