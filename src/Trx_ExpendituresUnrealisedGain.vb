@@ -102,9 +102,10 @@ Public Class Trx_ExpendituresUnrealisedGain
 
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = Windows.Forms.DialogResult.Yes Then
-                    ' mblnDirty is set to Clean before re-entering with the Close button, so the
-                    ' second pass hands a clean state to gf_CloseForm.
+                    ' Close is re-entered only when the save left mblnDirty Clean, so the second
+                    ' pass hands a clean state to gf_CloseForm.
                     ToolBar_Click(SaveToolStripButton, e)
+                    If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                     mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
@@ -137,15 +138,15 @@ Public Class Trx_ExpendituresUnrealisedGain
     Private Sub txtMovement_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHistoricalAdj.Validated, txtBalBf.Validated, txtClosingBalance.Validated
         ' A negative closing balance is reset to 0 before the movement is worked out, so the
         ' movement never uses a negative closing figure.
-        If CDbl(txtClosingBalance.Text) < 0 Then
+        If txtClosingBalance.Text <> "" AndAlso CDbl(txtClosingBalance.Text) < 0 Then
             txtClosingBalance.Text = "0"
         End If
         ' Movement is closing balance less historical adjustment less balance b/f, with empty
         ' boxes taken as 0; for example closing 500, adjustment 100 and b/f 300 give a movement of
         ' 100.
-        txtMovement.Text = IIf(txtClosingBalance.Text <> "", CDbl(txtClosingBalance.Text), 0) _
-            - IIf(txtHistoricalAdj.Text <> "", CDbl(txtHistoricalAdj.Text), 0) _
-            - IIf(txtBalBf.Text <> "", CDbl(txtBalBf.Text), 0)
+        txtMovement.Text = If(txtClosingBalance.Text <> "", CDbl(txtClosingBalance.Text), 0) _
+            - If(txtHistoricalAdj.Text <> "", CDbl(txtHistoricalAdj.Text), 0) _
+            - If(txtBalBf.Text <> "", CDbl(txtBalBf.Text), 0)
     End Sub
 
     Private Sub tabpNewExpendUnrealised_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabpNewExpendUnrealised.Leave
