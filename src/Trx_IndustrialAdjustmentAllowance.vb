@@ -119,6 +119,7 @@ Public Class Trx_IndustrialAdjustmentAllowance
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = vbYes Then
                     ToolBar_Click(SaveToolStripButton, e)
+                    If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                     ' Marked clean before re-entering, so the second Close pass sees no pending
                     ' changes.
                     mblnDirty = clsData.Modified.Clean
@@ -144,43 +145,43 @@ Public Class Trx_IndustrialAdjustmentAllowance
     ''' Balance C/F depends on it.
     ''' </summary>
     Private Sub txtGroupTotal1_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBalBF.Validated, txtHistoricalAdj.Validated
-        txtGroupTotal1.Text = IIf(txtBalBF.Text <> "", CDbl(txtBalBF.Text), 0) + IIf(txtHistoricalAdj.Text <> "", CDbl(txtHistoricalAdj.Text), 0)
+        txtGroupTotal1.Text = If(txtBalBF.Text <> "", CDbl(txtBalBF.Text), 0) + If(txtHistoricalAdj.Text <> "", CDbl(txtHistoricalAdj.Text), 0)
         txtGroupTotal2_Validated(Nothing, Nothing)
     End Sub
 
     Private Sub txtGroupTotal2_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGroupTotal2.Validated, txtUtilised.Validated, txtAmt.Validated, txtAmt.Validated, txtOthers.Validated, txtCurrentYear.Validated
         ' Group 2 is current-period IAA plus other adjustments, less the amount forfeited, all
         ' taken from the total column. A blank box counts as 0. Example: 1,000 + 0 - 200 = 800.
-        txtGroupTotal2.Text = (IIf(txtTotCurrentYear.Text <> "", CDbl(txtTotCurrentYear.Text), 0) + IIf(txtTotOthers.Text <> "", CDbl(txtTotOthers.Text), 0)) - IIf(txtTotAmt.Text <> "", CDbl(txtTotAmt.Text), 0)
+        txtGroupTotal2.Text = (If(txtTotCurrentYear.Text <> "", CDbl(txtTotCurrentYear.Text), 0) + If(txtTotOthers.Text <> "", CDbl(txtTotOthers.Text), 0)) - If(txtTotAmt.Text <> "", CDbl(txtTotAmt.Text), 0)
         ' Balance C/F is group 1 plus group 2, less IAA utilised. Example: 500 + 800 - 300 =
         ' 1,000. Group 1 must already be current, so txtGroupTotal1_Validated recalculates it
         ' before calling here.
-        txtGroupTotal3.Text = (IIf(txtGroupTotal1.Text <> "", CDbl(txtGroupTotal1.Text), 0) + IIf(txtGroupTotal2.Text <> "", CDbl(txtGroupTotal2.Text), 0)) - IIf(txtTotUtilised.Text <> "", CDbl(txtTotUtilised.Text), 0)
+        txtGroupTotal3.Text = (If(txtGroupTotal1.Text <> "", CDbl(txtGroupTotal1.Text), 0) + If(txtGroupTotal2.Text <> "", CDbl(txtGroupTotal2.Text), 0)) - If(txtTotUtilised.Text <> "", CDbl(txtTotUtilised.Text), 0)
     End Sub
 
     Private Sub txtCurrentYear_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCurrentYear.Validated
         ' The "Less" rows are subtracted below, so a negative entry is flipped to positive.
         ' Example: -200 becomes 200.
-        If CDbl(txtCurrentYear.Text) < 0 Then txtCurrentYear.Text = CDbl(txtCurrentYear.Text) * -1
+        If IsDBNumberNull(txtCurrentYear.Text) < 0 Then txtCurrentYear.Text = IsDBNumberNull(txtCurrentYear.Text) * -1
         ' Total column = B/F column + this period's entry. Example: 400 + 600 = 1,000.
-        txtTotCurrentYear.Text = CDbl(txtBFCurrentYear.Text) + CDbl(txtCurrentYear.Text)
+        txtTotCurrentYear.Text = IsDBNumberNull(txtBFCurrentYear.Text) + IsDBNumberNull(txtCurrentYear.Text)
         txtGroupTotal2_Validated(Nothing, Nothing)
     End Sub
 
     Private Sub txtAmt_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAmt.Validated
-        If CDbl(txtAmt.Text) < 0 Then txtAmt.Text = CDbl(txtAmt.Text) * -1
-        txtTotAmt.Text = CDbl(txtBFAmt.Text) + CDbl(txtAmt.Text)
+        If IsDBNumberNull(txtAmt.Text) < 0 Then txtAmt.Text = IsDBNumberNull(txtAmt.Text) * -1
+        txtTotAmt.Text = IsDBNumberNull(txtBFAmt.Text) + IsDBNumberNull(txtAmt.Text)
         txtGroupTotal2_Validated(Nothing, Nothing)
     End Sub
 
     Private Sub txtOthers_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtOthers.Validated
-        txtTotOthers.Text = CDbl(txtBFOthers.Text) + CDbl(txtOthers.Text)
+        txtTotOthers.Text = IsDBNumberNull(txtBFOthers.Text) + IsDBNumberNull(txtOthers.Text)
         txtGroupTotal2_Validated(Nothing, Nothing)
     End Sub
 
     Private Sub txtUtilised_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUtilised.Validated
-        If CDbl(txtUtilised.Text) < 0 Then txtUtilised.Text = CDbl(txtUtilised.Text) * -1
-        txtTotUtilised.Text = CDbl(txtBFUtilised.Text) + CDbl(txtUtilised.Text)
+        If IsDBNumberNull(txtUtilised.Text) < 0 Then txtUtilised.Text = IsDBNumberNull(txtUtilised.Text) * -1
+        txtTotUtilised.Text = IsDBNumberNull(txtBFUtilised.Text) + IsDBNumberNull(txtUtilised.Text)
         txtGroupTotal2_Validated(Nothing, Nothing)
     End Sub
 
