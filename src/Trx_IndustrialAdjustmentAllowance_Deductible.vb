@@ -131,6 +131,7 @@ Public Class Trx_IndustrialAdjustmentAllowance_Deductible
                     ' Dirty is cleared before the second Close call so that this pass sees a clean
                     ' form.
                     ToolBar_Click(SaveToolStripButton, e)
+                    If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                     mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
@@ -159,7 +160,7 @@ Public Class Trx_IndustrialAdjustmentAllowance_Deductible
     Private Sub txtGroupTotal1_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBalBF.Validated, txtHistoricalAdj.Validated
         ' An empty box counts as 0 here, so B/F 1000 with an empty historical adjustment gives
         ' 1000.
-        txtGroupTotal1.Text = IIf(txtBalBF.Text <> "", CDbl(txtBalBF.Text), 0) + IIf(txtHistoricalAdj.Text <> "", CDbl(txtHistoricalAdj.Text), 0)
+        txtGroupTotal1.Text = If(txtBalBF.Text <> "", CDbl(txtBalBF.Text), 0) + If(txtHistoricalAdj.Text <> "", CDbl(txtHistoricalAdj.Text), 0)
 
         txtGroupTotal2_Validated(Nothing, Nothing)
     End Sub
@@ -171,16 +172,17 @@ Public Class Trx_IndustrialAdjustmentAllowance_Deductible
     ''' group totals always use the new figure.
     ''' </summary>
     Private Sub txtGroupTotal2_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGroupTotal2.Validated, txtCurrentYear.Validated, txtAmt.Validated, txtAmt.Validated, txtOthers.Validated, txtUtilised.Validated
-        txtGroupTotal2.Text = (IIf(txtTotCurrentYear.Text <> "", CDbl(txtTotCurrentYear.Text), 0) + IIf(txtTotOthers.Text <> "", CDbl(txtTotOthers.Text), 0)) - _
-                                      IIf(txtTotAmt.Text <> "", CDbl(txtTotAmt.Text), 0)
+        txtGroupTotal2.Text = (If(txtTotCurrentYear.Text <> "", CDbl(txtTotCurrentYear.Text), 0) + If(txtTotOthers.Text <> "", CDbl(txtTotOthers.Text), 0)) - _
+                                      If(txtTotAmt.Text <> "", CDbl(txtTotAmt.Text), 0)
 
-        txtGroupTotal3.Text = (IIf(txtGroupTotal1.Text <> "", CDbl(txtGroupTotal1.Text), 0) + IIf(txtGroupTotal2.Text <> "", CDbl(txtGroupTotal2.Text), 0)) - _
-                        IIf(txtTotUtilised.Text <> "", CDbl(txtTotUtilised.Text), 0)
+        txtGroupTotal3.Text = (If(txtGroupTotal1.Text <> "", CDbl(txtGroupTotal1.Text), 0) + If(txtGroupTotal2.Text <> "", CDbl(txtGroupTotal2.Text), 0)) - _
+                        If(txtTotUtilised.Text <> "", CDbl(txtTotUtilised.Text), 0)
     End Sub
 
     Private Sub txtCurrentYear_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCurrentYear.Validated
         ' A negative entry is flipped to positive, so -250 becomes 250. The "Less" rows are
         ' subtracted by the formula, so the sign is fixed there and not by the user.
+        If Not IsNumeric(txtCurrentYear.Text) Then txtCurrentYear.Text = "0"
         If CDbl(txtCurrentYear.Text) < 0 Then txtCurrentYear.Text = CDbl(txtCurrentYear.Text) * -1
 
         txtTotCurrentYear.Text = CDbl(txtBFCurrentYear.Text) + CDbl(txtCurrentYear.Text)
@@ -189,6 +191,7 @@ Public Class Trx_IndustrialAdjustmentAllowance_Deductible
     End Sub
 
     Private Sub txtAmt_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAmt.Validated
+        If Not IsNumeric(txtAmt.Text) Then txtAmt.Text = "0"
         If CDbl(txtAmt.Text) < 0 Then txtAmt.Text = CDbl(txtAmt.Text) * -1
 
         txtTotAmt.Text = CDbl(txtBFAmt.Text) + CDbl(txtAmt.Text)
@@ -197,12 +200,14 @@ Public Class Trx_IndustrialAdjustmentAllowance_Deductible
     End Sub
 
     Private Sub txtOthers_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtOthers.Validated
+        If Not IsNumeric(txtOthers.Text) Then txtOthers.Text = "0"
         txtTotOthers.Text = CDbl(txtBFOthers.Text) + CDbl(txtOthers.Text)
 
         txtGroupTotal2_Validated(Nothing, Nothing)
     End Sub
 
     Private Sub txtUtilised_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUtilised.Validated
+        If Not IsNumeric(txtUtilised.Text) Then txtUtilised.Text = "0"
         If CDbl(txtUtilised.Text) < 0 Then txtUtilised.Text = CDbl(txtUtilised.Text) * -1
 
         txtTotUtilised.Text = CDbl(txtBFUtilised.Text) + CDbl(txtUtilised.Text)
