@@ -108,6 +108,9 @@ Public Class Trx_InvestmentTaxAllowance
                     ' mblnDirty is set to Clean before the re-entry, so the second pass hands
                     ' gf_CloseForm a clean form.
                     ToolBar_Click(SaveToolStripButton, e)
+                    If mblnDirty <> clsData.Modified.Clean Then
+                        Exit Select
+                    End If
                     mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
@@ -137,7 +140,7 @@ Public Class Trx_InvestmentTaxAllowance
     End Sub
     Private Sub txtGroupTot1_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHistoricalAdj.Validated, txtBalBF.Validated
         ' Empty text counts as 0. Example: B/F 5000 plus adjustment -200 gives 4800.
-        txtGroupTot1.Text = IIf(txtBalBF.Text <> "", CDbl(txtBalBF.Text), 0) + IIf(txtHistoricalAdj.Text <> "", CDbl(txtHistoricalAdj.Text), 0)
+        txtGroupTot1.Text = If(txtBalBF.Text <> "", CDbl(txtBalBF.Text), 0) + If(txtHistoricalAdj.Text <> "", CDbl(txtHistoricalAdj.Text), 0)
         txtGroupTot2_Validated(Nothing, Nothing)
     End Sub
 
@@ -145,41 +148,41 @@ Public Class Trx_InvestmentTaxAllowance
     Private Sub txtGroupTot2_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCurrentYear.Validated, txtUtilised.Validated, txtOther.Validated, txtAmount.Validated, txtAmount.Validated, txtGroupTot2.Validated
         ' Group 2 = current year + other - forfeited, and group 3 = group 1 + group 2 - utilised.
         ' Example: 3000 + 0 - 500 = 2500, then 4800 + 2500 - 1000 = 6300.
-        txtGroupTot2.Text = (IIf(txtTotCurrentYear.Text <> "", CDbl(txtTotCurrentYear.Text), 0) + IIf(txtTotOther.Text <> "", CDbl(txtTotOther.Text), 0) - IIf(txtTotAmount.Text <> "", CDbl(txtTotAmount.Text), 0))
-        txtGroupTot3.Text = (IIf(txtGroupTot1.Text <> "", CDbl(txtGroupTot1.Text), 0) + IIf(txtGroupTot2.Text <> "", CDbl(txtGroupTot2.Text), 0) - IIf(txtTotUtilised.Text <> "", CDbl(txtTotUtilised.Text), 0))
+        txtGroupTot2.Text = (If(txtTotCurrentYear.Text <> "", CDbl(txtTotCurrentYear.Text), 0) + If(txtTotOther.Text <> "", CDbl(txtTotOther.Text), 0) - If(txtTotAmount.Text <> "", CDbl(txtTotAmount.Text), 0))
+        txtGroupTot3.Text = (If(txtGroupTot1.Text <> "", CDbl(txtGroupTot1.Text), 0) + If(txtGroupTot2.Text <> "", CDbl(txtGroupTot2.Text), 0) - If(txtTotUtilised.Text <> "", CDbl(txtTotUtilised.Text), 0))
     End Sub
     Private Sub txtCurrentYear_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCurrentYear.Validated
         ' Stored as a positive figure; the group totals do the subtracting. These lines read the
-        ' text with CDbl directly, so the box must hold a number.
-        If CDbl(txtCurrentYear.Text) < 0 Then
-            txtCurrentYear.Text = CDbl(txtCurrentYear.Text) * -1
+        ' text with IsDBNumberNull, so an empty box counts as 0.
+        If IsDBNumberNull(txtCurrentYear.Text) < 0 Then
+            txtCurrentYear.Text = IsDBNumberNull(txtCurrentYear.Text) * -1
         End If
         ' Example: B/F 1000 plus this period's 2000 gives 3000. The group totals are recomputed
         ' afterwards, so they are correct whichever Validated handler runs first.
-        txtTotCurrentYear.Text = CDbl(txtBFCurrentYear.Text) + CDbl(txtCurrentYear.Text)
+        txtTotCurrentYear.Text = IsDBNumberNull(txtBFCurrentYear.Text) + IsDBNumberNull(txtCurrentYear.Text)
         txtGroupTot2_Validated(Nothing, Nothing)
     End Sub
 
     Private Sub txtAmt_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAmount.Validated
-        If CDbl(txtAmount.Text) < 0 Then
-            txtAmount.Text = CDbl(txtAmount.Text) * -1
+        If IsDBNumberNull(txtAmount.Text) < 0 Then
+            txtAmount.Text = IsDBNumberNull(txtAmount.Text) * -1
         End If
-        txtTotAmount.Text = CDbl(txtBFAmount.Text) + CDbl(txtAmount.Text)
+        txtTotAmount.Text = IsDBNumberNull(txtBFAmount.Text) + IsDBNumberNull(txtAmount.Text)
         txtGroupTot2_Validated(Nothing, Nothing)
     End Sub
 
 
     Private Sub txtOthers_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtOther.Validated
         ' Unlike the other inputs, this one is not made positive.
-        txtTotOther.Text = CDbl(txtBFOther.Text) + CDbl(txtOther.Text)
+        txtTotOther.Text = IsDBNumberNull(txtBFOther.Text) + IsDBNumberNull(txtOther.Text)
         txtGroupTot2_Validated(Nothing, Nothing)
     End Sub
 
     Private Sub txtUtilised_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUtilised.Validated
-        If CDbl(txtUtilised.Text) < 0 Then
-            txtUtilised.Text = CDbl(txtUtilised.Text) * -1
+        If IsDBNumberNull(txtUtilised.Text) < 0 Then
+            txtUtilised.Text = IsDBNumberNull(txtUtilised.Text) * -1
         End If
-        txtTotUtilised.Text = CDbl(txtBFUtilised.Text) + CDbl(txtUtilised.Text)
+        txtTotUtilised.Text = IsDBNumberNull(txtBFUtilised.Text) + IsDBNumberNull(txtUtilised.Text)
         txtGroupTot2_Validated(Nothing, Nothing)
     End Sub
 
