@@ -108,6 +108,7 @@ Public Class Trx_InvestmentTaxAllowance_Deductible
                     ' Marked clean before the Close case runs again, so the second pass sees no
                     ' pending changes.
                     Call ToolBar_Click(SaveToolStripButton, e)
+                    If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                     mblnDirty = clsData.Modified.Clean
                     Call ToolBar_Click(CloseToolStripButton, e)
                 End If
@@ -140,7 +141,7 @@ Public Class Trx_InvestmentTaxAllowance_Deductible
     Private Sub txtGroupTot1_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBalBF.Validated, txtHistoricalAdj.Validated
         ' Group total 1 is balance B/F plus historical adjustment; 1000 and 200 give 1200. Groups
         ' 2 and 3 are then redone because group total 3 builds on this.
-        txtGroupTot1.Text = VB.IIf(txtBalBF.Text <> "", CDbl(txtBalBF.Text), 0) + VB.IIf(txtHistoricalAdj.Text <> "", CDbl(txtHistoricalAdj.Text), 0)
+        txtGroupTot1.Text = If(txtBalBF.Text <> "", CDbl(txtBalBF.Text), 0) + If(txtHistoricalAdj.Text <> "", CDbl(txtHistoricalAdj.Text), 0)
         txtGroupTot2_Validated(Nothing, Nothing)
     End Sub
 
@@ -153,32 +154,32 @@ Public Class Trx_InvestmentTaxAllowance_Deductible
         ' forfeited. Group total 3 is group total 1 plus group total 2 less total utilised, so
         ' group total 2 must be set first. With totals 1200, current 500, other 0, forfeited 100
         ' and utilised 300, group total 2 is 400 and group total 3 is 1300.
-        txtGroupTot2.Text = VB.IIf(txtTotCurrentYear.Text <> "", CDbl(txtTotCurrentYear.Text), 0) + VB.IIf(txtTotOther.Text <> "", CDbl(txtTotOther.Text), 0) - VB.IIf(txtTotAmount.Text <> "", CDbl(txtTotAmount.Text), 0)
-        txtGroupTot3.Text = VB.IIf(txtGroupTot1.Text <> "", CDbl(txtGroupTot1.Text), 0) + VB.IIf(txtGroupTot2.Text <> "", CDbl(txtGroupTot2.Text), 0) - VB.IIf(txtTotUtilised.Text <> "", CDbl(txtTotUtilised.Text), 0)
+        txtGroupTot2.Text = If(txtTotCurrentYear.Text <> "", CDbl(txtTotCurrentYear.Text), 0) + If(txtTotOther.Text <> "", CDbl(txtTotOther.Text), 0) - If(txtTotAmount.Text <> "", CDbl(txtTotAmount.Text), 0)
+        txtGroupTot3.Text = If(txtGroupTot1.Text <> "", CDbl(txtGroupTot1.Text), 0) + If(txtGroupTot2.Text <> "", CDbl(txtGroupTot2.Text), 0) - If(txtTotUtilised.Text <> "", CDbl(txtTotUtilised.Text), 0)
 
     End Sub
    
     Private Sub txtCurrentYear_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCurrentYear.Validated
         ' Negative entries are made positive because the group totals already subtract forfeited
         ' and utilised amounts.
-        If txtCurrentYear.Text < 0 Then txtCurrentYear.Text = txtCurrentYear.Text * -1
-        txtTotCurrentYear.Text = CDbl(txtBFCurrentYear.Text) + CDbl(txtCurrentYear.Text)
+        If txtCurrentYear.Text <> "" AndAlso CDbl(txtCurrentYear.Text) < 0 Then txtCurrentYear.Text = CDbl(txtCurrentYear.Text) * -1
+        txtTotCurrentYear.Text = If(txtBFCurrentYear.Text <> "", CDbl(txtBFCurrentYear.Text), 0) + If(txtCurrentYear.Text <> "", CDbl(txtCurrentYear.Text), 0)
         txtGroupTot2_Validated(Nothing, Nothing)
     End Sub
 
     Private Sub txtAmt_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAmount.Validated
-        If txtAmount.Text < 0 Then txtAmount.Text = txtAmount.Text * -1
-        txtTotAmount.Text = CDbl(txtBFAmount.Text) + CDbl(txtAmount.Text)
+        If txtAmount.Text <> "" AndAlso CDbl(txtAmount.Text) < 0 Then txtAmount.Text = CDbl(txtAmount.Text) * -1
+        txtTotAmount.Text = If(txtBFAmount.Text <> "", CDbl(txtBFAmount.Text), 0) + If(txtAmount.Text <> "", CDbl(txtAmount.Text), 0)
         txtGroupTot2_Validated(Nothing, Nothing)
     End Sub
 
     Private Sub txtOthers_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtOther.Validated
-        txtTotOther.Text = CDbl(txtBFOther.Text) + CDbl(txtOther.Text)
+        txtTotOther.Text = If(txtBFOther.Text <> "", CDbl(txtBFOther.Text), 0) + If(txtOther.Text <> "", CDbl(txtOther.Text), 0)
         txtGroupTot2_Validated(Nothing, Nothing)
     End Sub
     Private Sub txtUtilised_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUtilised.Validated
-        If txtUtilised.Text < 0 Then txtUtilised.Text = txtUtilised.Text * -1
-        txtTotUtilised.Text = CDbl(txtBFUtilised.Text) + CDbl(txtUtilised.Text)
+        If txtUtilised.Text <> "" AndAlso CDbl(txtUtilised.Text) < 0 Then txtUtilised.Text = CDbl(txtUtilised.Text) * -1
+        txtTotUtilised.Text = If(txtBFUtilised.Text <> "", CDbl(txtBFUtilised.Text), 0) + If(txtUtilised.Text <> "", CDbl(txtUtilised.Text), 0)
         txtGroupTot2_Validated(Nothing, Nothing)
     End Sub
 
