@@ -103,6 +103,7 @@ Public Class Trx_NonDeductibleExpensesPD
                     ' Marks the form clean before re-entering with Close, so gf_CloseForm sees the
                     ' saved state. The recursion ends only when it stops returning Yes.
                     ToolBar_Click(SaveToolStripButton, e)
+                    If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                     mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
@@ -138,7 +139,7 @@ Public Class Trx_NonDeductibleExpensesPD
             If clsData.gf_CloseForm(mblnDirty) = Windows.Forms.DialogResult.Yes Then
                 ToolBar_Click(SaveToolStripButton, e)
             End If
-            mblnDirty = clsData.Modified.Dirty
+            mblnDirty = clsData.Modified.Clean
         End If
     End Sub
 End Class
