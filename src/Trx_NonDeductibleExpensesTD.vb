@@ -118,9 +118,10 @@ Public Class Trx_NonDeductibleExpensesTD
             Case "CloseToolStripButton"
                 Select Case clsData.gf_CloseForm(Me, mblnDirty)
                     Case Windows.Forms.DialogResult.Yes
-                        ' After saving, the flag is set Clean and the Close branch runs again with
-                        ' that flag.
+                        ' The Close branch runs again only when the save left the flag Clean;
+                        ' otherwise the form stays open.
                         ToolBar_Click(SaveToolStripButton, e)
+                        If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                         mblnDirty = clsData.Modified.Clean
                         ToolBar_Click(CloseToolStripButton, e)
                 End Select
@@ -164,6 +165,6 @@ Public Class Trx_NonDeductibleExpensesTD
         ' own.
         If CloseToolStripButton.Pressed Then Exit Sub
         If clsData.gf_CloseForm(mblnDirty) = Windows.Forms.DialogResult.Yes Then ToolBar_Click(SaveToolStripButton, e)
-        mblnDirty = clsData.Modified.Dirty
+        mblnDirty = clsData.Modified.Clean
     End Sub
 End Class
