@@ -100,6 +100,7 @@ Public Class Trx_PaymentRecoveryTax
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = DialogResult.Yes Then
                     Call ToolBar_Click(Me.SaveToolStripButton, e)
+                    If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                     ' Marked clean before closing again so the second pass does not ask a second
                     ' time.
                     mblnDirty = clsData.Modified.Clean
@@ -117,7 +118,9 @@ Public Class Trx_PaymentRecoveryTax
         Select Case tabPaymentRecoveryTax.SelectedIndex
             Case 0
                 If clsData.gf_CloseForm(mblnDirty) = DialogResult.Yes Then
-                    ToolBar_Click(Me.SaveToolStripButton, e)
+                    If SaveToolStripButton.Enabled AndAlso pclsPaymentRecoveryTax.gf_Validate(Me) Then
+                        Call pclsPaymentRecoveryTax.gf_SaveRecord(Me, TransID)
+                    End If
                 End If
                 Call pclsPaymentRecoveryTax.gf_IntializeForm(Me)
                 Call pclsPaymentRecoveryTax.gf_ClearForm(Me)
