@@ -58,6 +58,7 @@ Public Class Trx_ProfitLossBeforeTax
             Case "CloseToolStripButton"
                 If gf_CloseForm(Me, mblnDirty) = DialogResult.Yes Then
                     ToolBar_Click(SaveToolStripButton, e)
+                    If mblnDirty <> Modified.Clean Then Exit Sub
                     mblnDirty = Modified.Clean
                     ' Clean is set before re-entering, so the second pass hands Clean rather than
                     ' Dirty to gf_CloseForm.
