@@ -125,11 +125,12 @@ Public Class Trx_ReinvestmentAllowance_Deductible
 
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = DialogResult.Yes Then
-                    ' Saves, clears the dirty flag, then runs Close again so the second pass sees
-                    ' a clean form.
+                    ' Saves, then runs Close again only when the save left the form clean, so the
+                    ' second pass sees a clean form.
                     ToolBar_Click(SaveToolStripButton, e)
-                    mblnDirty = clsData.Modified.Clean
-                    ToolBar_Click(CloseToolStripButton, e)
+                    If mblnDirty = clsData.Modified.Clean Then
+                        ToolBar_Click(CloseToolStripButton, e)
+                    End If
                 End If
 
         End Select
@@ -167,32 +168,32 @@ Public Class Trx_ReinvestmentAllowance_Deductible
     Private Sub txtCurrentYear_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCurrentYear.Validated
         ' Negative entries become zero before the total is built; the other adjustment is not
         ' clamped.
-        If CDbl(txtCurrentYear.Text) < 0 Then
+        If IsDBNumberNull(txtCurrentYear.Text) < 0 Then
             txtCurrentYear.Text = "0"
         End If
         ' Each total is the B/F column plus the current column, e.g. 200 B/F + 300 current = 500.
-        txtTotCurrentYear.Text = CDbl(txtBFCurrentYear.Text) + CDbl(txtCurrentYear.Text)
+        txtTotCurrentYear.Text = IsDBNumberNull(txtBFCurrentYear.Text) + IsDBNumberNull(txtCurrentYear.Text)
         CalGroupTotal()
     End Sub
 
     Private Sub txtForfeithed_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtForfeithed.Validated
-        If CDbl(txtForfeithed.Text) < 0 Then
+        If IsDBNumberNull(txtForfeithed.Text) < 0 Then
             txtForfeithed.Text = "0"
         End If
-        txtTotForfeithed.Text = CDbl(txtBFForfeithed.Text) + CDbl(txtForfeithed.Text)
+        txtTotForfeithed.Text = IsDBNumberNull(txtBFForfeithed.Text) + IsDBNumberNull(txtForfeithed.Text)
         CalGroupTotal()
     End Sub
 
     Private Sub txtOthers_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtOthers.Validated
-        txtTotOthers.Text = CDbl(txtBFOthers.Text) + CDbl(txtOthers.Text)
+        txtTotOthers.Text = IsDBNumberNull(txtBFOthers.Text) + IsDBNumberNull(txtOthers.Text)
         CalGroupTotal()
     End Sub
 
     Private Sub txtUtilised_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUtilised.Validated
-        If CDbl(txtUtilised.Text) < 0 Then
+        If IsDBNumberNull(txtUtilised.Text) < 0 Then
             txtUtilised.Text = "0"
         End If
-        txtTotUtilised.Text = CDbl(txtBFUtilised.Text) + CDbl(txtUtilised.Text)
+        txtTotUtilised.Text = IsDBNumberNull(txtBFUtilised.Text) + IsDBNumberNull(txtUtilised.Text)
 
         CalGroupTotal()
     End Sub
@@ -203,7 +204,7 @@ Public Class Trx_ReinvestmentAllowance_Deductible
     ''' utilised 300 = 1250 carried forward.
     ''' </summary>
     Private Sub CalGroupTotal()
-        txtGrpAmt1.Text = CDbl(txtHistoricalAdj.Text) + CDbl(txtBalBF.Text)
+        txtGrpAmt1.Text = IsDBNumberNull(txtHistoricalAdj.Text) + IsDBNumberNull(txtBalBF.Text)
         txtGrpAmt2.Text = CDbl(txtTotCurrentYear.Text) + CDbl(txtTotOthers.Text) - CDbl(txtTotForfeithed.Text)
         txtGrpAmt3.Text = CDbl(txtGrpAmt1.Text) + CDbl(txtGrpAmt2.Text) - CDbl(txtTotUtilised.Text)
     End Sub
