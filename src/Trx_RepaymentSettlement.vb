@@ -95,6 +95,7 @@ Public Class Trx_RepaymentSettlement
                     ' The flag is cleared before the second Close call, so gf_CloseForm receives
                     ' Clean on that pass.
                     ToolBar_Click(SaveToolStripButton, e)
+                    If mblnDirty = clsData.Modified.Dirty Then Exit Sub
                     mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
@@ -219,18 +220,18 @@ Public Class Trx_RepaymentSettlement
     Private Sub txtTotalQuali_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtInterestQuali.Validated, txtPrincipalQuali.Validated
 
         ' Negative amounts are reset to 0 before the total is taken.
-        If CType(txtInterestQuali.Text, Double) < 0 Then txtInterestQuali.Text = "0"
-        If CType(txtPrincipalQuali.Text, Double) < 0 Then txtPrincipalQuali.Text = "0"
+        If IsDBNumberNull(txtInterestQuali.Text) < 0 Then txtInterestQuali.Text = "0"
+        If IsDBNumberNull(txtPrincipalQuali.Text) < 0 Then txtPrincipalQuali.Text = "0"
 
         ' Worked example: principal 1200 and interest 300 give a total of 1500.
-        txtTotalQuali.Text = IIf(txtPrincipalQuali.Text <> "", CType(txtPrincipalQuali.Text, Double), 0) + IIf(txtInterestQuali.Text <> "", CType(txtInterestQuali.Text, Double), 0)
+        txtTotalQuali.Text = IsDBNumberNull(txtPrincipalQuali.Text) + IsDBNumberNull(txtInterestQuali.Text)
     End Sub
 
     Private Sub txtTotalNonQuali_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPrincipalNonQuali.Validated, txtInterestNonQuali.Validated
-        If CType(txtInterestNonQuali.Text, Double) < 0 Then txtInterestNonQuali.Text = "0"
-        If CType(txtPrincipalNonQuali.Text, Double) < 0 Then txtPrincipalNonQuali.Text = "0"
+        If IsDBNumberNull(txtInterestNonQuali.Text) < 0 Then txtInterestNonQuali.Text = "0"
+        If IsDBNumberNull(txtPrincipalNonQuali.Text) < 0 Then txtPrincipalNonQuali.Text = "0"
 
-        txtTotalNonQuali.Text = IIf(txtPrincipalNonQuali.Text <> "", CType(txtPrincipalNonQuali.Text, Double), 0) + IIf(txtInterestNonQuali.Text <> "", CType(txtInterestNonQuali.Text, Double), 0)
+        txtTotalNonQuali.Text = IsDBNumberNull(txtPrincipalNonQuali.Text) + IsDBNumberNull(txtInterestNonQuali.Text)
 
     End Sub
 
