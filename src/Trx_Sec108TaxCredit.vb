@@ -202,9 +202,10 @@ Public Class Trx_Sec108TaxCredit
                 'Check whether Data Modified or not
                 'refer gf_CloseForm function in clsData.
                 If clsData.gf_CloseForm(Me, mblnDirty) = Windows.Forms.DialogResult.Yes Then
-                    ' Saves first, then marks the form clean so the recursive close call sees no
-                    ' pending changes.
+                    ' Saves first; the form closes only when the save left it clean, so the
+                    ' recursive close call sees no pending changes.
                     ToolBar_Click(SaveToolStripButton, e)
+                    If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                     mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
 
@@ -241,22 +242,22 @@ Public Class Trx_Sec108TaxCredit
 
         ' Negative current additions and utilisations are reset to zero. Balance B/F and
         ' historical adjustment are left as entered.
-        If txtAddition.Text < 0 Then txtAddition.Text = "0"
-        If txtUtilised.Text < 0 Then txtUtilised.Text = "0"
+        If txtAddition.Text <> "" AndAlso txtAddition.Text < 0 Then txtAddition.Text = "0"
+        If txtUtilised.Text <> "" AndAlso txtUtilised.Text < 0 Then txtUtilised.Text = "0"
 
         ' Each blank operand counts as zero, so a cleared box does not stop the totals from being
         ' computed.
-        txtTotAddition.Text = IIf(txtBFAddition.Text <> "", CDbl(txtBFAddition.Text), 0) + IIf(txtAddition.Text <> "", CDbl(txtAddition.Text), 0)
+        txtTotAddition.Text = If(txtBFAddition.Text <> "", CDbl(txtBFAddition.Text), 0) + If(txtAddition.Text <> "", CDbl(txtAddition.Text), 0)
 
-        txtTotUtilised.Text = IIf(txtBfUtilised.Text <> "", CDbl(txtBfUtilised.Text), 0) + IIf(txtUtilised.Text <> "", CDbl(txtUtilised.Text), 0)
+        txtTotUtilised.Text = If(txtBfUtilised.Text <> "", CDbl(txtBfUtilised.Text), 0) + If(txtUtilised.Text <> "", CDbl(txtUtilised.Text), 0)
 
-        txtGroupTot1.Text = IIf(txtBalBF.Text <> "", CDbl(txtBalBF.Text), 0) + IIf(txtHistoricalAdjustment.Text <> "", CDbl(txtHistoricalAdjustment.Text), 0)
+        txtGroupTot1.Text = If(txtBalBF.Text <> "", CDbl(txtBalBF.Text), 0) + If(txtHistoricalAdjustment.Text <> "", CDbl(txtHistoricalAdjustment.Text), 0)
 
         ' Balance C/F = (Balance B/F + Historical Adjustment) + total additions - total utilised.
         ' For example, 1000 + 200 = 1200, additions 300 B/F + 500 current = 800, utilised 100 +
         ' 400 = 500, giving 1200 + 800 - 500 = 1500. This reads the boxes filled above, so it must
         ' stay last.
-        txtGroupTot2.Text = IIf(txtGroupTot1.Text <> "", CDbl(txtGroupTot1.Text), 0) + IIf(txtTotAddition.Text <> "", CDbl(txtTotAddition.Text), 0) - IIf(txtTotUtilised.Text <> "", CDbl(txtTotUtilised.Text), 0)
+        txtGroupTot2.Text = If(txtGroupTot1.Text <> "", CDbl(txtGroupTot1.Text), 0) + If(txtTotAddition.Text <> "", CDbl(txtTotAddition.Text), 0) - If(txtTotUtilised.Text <> "", CDbl(txtTotUtilised.Text), 0)
 
     End Sub
 
