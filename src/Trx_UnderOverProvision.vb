@@ -70,11 +70,12 @@ Public Class Trx_UnderOverProvision
                 End If
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = DialogResult.Yes Then
-                    ' Save runs first. The form is then marked Clean so that the second Close pass
+                    ' Save runs first. A successful save marks the form Clean, so the second Close pass
                     ' hands Clean to gf_CloseForm.
                     Call ToolBar_Click(SaveToolStripButton, e)
-                    mblnDirty = clsData.Modified.Clean
-                    Call ToolBar_Click(CloseToolStripButton, e)
+                    If mblnDirty = clsData.Modified.Clean Then
+                        Call ToolBar_Click(CloseToolStripButton, e)
+                    End If
                 End If
         End Select
     End Sub
