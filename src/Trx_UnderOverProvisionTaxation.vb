@@ -124,6 +124,9 @@ Public Class Trx_UnderOverProvisionTaxation
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = DialogResult.Yes Then
                     ToolBar_Click(SaveToolStripButton, e)
+                    If mblnDirty = clsData.Modified.Dirty Then
+                        Exit Sub
+                    End If
                     mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
@@ -141,7 +144,9 @@ Public Class Trx_UnderOverProvisionTaxation
             Case 0
                 'on selected of Summary. Check clsData.Modified of "new under/over provision" tab if its dirty prompt to save and so on
                 If clsData.gf_CloseForm(mblnDirty) = DialogResult.Yes Then
-                    ToolBar_Click(SaveToolStripButton, e)
+                    If SaveToolStripButton.Enabled AndAlso pclsUnderOverProvisionTaxation.gf_Validate(Me) Then
+                        pclsUnderOverProvisionTaxation.gf_SaveRecord(Me, TransID)
+                    End If
                 End If
                 pclsUnderOverProvisionTaxation.gf_IntializeForm(Me)
                 pclsUnderOverProvisionTaxation.gf_ClearForm(Me)
