@@ -520,11 +520,15 @@ Public Class clsBalancingAllowanceCharges : Inherits clsData
             'Trx_BalancingAllowanceCharges
             If inForm.txtItemDesc.Text = "" Then
                 ' A blank txtItemDesc is an error only when cmbItemDesc is hidden. When the combo
-                ' is in use, this check does not look at its text.
+                ' is in use, its text is checked below instead.
                 If inForm.cmbItemDesc.Visible = False Then
                     mdiMain.ErrorProvider.SetError(inForm.txtItemDesc, clsError.resourcesError.GetString("FinanceLeaveItemDesc"))
                     gf_Validate = False
                 End If
+            End If
+            If inForm.cmbItemDesc.Visible = True AndAlso inForm.cmbItemDesc.Text = "" Then
+                mdiMain.ErrorProvider.SetError(inForm.cmbItemDesc, clsError.resourcesError.GetString("FinanceLeaveItemDesc"))
+                gf_Validate = False
             End If
             ' Accumulated depreciation may not exceed cost. Example: cost 1,000 with depreciation
             ' 1,200 fails.
@@ -604,8 +608,8 @@ Public Class clsBalancingAllowanceCharges : Inherits clsData
                 Call retrieveCFQualiAndNon((inForm.cmbCatOfAsset.SelectedValue), (inForm.cmbPeriod.SelectedValue), dTotalBalance, True)
                 Call .RetrieveSubCategoryThreshold((inForm.cmbCatOfAsset.SelectedValue), bThresholdActive, dThreshold)
             End With
-            ' Set after the lookups. If CDbl fails on the cost text below, the handler runs and
-            ' the result stays True.
+            ' Set after the lookups. If an error occurs below, the handler runs and the result
+            ' stays True.
             gf_ThresholdValidate = True
 
             If bDelete = False Then
@@ -613,7 +617,7 @@ Public Class clsBalancingAllowanceCharges : Inherits clsData
                     ' On save the balance less this qualifying cost may not exceed the threshold.
                     ' Example: balance 10,000, cost 3,000 and threshold 6,000 give 7,000 > 6,000,
                     ' which fails.
-                    If dTotalBalance - CDbl(inForm.txtQualiCost.Text) > dThreshold Then
+                    If dTotalBalance - clsExtended.IsDBNumberNull(inForm.txtQualiCost.Text) > dThreshold Then
                         mdiMain.ErrorProvider.SetError(inForm.txtQualiCost, clsError.resourcesError.GetString("RestrictDisposalToThreshold"))
                         gf_ThresholdValidate = False
                     End If
@@ -622,7 +626,7 @@ Public Class clsBalancingAllowanceCharges : Inherits clsData
                 If bThresholdActive = True Then
                     ' On delete the cost is added back instead. Example: balance 4,000, cost 3,000
                     ' and threshold 6,000 give 7,000 > 6,000, which fails.
-                    If dTotalBalance + CDbl(inForm.txtQualiCost.Text) > dThreshold Then
+                    If dTotalBalance + clsExtended.IsDBNumberNull(inForm.txtQualiCost.Text) > dThreshold Then
                         gf_ThresholdValidate = False
                     End If
                 End If
@@ -988,12 +992,12 @@ Public Class clsBalancingAllowanceCharges : Inherits clsData
 
             sSql = "SELECT DISTINCT M_FinanceLeaseCreditor.ItemDescription As Description " & _
                    "FROM M_FinanceLeaseCreditor INNER JOIN " & _
-                   "M_SubCategory ON M_FinanceLeaseCreditor.SubCategoryID = M_SubCategory.SubCategoryID INNER JOIN " & _
+                   "M_SubCategory ON M_FinanceLeaseCreditor.SubCategoryID = M_SubCategory.SubCategoryID LEFT JOIN " & _
                    "Trx_BalanceAllowanceCharges_Main ON M_SubCategory.SubCategoryID = Trx_BalanceAllowanceCharges_Main.SubCategoryID " & _
+                   "AND Trx_BalanceAllowanceCharges_Main.CompanyID='" & gCompanyID & "' " & _
                    "WHERE M_SubCategory.TypeOfFinancingCode = 'FINTYPE3' " & _
                    "AND M_SubCategory.CompanyID ='" & gCompanyID & "' AND " & _
                    "M_FinanceLeaseCreditor.CompanyID='" & gCompanyID & "' AND " & _
-                   "Trx_BalanceAllowanceCharges_Main.CompanyID='" & gCompanyID & "' AND " & _
                    " M_SubCategory.SubCategoryId='" & SqlText(inForm.cmbCatOfAsset.SelectedValue) & "'" & _
                    "UNION ALL " & _
                    "SELECT DISTINCT Trx_BalanceAllowanceCharges_Main.Description " & _
@@ -1144,7 +1148,7 @@ Public Class clsBalancingAllowanceCharges : Inherits clsData
         Dim sSql As String
         Dim ds As DataSet
 
-        sSql = "SELECT TypeOfFinancingCode FROM M_SubCategory WHERE SubCategoryID ='" & SqlText(sSubCategory) & "'"
+        sSql = "SELECT TypeOfFinancingCode FROM M_SubCategory WHERE CompanyID ='" & gCompanyID & "' AND SubCategoryID ='" & SqlText(sSubCategory) & "'"
         ds = clsConnection.gf_ExecuteDataset(sSql)
         GetFinanceType = ""
         With ds.Tables(0)
