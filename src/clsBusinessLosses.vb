@@ -125,7 +125,7 @@ Public Class clsBusinessLosses
                 prmYear.Value = sYear
             Else
                 sSQL = "Finproc_Trx_GeneralValueInsert"
-                prmYear.Value = gCurrentYear
+                prmYear.Value = sYear
             End If
 
             prmCompanyId.Value = gCompanyID
@@ -141,7 +141,7 @@ Public Class clsBusinessLosses
                 prmYear.Value = sYear
             Else
                 sSQL = "Finproc_Trx_GeneralValueInsert"
-                prmYear.Value = gCurrentYear
+                prmYear.Value = sYear
             End If
 
             prmCompanyId.Value = gCompanyID
@@ -150,6 +150,7 @@ Public Class clsBusinessLosses
             prmDesc.Value = "Business forfeited"
             prmAmount.Value = clsExtended.IsDBNumberNull(inForm.txtForfeithed.Text)
             clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sSQL, prmCompanyId, prmYear, prmPeriod, prmCode, prmDesc, prmAmount, Nothing)
+            gf_SaveRecord = True
 
         Catch ex As Exception
             gclsError.gf_ErrorHandler(ex, True)
