@@ -162,6 +162,7 @@ Public Class clsCapitalAllowance
 
             'Execute procedure
             clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sProcName, prmCompanyID, prmClassID, prmFiscalYear, prmDescription, prmInitialAllowanceRate, prmAnnualAllowanceRate, IIf(sClassID = "", prmClassIDRet, Nothing)) 'prmClassIDRet is passed only for insert procedure
+            gf_SaveRecord = True
         Catch exp As Exception
             ' The handler takes over, so a failed insert or update does not reach the caller as an
             ' exception.
@@ -189,11 +190,10 @@ Public Class clsCapitalAllowance
                 ' Only the first row is used. If no row matches, the text boxes keep their
                 ' previous values.
                 With dtsCapitalAllowance.Tables(0).Rows(0)
-                    ' A DBNull column cannot convert to String. It throws and ends up in the
-                    ' handler.
-                    inForm.txtNameOfClass.Text = .Item("Description")
-                    inForm.txtIARate.Text = .Item("InitialAllowanceRate")
-                    inForm.txtAARate.Text = .Item("AnnualAllowanceRate")
+                    ' A DBNull column is shown as an empty string.
+                    inForm.txtNameOfClass.Text = .Item("Description").ToString
+                    inForm.txtIARate.Text = .Item("InitialAllowanceRate").ToString
+                    inForm.txtAARate.Text = .Item("AnnualAllowanceRate").ToString
                 End With
             End If
         Catch exp As Exception
