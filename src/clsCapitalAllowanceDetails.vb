@@ -268,6 +268,7 @@ Public Class clsCapitalAllowanceDetails
                 End Select
                 clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sSql, ocParameter, osParameter, ofmParameter, onParameter, otrxIDParameter, oitmnoParameter, oTrxtypeParameter, oFixedParameter, oQltBFParameter, oResBFParameter, Nothing)
             Next
+            gf_SaveRecord = True
 
         Catch ex As Exception
             gclsError.gf_ErrorHandler(ex)
