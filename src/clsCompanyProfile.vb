@@ -85,6 +85,7 @@ Public Class clsCompanyProfile
             Application.Restart()
 
         Catch ex As Exception
+            gclsError.gf_ErrorHandler(ex, True)
 
         End Try
 
@@ -420,6 +421,7 @@ Public Class clsCompanyProfile
 
         Catch ex As Exception
             gclsError.gf_ErrorHandler(ex, False)
+            gf_Validate = False
         End Try
 
 
