@@ -133,6 +133,7 @@ Public Class clsCompanySelection
                     mdiMain.Text = "Main Menu "
                     mdiMain.Text = mdiMain.Text & "     [" & gCompanyName & "]"
 
+                    gf_RetrieveRecord = True
                     DR = Nothing
                 End If
             End With
@@ -152,6 +153,7 @@ Public Class clsCompanySelection
             End With
 
         Catch ex As Exception
+            gf_RetrieveRecord = False
             gclsError.gf_ErrorHandler(ex, True)
 
         End Try
