@@ -156,7 +156,7 @@ Public Class clsComputationDepreciation
             End If
 
             With inForm.ProgressBar
-                .Maximum = iRow
+                .Maximum = inForm.dgComputationOfDep.RowCount
             End With
 
             Dim iRowCount As Integer
@@ -179,6 +179,7 @@ Public Class clsComputationDepreciation
                     ' *********************************************************
                     'to retrieve threshold of the subcategoryid
                     dAdditionQuantifying = 0
+                    dAdditionNonQuantifying = 0
 
                     'Note - Calculation of adiition depends on the gDepAsset value and gDepDisposal value.
                     RetrieveSubCategoryThreshold(inForm.dgComputationOfDep.Rows(iCount).Cells("SubCategoryID").Value, sUseThreshold, dThresholdAmt, dDepreciationRatePercentage, dDepreciationRateDenominator, dDepreciationRateNumerator)
@@ -309,7 +310,7 @@ Public Class clsComputationDepreciation
                     rsData = clsConnection.gf_ExecuteDataset("Select * From M_QualifyingAndNon_Main Where CompanyID ='" & gCompanyID & "' AND SubCategoryID ='" & inForm.dgComputationOfDep.Rows(iCount).Cells("SubCategoryID").Value & "' AND FiscalYear ='" & gCurrentYear & "' AND CAST(FiscalMonth as int)='" & inForm.dgComputationOfDep.Rows(iCount).Cells("FiscalMonth").Value & "'")
 
                     If rsData.Tables(0).Rows.Count > 0 Then
-                        sSql = "UPDATE M_QualifyingAndNon_Main SET Addition =" & dAdditionQuantifying & _
+                        sSql = "UPDATE M_QualifyingAndNon_Main SET Addition =" & dAdditionQuantifying.ToString(System.Globalization.CultureInfo.InvariantCulture) & _
                             " WHERE" & vbTab & "CompanyID ='" & gCompanyID & "'" & " AND " _
                             & "SubCategoryID = '" & inForm.dgComputationOfDep.Rows(iCount).Cells("SubCategoryID").Value & "' AND " _
                             & " FiscalYear ='" & gCurrentYear & "' AND " _
@@ -317,7 +318,7 @@ Public Class clsComputationDepreciation
                             & " DataType ='QUALIFYING' AND CodeType ='AP'"
                         clsConnection.gf_ExecuteDataset(sSql)
 
-                        sSql = "UPDATE M_QualifyingAndNon_Main SET Addition =" & dAdditionNonQuantifying & _
+                        sSql = "UPDATE M_QualifyingAndNon_Main SET Addition =" & dAdditionNonQuantifying.ToString(System.Globalization.CultureInfo.InvariantCulture) & _
                             " WHERE" & vbTab & "CompanyID ='" & gCompanyID & "'" & " AND " _
                             & "SubCategoryID = '" & inForm.dgComputationOfDep.Rows(iCount).Cells("SubCategoryID").Value & "' AND " _
                             & " FiscalYear ='" & gCurrentYear & "' AND " _
@@ -388,7 +389,7 @@ Public Class clsComputationDepreciation
 
                 End If
 
-                inForm.ProgressBar.Increment(iCount)
+                inForm.ProgressBar.Increment(1)
             Next
 
         Catch ex As Exception
@@ -527,8 +528,8 @@ Public Class clsComputationDepreciation
 
     ''' <summary>
     ''' Returns the amount already held for one subcategory, period, DataType and CodeType, built
-    ''' from the main rows, the transfer details and the brought-forward totals. Returns 0 on any
-    ''' exception.
+    ''' from the main rows, the transfer details and the brought-forward totals. Any exception is
+    ''' passed on to the caller.
     ''' </summary>
     Public Function retrieveCFQualiAndNon(ByRef sSubCategory As String, ByRef sFiscalMonth As String, ByRef sDataType As String, ByRef sCodeType As String, Optional ByRef sExcludeAddition As Boolean = False) As Double
         ' ************************************************************************************************
@@ -718,10 +719,9 @@ Public Class clsComputationDepreciation
 
 
         Catch ex As Exception
-            ' On failure the caller receives 0, which makes its cap the full carried-forward
+            ' Passed on, so the caller reports it once and stops instead of using a partial
             ' amount.
-            retrieveCFQualiAndNon = 0
-            gclsError.gf_ErrorHandler(ex, False)
+            Throw
         End Try
 
     End Function
