@@ -30,7 +30,7 @@ Public Class clsConnection
                 While ex.Message.GetHashCode <> 0
                     System.Threading.Thread.Sleep(5000)
                     ex = Nothing 'RESET EXCEPTION
-                    Dim oResult As Object = gf_ExecuteStoredProcedureDataSet(commandType, commandText, commandParameters)
+                    Dim oResult As Object = SqlHelper.ExecuteDataset(strConnection, commandText, commandParameters)
                     If ex Is Nothing Then
                         Return DirectCast(oResult, DataSet)
                     End If
@@ -76,6 +76,7 @@ Public Class clsConnection
                 M_SeverReg.ShowDialog()
             End If
         Catch bError As Exception
+            fsReadXml.Close()
             gclsError.gf_ErrorHandler(bError, True)
             Return False
         End Try
@@ -123,6 +124,7 @@ Public Class clsConnection
 
             Return True
         Catch bError As Exception
+            fsReadXml.Close()
             SelCompLoadConnectionInfomation = False
             gclsError.gf_ErrorHandler(bError, True)
         End Try
