@@ -184,7 +184,7 @@ Public Class clsCurrentTaxLiabilities
                 ParamFiscalYear.Value = sYear
             Else
                 sStoredProcedure = "Finproc_Trx_GeneralValueInsert"
-                ParamFiscalYear.Value = gCurrentYear
+                ParamFiscalYear.Value = sYear
 
             End If
 
@@ -197,6 +197,7 @@ Public Class clsCurrentTaxLiabilities
 
             clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sStoredProcedure, ParamCompanyID, _
                       ParamFiscalYear, ParamFiscalMonth, ParamCode, ParamDescription, ParamAmount, Nothing)
+            gf_SaveRecord = True
 
 
         Catch ex As Exception
