@@ -344,11 +344,13 @@ Public MustInherit Class clsData
     Public Shared Function gf_CloseForm(ByVal inForm As Form, ByVal blnDirty As Modified) As DialogResult
 
         Dim tabCtl As TabControl
+        Dim prevIndex As Integer = -1
         Dim ctrl As Control
         For Each ctrl In inForm.Controls
             Select Case True
                 Case TypeOf ctrl Is FMerge_TabControl
                     tabCtl = CType(ctrl, TabControl)
+                    prevIndex = tabCtl.SelectedIndex
                     tabCtl.SelectedIndex = -1
                     Exit For
             End Select
@@ -378,7 +380,7 @@ Public MustInherit Class clsData
                         inForm.Show()
                         inForm.Refresh()
                         Try
-                            tabCtl.SelectedIndex = 1
+                            tabCtl.SelectedIndex = prevIndex
                         Catch ex As Exception
 
                         End Try
@@ -500,6 +502,10 @@ Public MustInherit Class clsData
                 mdiMain.FinDeferHelp.SetHelpKeyword(mdiMain, frmObject.Text.TrimEnd(" "))
             End If
 
+            If Count <> "" Then
+                frmObject.Dispose()
+            End If
+
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
         End Try
@@ -519,8 +525,8 @@ Public MustInherit Class clsData
         End If
 
         frmName.MaximizeBox = False
-        frmName.Show()
         frmName.StartPosition = FormStartPosition.Manual
+        frmName.Show()
         frmName.Activate()
 
     End Sub
