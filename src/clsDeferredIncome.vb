@@ -262,13 +262,14 @@ Public Class clsDeferredIncome
         End If
 
         prmCompanyIDDt.Value = gCompanyID
-        prmFYear.Value = gCurrentYear
+        prmFYear.Value = inForm.cmbFinancialYear.SelectedValue
         prmFMonth.Value = (inForm.cmbPeriod.SelectedValue)
         prmHistoricalAdj.Value = clsExtended.IsDBNumberNull(inForm.txtHistoricalAdj.Text)
         prmClosingBalance.Value = clsExtended.IsDBNumberNull(inForm.txtClosing.Text)
 
         clsConnection.gf_ExecuteStoredProcedure(Data.CommandType.StoredProcedure, strProc, _
         New SqlParameter() {prmCompanyIDDt, prmFYear, prmFMonth, prmAccCode, prmHistoricalAdj, prmClosingBalance, Nothing})
+        gf_SaveRecord = True
     End Function
 
     Public Overloads Function gf_DeleteRecord(ByRef inForm As Trx_DeferredIncome)
