@@ -77,6 +77,7 @@ Public Class clsDescriptionUpdate
             End Select
 
             NewDesc = inform.txtNewDesc.Text
+            gf_SaveRecord = True
         Catch ex As Exception
             gclsError.gf_ErrorHandler("InvalidName", MessageBoxButtons.OK, MessageBoxIcon.Information, True)
             Exit Function
