@@ -175,8 +175,8 @@ Public Class clsDoubleDeductNonTax
             End Try
         End If
 
-        ' The row is written under gCurrentYear, the year the grid and the period list are loaded
-        ' for, while the delete above uses the year combo's value.
+        ' The row is written under the year combo's value, the same year the check and delete
+        ' above use.
         mode = "Finproc_Trx_DoubleDeductNonTaxPDInsert"
 
         If AccCode = "0" Then
@@ -186,7 +186,7 @@ Public Class clsDoubleDeductNonTax
         End If
 
         param_FiscalCompanyID.Value = gCompanyID
-        param_FiscalYear.Value = gCurrentYear
+        param_FiscalYear.Value = inForm.cmbFinancialYear.SelectedValue
         param_FiscalMonth.Value = inForm.cmbPeriod.SelectedValue
 
         ' The amount goes through clsExtended.IsDBNumberNull before being sent as text.
@@ -194,6 +194,7 @@ Public Class clsDoubleDeductNonTax
 
         clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, mode, param_FiscalCompanyID, param_FiscalYear, param_FiscalMonth, _
                                     param_AccCode, param_Amount, Nothing)
+        gf_SaveRecord = True
 
 
     End Function
