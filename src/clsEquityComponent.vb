@@ -575,8 +575,8 @@ Public Class clsEquityComponent
             L_sSPYear = New SqlClient.SqlParameter("@sYear", SqlDbType.NVarChar, 20)
             L_sSPPeriod = New SqlClient.SqlParameter("@sPeriod", SqlDbType.NVarChar, 20)
             L_sSPCompanyID = New SqlClient.SqlParameter("@sCompanyID", SqlDbType.NVarChar, 20)
-            L_sSPFromItemDesc = New SqlClient.SqlParameter("@sFromItemDesc", SqlDbType.NVarChar, 20)
-            L_sSPToItemDesc = New SqlClient.SqlParameter("@sToItemDesc", SqlDbType.NVarChar, 20)
+            L_sSPFromItemDesc = New SqlClient.SqlParameter("@sFromItemDesc", SqlDbType.NVarChar, 100)
+            L_sSPToItemDesc = New SqlClient.SqlParameter("@sToItemDesc", SqlDbType.NVarChar, 100)
             L_FilterMatrix = New SqlClient.SqlParameter("@bReturnResult", SqlDbType.Bit)
 
             If RptType = "Details" Then
