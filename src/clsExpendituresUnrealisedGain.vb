@@ -299,7 +299,7 @@ Public Class clsExpendituresUnrealisedGain
             paramAccCode.Value = CInt(AccCode)
         End If
         paramTrxCompanyID.Value = gCompanyID
-        paramFiscalYear.Value = gCurrentYear
+        paramFiscalYear.Value = inForm.cmbFinancialYear.SelectedValue
         paramFiscalMonth.Value = inForm.cmbPeriod.SelectedValue
 
 
@@ -310,6 +310,7 @@ Public Class clsExpendituresUnrealisedGain
         clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sTempStoreProcedureName, _
                                                     New SqlParameter() {paramTrxCompanyID, paramFiscalYear, paramFiscalMonth, _
                                                                         paramAccCode, paramHistoricalAdjustment, paramClosingBalance, Nothing})
+        gf_SaveRecord = True
     End Function
 
     ''' <summary>
