@@ -121,6 +121,8 @@ Public Class clsExport
             Catch e As Exception
                 Dim sTmp As String
                 sTmp = e.ToString
+                If Directory.Exists(sDBPath) Then Return True
+                gclsError.gf_ErrorHandler(e, True)
                 Return False
             End Try
         Else
