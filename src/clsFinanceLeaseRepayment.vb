@@ -289,6 +289,7 @@ Public Class clsFinanceLeaseRepayment
             ' Runs only after the main and detail writes, using the form's current subcategory,
             ' period, item and type.
             UpdateFinanceLeaseCreditor(inForm)
+            gf_SaveRecord = True
         Catch ex As Exception
             gclsError.gf_ErrorHandler(ex, True)
         End Try
@@ -303,7 +304,7 @@ FinishOff:
         ElseIf sRetrieveType = "SubCategory" Then
             ' While a combo is being bound, SelectedValue can be the DataRowView itself rather
             ' than the ValueMember column. The subcategory filter is skipped in that state.
-            If inForm.cmbMainCat.SelectedValue.ToString.Equals("System.Data.DataRowView") Then
+            If inForm.cmbMainCat.SelectedValue Is Nothing OrElse inForm.cmbMainCat.SelectedValue.ToString.Equals("System.Data.DataRowView") Then
             Else
                 FilterFinanceTypeSubCatComboBox(inForm, inForm.cmbMainCat.SelectedValue)
             End If
@@ -538,7 +539,7 @@ FinishOff:
             prmCompanyID = New SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
             prmFiscalYear = New SqlParameter("@FiscalYear", SqlDbType.NVarChar, 20)
             prmFiscalMonth = New SqlParameter("@FiscalMonth", SqlDbType.NVarChar, 20)
-            prmItemDesc = New SqlParameter("@ItemDescription", SqlDbType.NVarChar, 40)
+            prmItemDesc = New SqlParameter("@ItemDescription", SqlDbType.NVarChar, 100)
 
             sSql = "Movement_Trx_FinanceLeaseRepayment"
 
