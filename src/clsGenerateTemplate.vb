@@ -42,6 +42,7 @@ Public Class clsGenerateTemplate
 #Region "Export Template"
     Public Function ExportData(ByRef inForm As T_GenerateTemplate) As Boolean
 
+        Dim sTarget As String = inForm.txtLocation.Text & "\" & inForm.txtFileName.Text & ".xls"
         Try
 
             If CheckFolderExists(inForm.txtLocation.Text) Then
@@ -76,12 +77,17 @@ Public Class clsGenerateTemplate
                 gf_CloseForm(inForm, Modified.Clean)
 
                 importproc.Start()
+                importproc.Dispose()
             End If
 
         Catch ex As Exception
-            ' Every exception, not only an existing file, shows the FileExist message.
+            ' Only an existing target file shows the FileExist message; other errors show their own message.
             inForm.ProgressBar.Value = 0
-            gclsError.gf_ErrorHandler("FileExist", MessageBoxButtons.OK, MessageBoxIcon.Asterisk, True)
+            If TypeOf ex Is IOException AndAlso File.Exists(sTarget) Then
+                gclsError.gf_ErrorHandler("FileExist", MessageBoxButtons.OK, MessageBoxIcon.Asterisk, True)
+            Else
+                gclsError.gf_ErrorHandler(ex, True)
+            End If
 
         End Try
 
@@ -89,8 +95,8 @@ Public Class clsGenerateTemplate
     End Function
 
     ''' <summary>
-    ''' Returns True when the folder already exists or was created. Returns False if creating the
-    ''' folder or setting its permissions throws, even if the folder was made.
+    ''' Returns True when the folder already exists or was created. Returns False if the folder
+    ''' could not be created.
     ''' </summary>
     Public Function CheckFolderExists(ByVal sDBPath As String)
 
@@ -107,7 +113,8 @@ Public Class clsGenerateTemplate
                 bExist = True
             Catch ex As Exception
                 Dim errorMessage As String = ex.ToString
-                bExist = False
+                bExist = Directory.Exists(sDBPath)
+                If Not bExist Then gclsError.gf_ErrorHandler(ex, True)
             End Try
         Else
             'no need to create folder, it has already been created'
