@@ -105,7 +105,7 @@ Public Class clsHistoricalAdjPeriod
                     Or inCtrl.Controls(iCount).Name = "txtNonQualiACHistoricalAdj" Or inCtrl.Controls(iCount).Name = "txtQualiDepHistoricalAdj" _
                     Or inCtrl.Controls(iCount).Name = "txtNonQualiDepHistoricalAdj" Or inCtrl.Controls(iCount).Name = "txtQualiPPHistoricalAdj" _
                     Or inCtrl.Controls(iCount).Name = "txtNonPPHistoricalAdj" Or inCtrl.Controls(iCount).Name = "txtQualiISHistoricalAdj" _
-                    Or inCtrl.Controls(iCount).Name = "txtNonQualiISHistoricalAdj" Or inCtrl.Controls(iCount).Name = "txtHistoricalAdjustment" Or inCtrl.Name = "txtQualiGroupTot1" Then
+                    Or inCtrl.Controls(iCount).Name = "txtNonQualiISHistoricalAdj" Or inCtrl.Controls(iCount).Name = "txtHistoricalAdjustment" Or inCtrl.Controls(iCount).Name = "txtQualiGroupTot1" Then
                     t = inCtrl.Controls(iCount)
                     If CDbl(sFiscalMonth) <> 1 Then
                         t.Visible = False
@@ -286,7 +286,7 @@ Public Class clsHistoricalAdjPeriod
                     Or inCtrl.Controls(iCount).Name = "txtNonQualiACHistoricalAdj" Or inCtrl.Controls(iCount).Name = "txtQualiDepHistoricalAdj" _
                     Or inCtrl.Controls(iCount).Name = "txtNonQualiDepHistoricalAdj" Or inCtrl.Controls(iCount).Name = "txtQualiPPHistoricalAdj" _
                     Or inCtrl.Controls(iCount).Name = "txtNonPPHistoricalAdj" Or inCtrl.Controls(iCount).Name = "txtQualiISHistoricalAdj" _
-                    Or inCtrl.Controls(iCount).Name = "txtNonQualiISHistoricalAdj" Or inCtrl.Controls(iCount).Name = "txtHistoricalAdjustment" Or inCtrl.Name = "txtQualiGroupTot1" Then
+                    Or inCtrl.Controls(iCount).Name = "txtNonQualiISHistoricalAdj" Or inCtrl.Controls(iCount).Name = "txtHistoricalAdjustment" Or inCtrl.Controls(iCount).Name = "txtQualiGroupTot1" Then
                     t = inCtrl.Controls(iCount)
                     t.Enabled = False
                 ElseIf TypeOf inCtrl.Controls(iCount) Is System.Windows.Forms.Panel Then
