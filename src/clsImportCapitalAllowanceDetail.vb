@@ -156,11 +156,11 @@ Public Class clsImportCapitalAllowanceDetail
                     ' insert. Only the subcategory missing: it is created under the found
                     ' category. Only the subcategory found: the import stops. Both found: the IDs
                     ' from the last checks are used.
-                    pf_InsertMainCategoryRecord(IsDBStrNull(lDataTable.Rows(nCount)(0)), sCategoryID)
-                    pf_InsertSubCategoryRecord(IsDBStrNull(lDataTable.Rows(nCount)(1)), sCategoryID, IsDBStrNull(lDataTable.Rows(nCount)(2)), sSubCategoryID)
+                    If Not pf_InsertMainCategoryRecord(IsDBStrNull(lDataTable.Rows(nCount)(0)), sCategoryID) Then Return False
+                    If Not pf_InsertSubCategoryRecord(IsDBStrNull(lDataTable.Rows(nCount)(1)), sCategoryID, IsDBStrNull(lDataTable.Rows(nCount)(2)), sSubCategoryID) Then Return False
                 ElseIf pf_CheckIsMainCategoryExits(IsDBStrNull(lDataTable.Rows(nCount)(0)), sCategoryID) And
                     Not pf_CheckIsSubCategoryExits(IsDBStrNull(lDataTable.Rows(nCount)(1)), sSubCategoryID, sCategoryID) Then
-                    pf_InsertSubCategoryRecord(IsDBStrNull(lDataTable.Rows(nCount)(1)), sCategoryID, IsDBStrNull(lDataTable.Rows(nCount)(2)), sSubCategoryID)
+                    If Not pf_InsertSubCategoryRecord(IsDBStrNull(lDataTable.Rows(nCount)(1)), sCategoryID, IsDBStrNull(lDataTable.Rows(nCount)(2)), sSubCategoryID) Then Return False
                 ElseIf Not pf_CheckIsMainCategoryExits(IsDBStrNull(lDataTable.Rows(nCount)(0)), sCategoryID) And
                     pf_CheckIsSubCategoryExits(IsDBStrNull(lDataTable.Rows(nCount)(1)), sSubCategoryID, sCategoryID) Then
                     ' Returns False here without calling the error handler; rows stored before
@@ -306,9 +306,11 @@ Public Class clsImportCapitalAllowanceDetail
             sParamDescription.Value = Trim(sCategoryDesc)
             clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sSPName, sParamCategoryID, sParamCompanyID, sParamDescription, sParamCategoryIDRet)
             sCategoryId = IsDBStrNull(sParamCategoryIDRet.Value)
+            Return True
 
         Catch ex As Exception
             Call gclsError.gf_ErrorHandler(ex, True)
+            Return False
         End Try
     End Function
 
@@ -371,8 +373,10 @@ Public Class clsImportCapitalAllowanceDetail
                                                     sParamDepreciationRateNumerator, sParamThresholdAmount, sParamUseThreshold, _
                                                     sParamRestrictCarryForward, sParamSubCategoryIDRet)
             sSubCategoryID = sParamSubCategoryIDRet.Value
+            Return True
         Catch ex As Exception
             Call gclsError.gf_ErrorHandler(ex, True)
+            Return False
         End Try
     End Function
 
@@ -697,8 +701,9 @@ Public Class clsImportCapitalAllowanceDetail
             Next
             lDataTable = Nothing
         Catch ex As Exception
-            ' No message is shown for an exception here; the caller only sees False.
+            ' An exception is reported through the handler and the caller sees False.
             pf_ImportCapitalAllowanceDetailRecordValidation = False
+            Call gclsError.gf_ErrorHandler(ex, True)
 
         End Try
     End Function
@@ -766,29 +771,30 @@ Public Class clsImportCapitalAllowanceDetail
             sItemRet = New SqlClient.SqlParameter("@ItemNoRet", SqlDbType.VarChar, 20)
             sUseFormula = New SqlClient.SqlParameter("@UseFormula", SqlDbType.Bit)
 
-            ' Finds an existing item by subcategory, header and description within the current
-            ' company and year, whatever the period. The same item imported for several periods
-            ' therefore shares one TrxID and ItemNo. If several rows match, the first is used.
-            dsExisted = clsConnection.gf_ExecuteDataset("SELECT Trx_CapitalAllowance_Main.TrxID,Trx_CapitalAllowance_Detail.ItemNo FROM Trx_CapitalAllowance_Main INNER JOIN Trx_CapitalAllowance_Detail " & _
-                                                        "ON Trx_CapitalAllowance_Main.TrxID = Trx_CapitalAllowance_Detail.TrxID WHERE Trx_CapitalAllowance_Main.SubCategoryID='" & sSubCategory & "' " & _
-                                                        " AND Trx_CapitalAllowance_Main.Header='" & pf_SqlText(sHeader) & "' AND Trx_CapitalAllowance_Detail.Description='" & pf_SqlText(sDescription) & "' " & _
+            ' Finds an existing main record by subcategory and header, and its item by
+            ' description, within the current company and year, whatever the period. The same item
+            ' imported for several periods therefore shares one TrxID and ItemNo. If several rows
+            ' match, the first is used.
+            dsExisted = clsConnection.gf_ExecuteDataset("SELECT Trx_CapitalAllowance_Main.TrxID,Trx_CapitalAllowance_Detail.ItemNo FROM Trx_CapitalAllowance_Main LEFT JOIN Trx_CapitalAllowance_Detail " & _
+                                                        "ON Trx_CapitalAllowance_Main.TrxID = Trx_CapitalAllowance_Detail.TrxID AND Trx_CapitalAllowance_Detail.Description='" & pf_SqlText(sDescription) & "' WHERE Trx_CapitalAllowance_Main.SubCategoryID='" & sSubCategory & "' " & _
+                                                        " AND Trx_CapitalAllowance_Main.Header='" & pf_SqlText(sHeader) & "' " & _
                                                         " AND Trx_CapitalAllowance_Main.CompanyID = '" & gCompanyID & "' " & _
-                                                         " AND Trx_CapitalAllowance_Main.FiscalYear = '" & gCurrentYear & "' ")
+                                                         " AND Trx_CapitalAllowance_Main.FiscalYear = '" & gCurrentYear & "' ORDER BY Trx_CapitalAllowance_Detail.ItemNo DESC")
 
             ' Cleared for each row; a blank value means the detail item is new.
             sItemNo = ""
 
             nRowCount = dsExisted.Tables(0).Rows.Count
 
-            ' New item: the main record is inserted and its TrxID comes back through the output
-            ' parameter. Existing item: the main record is updated under its TrxID.
+            ' No main record: it is inserted and its TrxID comes back through the output
+            ' parameter. Existing main record: it is updated under its TrxID.
             If nRowCount = 0 Then
                 sSPName = "Finproc_Trx_CapitalAllowance_MainInsert"
                 sTrxIDRet.Direction = ParameterDirection.Output
                 sTrxID.Value = ""
             Else
                 sSPName = "Finproc_Trx_CapitalAllowance_MainUpdate"
-                sItemNo = dsExisted.Tables(0).Rows(0)("ItemNo")
+                sItemNo = IsDBStrNull(dsExisted.Tables(0).Rows(0)("ItemNo"))
                 sTrxID.Value = dsExisted.Tables(0).Rows(0)("TrxID")
             End If
             sCompanyID.Value = gCompanyID
@@ -842,11 +848,11 @@ Public Class clsImportCapitalAllowanceDetail
             dsExisted.Dispose()
 
 
-            ' Checks whether this item already has subdetail for the chosen period and year. The
+            ' Checks whether this item already has subdetail for the chosen period and current year. The
             ' result matters only for an existing item.
             dsExisted = clsConnection.gf_ExecuteDataset("SELECT * FROM Trx_CapitalAllowance_SubDetail WHERE " & _
                                                         "TrxID ='" & sTrxID.Value & "' AND " & "ItemNo='" & sItemNo & "' AND " & _
-                                                        "CAST(FiscalMonth as int)='" & inform.cmbPeriod.SelectedValue & "' " & " AND FiscalYear='" & inform.cmbYear.SelectedValue & "' AND " & _
+                                                        "CAST(FiscalMonth as int)='" & inform.cmbPeriod.SelectedValue & "' " & " AND FiscalYear='" & gCurrentYear & "' AND " & _
                                                         "CompanyID='" & gCompanyID & "'")
 
             If dsExisted.Tables(0).Rows.Count > 0 Then
