@@ -99,10 +99,10 @@ Public Class clsImportQualifyingAndNon
 
             For lint = 0 To ldtb.Rows.Count - 1
                 If pf_CheckIsMainCategoryExits(IsDBStrNull(ldtb.Rows(lint).Item(0)), sCategoryId) = False And pf_CheckIsSubCategoryExits(IsDBStrNull(ldtb.Rows(lint).Item(1)), sSubCategoryId, IsDBStrNull(ldtb.Rows(lint).Item(2)), sCategoryId) = False Then
-                    pf_InsertMainCategoryRecord(IsDBStrNull(ldtb.Rows(lint).Item(0)), sCategoryId)
-                    pf_InsertSubCategoryRecord(inform, IsDBStrNull(ldtb.Rows(lint).Item(1)), sCategoryId, IsDBStrNull(ldtb.Rows(lint).Item(2)), sSubCategoryId, IsDBStrNull(ldtb.Rows(lint).Item(3)), IsDBStrNull(ldtb.Rows(lint).Item(4)), IsDBStrNull(ldtb.Rows(lint).Item(5)), IsDBNumberNull(ldtb.Rows(lint).Item(6)), IsDBStrNull(ldtb.Rows(lint).Item(7)), IsDBStrNull(ldtb.Rows(lint).Item(8)))
+                    If pf_InsertMainCategoryRecord(IsDBStrNull(ldtb.Rows(lint).Item(0)), sCategoryId) = False Then Return False
+                    If pf_InsertSubCategoryRecord(inform, IsDBStrNull(ldtb.Rows(lint).Item(1)), sCategoryId, IsDBStrNull(ldtb.Rows(lint).Item(2)), sSubCategoryId, IsDBStrNull(ldtb.Rows(lint).Item(3)), IsDBStrNull(ldtb.Rows(lint).Item(4)), IsDBStrNull(ldtb.Rows(lint).Item(5)), IsDBNumberNull(ldtb.Rows(lint).Item(6)), IsDBStrNull(ldtb.Rows(lint).Item(7)), IsDBStrNull(ldtb.Rows(lint).Item(8))) = False Then Return False
                 ElseIf pf_CheckIsMainCategoryExits(IsDBStrNull(ldtb.Rows(lint).Item(0)), sCategoryId) = True And pf_CheckIsSubCategoryExits(IsDBStrNull(ldtb.Rows(lint).Item(1)), sSubCategoryId, IsDBStrNull(ldtb.Rows(lint).Item(2)), sCategoryId) = False Then
-                    pf_InsertSubCategoryRecord(inform, IsDBStrNull(ldtb.Rows(lint).Item(1)), sCategoryId, IsDBStrNull(ldtb.Rows(lint).Item(2)), sSubCategoryId, IsDBStrNull(ldtb.Rows(lint).Item(3)), IsDBStrNull(ldtb.Rows(lint).Item(4)), IsDBStrNull(ldtb.Rows(lint).Item(5)), IsDBNumberNull(ldtb.Rows(lint).Item(6)), IsDBStrNull(ldtb.Rows(lint).Item(7)), IsDBStrNull(ldtb.Rows(lint).Item(8)))
+                    If pf_InsertSubCategoryRecord(inform, IsDBStrNull(ldtb.Rows(lint).Item(1)), sCategoryId, IsDBStrNull(ldtb.Rows(lint).Item(2)), sSubCategoryId, IsDBStrNull(ldtb.Rows(lint).Item(3)), IsDBStrNull(ldtb.Rows(lint).Item(4)), IsDBStrNull(ldtb.Rows(lint).Item(5)), IsDBNumberNull(ldtb.Rows(lint).Item(6)), IsDBStrNull(ldtb.Rows(lint).Item(7)), IsDBStrNull(ldtb.Rows(lint).Item(8))) = False Then Return False
                 ElseIf pf_CheckIsMainCategoryExits(IsDBStrNull(ldtb.Rows(lint).Item(0)), sCategoryId) = True And pf_CheckIsSubCategoryExits(IsDBStrNull(ldtb.Rows(lint).Item(1)), sSubCategoryId, IsDBStrNull(ldtb.Rows(lint).Item(2)), sCategoryId) = True Then
                     If pf_UpdateSubCategoryRecord(inform, IsDBStrNull(ldtb.Rows(lint).Item(1)), sCategoryId, IsDBStrNull(ldtb.Rows(lint).Item(2)), sSubCategoryId, IsDBStrNull(ldtb.Rows(lint).Item(3)), IsDBStrNull(ldtb.Rows(lint).Item(4)), IsDBStrNull(ldtb.Rows(lint).Item(5)), IsDBStrNull(ldtb.Rows(lint).Item(6)), IsDBStrNull(ldtb.Rows(lint).Item(7)), IsDBStrNull(ldtb.Rows(lint).Item(8))) = False Then
                         Return False
@@ -216,6 +216,7 @@ Public Class clsImportQualifyingAndNon
             gf_ExecuteStoredProcedure(CommandType.StoredProcedure, strProcessName, prmCategoryID, prmCompanyId, prmCategoryDesc, prmCategoryIdRet)
 
             sCategoryId = IsDBStrNull(prmCategoryIdRet.Value)
+            pf_InsertMainCategoryRecord = True
 
         Catch ex As Exception
             gclsError.gf_ErrorHandler(ex, True)
@@ -306,6 +307,7 @@ Public Class clsImportQualifyingAndNon
 
             gf_ExecuteStoredProcedure(CommandType.StoredProcedure, strProcessName, prmSubCategoryID, prmCompanyId, prmTypeOfFinancing, prmSubCategoryDesc, prmCategoryID, prmDepreciationRatePercentage, prmDepreciationRateDenominator, prmDepreciationRateNumerator, prmThresholdAmmt, prmUseThreshold, prmRestrictCarryForward, prmSubCategoryIdRet)
             sSubCategoryID = prmSubCategoryIdRet.Value
+            pf_InsertSubCategoryRecord = True
 
         Catch ex As Exception
             gclsError.gf_ErrorHandler(ex, True)
@@ -624,7 +626,7 @@ Public Class clsImportQualifyingAndNon
                     End If
                 End If
 
-                If IsDBStrNull(ldtb.Rows(lintI).Item(4)) <> "" Then
+                If IsDBStrNull(ldtb.Rows(lintI).Item(5)) <> "" Then
                     If IsDBStrNull(ldtb.Rows(lintI).Item(5)) > 10000000000000 Then
                         gclsError.gf_ErrorHandler("Invalid Value,Please enter value less than 13 digits, " & vbCrLf & "at row " & lintI + 2 & " in Depreciation Rate (2)", MessageBoxButtons.OK, MessageBoxIcon.Error, False)
                         pf_ImportQualiAndNonRecordValidation = False
@@ -875,6 +877,7 @@ Public Class clsImportQualifyingAndNon
 
         Catch ex As Exception
             Pf_ImportQualiAndNonRecordValidation = False
+            gclsError.gf_ErrorHandler(ex, True)
         End Try
     End Function
     Private Function pf_CalculateCF(ByRef sSubCategoryId As String, ByRef sCategoryId As String, ByVal FiscalYear As String, ByVal FiscalMonth As String, ByVal HisAdj As Double, ByVal Additons As Double, ByVal Treshold As Double, ByVal i As Integer, ByRef inform As T_ImportQualifyingAndNon) As Boolean
@@ -909,12 +912,12 @@ Public Class clsImportQualifyingAndNon
 
             End If
             lds.Dispose()
-            sqlstr = "SELECT (ISNULL(Amount,0) * -1)  as Trans1 FROM M_QualifyingAndNon_Details WHERE CompanyID='" & gCompanyID & "' AND FromSubCategoryID='" & sSubCategoryId & "' AND FiscalYear='" & FiscalYear & "' AND FiscalMonth <='" & lintI & "' AND FromType ='QUALIFYING' AND CodeType='CSR' "
+            sqlstr = "SELECT (ISNULL(SUM(Amount),0) * -1)  as Trans1 FROM M_QualifyingAndNon_Details WHERE CompanyID='" & gCompanyID & "' AND FromSubCategoryID='" & sSubCategoryId & "' AND FiscalYear='" & FiscalYear & "' AND FiscalMonth <='" & lintI & "' AND FromType ='QUALIFYING' AND CodeType='CSR' "
             lds = gf_ExecuteDataset(sqlstr)
             If lds.Tables(0).Rows.Count > 0 Then dblDisposal = lds.Tables(0).Rows(0).Item("Trans1")
             lds.Dispose()
 
-            sqlstr = "SELECT ISNULL(Amount,0) as Amount FROM M_QualifyingAndNon_Details WHERE CompanyID='" & gCompanyID & "' AND ToSubCategoryID='" & sSubCategoryId & "' AND FiscalYear='" & FiscalYear & "' AND FiscalMonth <='" & lintI & "' AND ToType ='QUALIFYING' AND CodeType='CSR' "
+            sqlstr = "SELECT ISNULL(SUM(Amount),0) as Amount FROM M_QualifyingAndNon_Details WHERE CompanyID='" & gCompanyID & "' AND ToSubCategoryID='" & sSubCategoryId & "' AND FiscalYear='" & FiscalYear & "' AND FiscalMonth <='" & lintI & "' AND ToType ='QUALIFYING' AND CodeType='CSR' "
             lds = gf_ExecuteDataset(sqlstr)
             If lds.Tables(0).Rows.Count > 0 Then dblDisposal += lds.Tables(0).Rows(0).Item("Amount")
             lds.Dispose()
@@ -935,7 +938,7 @@ Public Class clsImportQualifyingAndNon
             If lds.Tables(0).Rows.Count > 0 Then dblBalanceBf += lds.Tables(0).Rows(0).Item("BF3")
             lds.Dispose()
 
-            sqlstr = "SELECT (ISNULL(Sum(Amount)* -1,0)) as BF4 FROM M_QualifyingAndNon_Details WHERE (FiscalYear='" & strPreviousYear & "' AND CAST(FiscalMonth AS int) ='99') AND  ToSubCategoryID='" & sSubCategoryId & "' AND CompanyID='" & gCompanyID & "' AND  FromType ='QUALIFYING' AND CodeType='CSR'"
+            sqlstr = "SELECT (ISNULL(Sum(Amount),0)) as BF4 FROM M_QualifyingAndNon_Details WHERE (FiscalYear='" & strPreviousYear & "' AND CAST(FiscalMonth AS int) ='99') AND  ToSubCategoryID='" & sSubCategoryId & "' AND CompanyID='" & gCompanyID & "' AND  ToType ='QUALIFYING' AND CodeType='CSR'"
             lds = gf_ExecuteDataset(sqlstr)
             If lds.Tables(0).Rows.Count > 0 Then dblBalanceBf += lds.Tables(0).Rows(0).Item("BF4")
 
@@ -946,6 +949,7 @@ Public Class clsImportQualifyingAndNon
             End If
         Catch ex As Exception
             Pf_CalculateCF = False
+            gclsError.gf_ErrorHandler(ex, True)
         End Try
     End Function
     Private Function pf_CalcualteExistingTreshold(ByRef ExistTreshold As Double, ByRef sCategoryId As String, ByRef TresholdCF As Boolean)
@@ -959,7 +963,7 @@ Public Class clsImportQualifyingAndNon
                 TresholdCF = lds.Tables(0).Rows(0).Item("RestrictCarryForward")
             End If
         Catch ex As Exception
-
+            gclsError.gf_ErrorHandler(ex, True)
         End Try
     End Function
 
