@@ -122,7 +122,7 @@ Public Class clsIndustrialAdjustmentAllowance
             End If
             sProc = "Finproc_Trx_IndustrialAdjustmentAllowance_Computation"
             paramComID.Value = gCompanyID
-            paramYear.Value = inForm.cmbYear.SelectedValue
+            paramYear.Value = gCurrentYear
             paramPeriod.Value = sMonthID
             paramNetAdjIncome.Direction = ParameterDirection.Output
             paramCapitalAllowance.Direction = ParameterDirection.Output
@@ -216,6 +216,10 @@ Public Class clsIndustrialAdjustmentAllowance
                 CampID = .Rows(0)("CompanyID")
                 Fyear = .Rows(0)("FiscalYear")
                 Fmonth = .Rows(0)("FiscalMonth")
+            Else
+                CampID = ""
+                Fyear = ""
+                Fmonth = ""
             End If
         End With
 
@@ -235,6 +239,7 @@ Public Class clsIndustrialAdjustmentAllowance
         paramDescription.Value = inForm.txtRemarks.Text
 
         clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sProcedure, paramComid, paramYear, paramPeriod, paramHistoricalAdj, paramCurrentYear, paramOtherAdj, paramAmtForfeithed, paramUtilised, paramDescription, Nothing)
+        gf_SaveRecord = True
     End Function
 
     Public Overloads Function gf_DeleteRecord(ByRef inForm As Trx_IndustrialAdjustmentAllowance)
@@ -245,7 +250,7 @@ Public Class clsIndustrialAdjustmentAllowance
 
         sProcedure = "Finproc_Trx_IndustrialAdjustmentAllowanceDelete"
         paramComid.Value = gCompanyID
-        paramYear.Value = inForm.cmbYear.SelectedValue
+        paramYear.Value = gCurrentYear
         paramPeriod.Value = inForm.cmbPeriod.SelectedValue
 
         clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sProcedure, paramComid, paramYear, paramPeriod)
