@@ -6,7 +6,7 @@ Public Class clsIndustrialAdjustmentAllowanceDeductible
 #Region "Declaration"
     ''' <summary>
     ''' Set only by gf_SaveRecord from the existing-row lookup and read right after it to choose
-    ''' Update or Insert. They keep their values between calls on the same instance.
+    ''' Update or Insert. They are cleared before each lookup.
     ''' </summary>
     Public CampID, Fyear, Fmonth As String
 #End Region
@@ -142,9 +142,8 @@ Public Class clsIndustrialAdjustmentAllowanceDeductible
             End If
             strStoredProcName = "Finproc_Trx_IndustrialAdjustmentAllowance_Deductible_Computation"
             pCompanyID.Value = gCompanyID
-            ' The computation uses the year picked in the combo, while the grid, the save and the
-            ' remarks lookup use gCurrentYear.
-            pYear.Value = inForm.cmbYear.SelectedValue
+            ' The computation uses gCurrentYear, like the grid, the save and the remarks lookup.
+            pYear.Value = gCurrentYear
             pPeriod.Value = sMonthID
 
             pNetAdjIncome.Direction = ParameterDirection.Output
@@ -194,8 +193,7 @@ Public Class clsIndustrialAdjustmentAllowanceDeductible
             inForm.txtTotAmt.Text = CDbl(inForm.txtBFAmt.Text) + CDbl(inForm.txtAmt.Text)
             inForm.txtTotOthers.Text = CDbl(inForm.txtBFOthers.Text) + CDbl(inForm.txtOthers.Text)
             inForm.txtTotUtilised.Text = CDbl(inForm.txtBFUtilised.Text) + CDbl(inForm.txtUtilised.Text)
-            ' Filtered on gCurrentYear, not on the year chosen in cmbYear that the computation
-            ' used.
+            ' Filtered on gCurrentYear, the same year the computation used.
             sSQL = "SELECT Description FROM Trx_IndustrialAdjustmentAllowance_Deductible" _
                  & " Where CompanyID ='" & SqlText(gCompanyID) & "'" _
                  & " AND FiscalYear ='" & SqlText(gCurrentYear) & "'" _
@@ -255,6 +253,9 @@ Public Class clsIndustrialAdjustmentAllowanceDeductible
              & " AND CAST(FiscalMonth as int)='" & SqlText(inForm.cmbPeriod.SelectedValue) & "'"
         dsTransact = gf_ExecuteDataset(sSQL)
         dTransact = dsTransact.Tables(0)
+        CampID = Nothing
+        Fyear = Nothing
+        Fmonth = Nothing
         With dTransact
             If .Rows.Count > 0 Then
                 CampID = .Rows(0).Item("CompanyID")
@@ -287,6 +288,7 @@ Public Class clsIndustrialAdjustmentAllowanceDeductible
         gf_ExecuteStoredProcedure(CommandType.StoredProcedure, strStoredProcName, _
             pCompanyID, pYear, pPeriod, pHistoricalAdjustment, pCurrentYear, _
             pAmountForfeithed, pOtherAdjustment, pUtilised, pDescription, Nothing)
+        gf_SaveRecord = True
     End Function
     Public Overloads Function gf_DeleteRecord(ByRef inForm As Trx_IndustrialAdjustmentAllowance_Deductible)
         Dim pCompanyID As New SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
@@ -297,9 +299,8 @@ Public Class clsIndustrialAdjustmentAllowanceDeductible
 
         strStoredProcName = "Finproc_Trx_IndustrialAdjustmentAllowance_DeductibleDelete"
         pCompanyID.Value = gCompanyID
-        ' Delete takes the year from cmbYear, while gf_SaveRecord writes under gCurrentYear. Both
-        ' must match for a saved row to be removed.
-        pYear.Value = inForm.cmbYear.SelectedValue
+        ' Delete uses gCurrentYear, the same year gf_SaveRecord writes under.
+        pYear.Value = gCurrentYear
         pMth.Value = inForm.cmbPeriod.SelectedValue
 
         gf_ExecuteStoredProcedure(CommandType.StoredProcedure, strStoredProcName, _
