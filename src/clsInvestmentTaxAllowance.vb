@@ -139,9 +139,9 @@ Public Class clsInvestmentTaxAllowance
 
             sComputationSP = "Finproc_Trx_InvestmentTaxAllowance_Computation"
             dParam_CompanyID.Value = gCompanyID
-            ' The computation uses the year chosen in cmbYear. The remarks lookup further down
-            ' uses gCurrentYear.
-            dParam_Year.Value = inForm.cmbYear.SelectedValue
+            ' The computation uses gCurrentYear, like the grid, the save and the remarks lookup
+            ' further down.
+            dParam_Year.Value = gCurrentYear
             dParam_Month.Value = sMonthID
             ' Every figure comes back through output parameters. Each one has to be marked Output,
             ' or its Value is not filled by the procedure.
@@ -257,6 +257,10 @@ Public Class clsInvestmentTaxAllowance
             CampID = dtTable.Rows(0).Item("CompanyID")
             Fyear = dtTable.Rows(0).Item("FiscalYear")
             Fmonth = dtTable.Rows(0).Item("FiscalMonth")
+        Else
+            CampID = ""
+            Fyear = ""
+            Fmonth = ""
         End If
 
         dtTable = Nothing
@@ -302,6 +306,7 @@ Public Class clsInvestmentTaxAllowance
                                   dParamUtilised, _
                                   dParamDescription, _
                                   Nothing)
+        gf_SaveRecord = True
 
     End Function
 
@@ -316,8 +321,8 @@ Public Class clsInvestmentTaxAllowance
 
         sStoredProcedure = "Finproc_Trx_InvestmentTaxAllowanceDelete"
         dParamCompanyID.Value = gCompanyID
-        ' Delete uses the year chosen in cmbYear, while save always writes to gCurrentYear.
-        dParamFiscalYear.Value = inForm.cmbYear.SelectedValue
+        ' Delete uses gCurrentYear, the same year that save writes to and the grid lists.
+        dParamFiscalYear.Value = gCurrentYear
         dParamFiscalMonth.Value = inForm.cmbPeriod.SelectedValue
 
         gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sStoredProcedure, _
