@@ -121,6 +121,8 @@ Public Class clsMainCategory
                         prmDescription, _
                         IIf(sCategoryID = "", prmCategoryIDRet, Nothing))
 
+            gf_SaveRecord = True
+
         Catch ex As Exception
             gclsError.gf_ErrorHandler(ex, True)
 
@@ -210,7 +212,8 @@ Public Class clsMainCategory
             Return gf_Validate
 
         Catch ex As Exception
-            ' After an exception the function returns whatever gf_Validate held at that point.
+            ' After an exception the function returns False.
+            gf_Validate = False
             gclsError.gf_ErrorHandler(ex, False)
         End Try
 
