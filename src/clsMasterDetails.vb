@@ -69,6 +69,7 @@ Public Class ClsMasterDetails
 
                 End If
             Next
+            gf_SubDetail = True
         Catch ex As Exception
             gclsError.gf_ErrorHandler(ex, True)
 
