@@ -189,6 +189,15 @@ Public Class clsMenu
         ' list sits beside the side buttons.
         If currentTab.TabPages(currentTab.SelectedIndex).Controls.Count > 0 Then
             currentTab.TabPages(currentTab.SelectedIndex).Controls.Remove(currentPanel)
+            If currentPanel IsNot Nothing AndAlso currentPanel.Parent Is Nothing Then
+                For Each c As Control In currentPanel.Controls
+                    If TypeOf c Is ListView AndAlso CType(c, ListView).SmallImageList IsNot Nothing Then
+                        CType(c, ListView).SmallImageList.Dispose()
+                    End If
+                Next
+                currentPanel.Dispose()
+                currentPanel = Nothing
+            End If
         End If
 
 
@@ -200,6 +209,7 @@ Public Class clsMenu
             ' For the year-end section, only the Ga_View flag of the first matching access row for
             ' this group, company and menu code is read.
             sSQL = "select * From M_GroupAccess WHERE GroupId ='" & Replace(globalModule.gGroupId, "'", "''") & "' AND MenuCode='" & "T_YearEnd" & "' AND CompanyID = '" & Replace(gCompanyID, "'", "''") & "'"
+            CloseForm = False
             rs = gf_ExecuteDataset(sSQL)
             With rs.Tables(0)
                 If .Rows.Count > 0 Then
@@ -210,8 +220,7 @@ Public Class clsMenu
                 End If
             End With
 
-            ' When no access row matches, CloseForm keeps the value left by the last access check,
-            ' or False if none has run. The section then opens or not on that basis.
+            ' When no access row matches, CloseForm stays False and the section does not open.
             If CloseForm = False Then
                 Exit Sub
             End If
@@ -250,12 +259,12 @@ Public Class clsMenu
                 Dim sSQL As String
                 Dim i As Integer
                 sSQL = "select * From M_GroupAccess WHERE GroupId ='" & Replace(globalModule.gGroupId, "'", "''") & "' AND MenuCode='" & "W_WorkFlow" & "' AND CompanyID = '" & Replace(gCompanyID, "'", "''") & "'"
+                CloseForm = False
                 rs = gf_ExecuteDataset(sSQL)
                 With rs.Tables(0)
                     If .Rows.Count > 0 Then
                         ' Reads the same kind of access flag as the year-end check and shares
-                        ' CloseForm with it. A missing row therefore leaves whatever the earlier
-                        ' check set.
+                        ' CloseForm with it. A missing row leaves it False, as reset above.
                         CloseForm = .Rows(0)("Ga_View")
                     End If
                 End With
@@ -272,6 +281,7 @@ Public Class clsMenu
                 ' also changes which help topic is linked.
                 mdiMain.FinDeferHelp.SetHelpKeyword(mdiMain, sWizard.Text.TrimEnd(" "c))
                 sWizard.ShowDialog()
+                sWizard.Dispose()
             Else
                 Call pclsMain.ShowForm(lvi.SubItems(1).Text, mdiMain, lvi.SubItems(0).Text, sFormType, M_Menu)
                 If sFormType = "" Then
