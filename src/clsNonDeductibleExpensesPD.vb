@@ -125,8 +125,9 @@ Public Class clsNonDeductibleExpensesPD
                 End If
 
             End With
+            gf_RetrieveRecord = True
         Catch ex As Exception
-
+            gclsError.gf_ErrorHandler(ex, True)
         End Try
     End Function
 
@@ -205,9 +206,8 @@ Public Class clsNonDeductibleExpensesPD
         End If
 
         parCompanyID2.Value = gCompanyID
-        ' The year saved is gCurrentYear, while the lookup and delete above use the year shown in
-        ' cmbYear.
-        parFiscalYear.Value = gCurrentYear
+        ' The year saved is the year shown in cmbYear, as in the lookup and delete above.
+        parFiscalYear.Value = inForm.cmbYear.SelectedValue
         parFiscalMonth.Value = inForm.cmbPeriod.SelectedValue
         parAmount.Value = clsExtended.IsDBNumberNull(inForm.txtAmount1.Text)
         parDeductFromAggregate.Value = inForm.chkAggregateIncome.Checked
@@ -312,7 +312,7 @@ Public Class clsNonDeductibleExpensesPD
             End With
             gf_CheckAccCode = sCode
         Catch ex As Exception
-
+            gclsError.gf_ErrorHandler(ex, True)
         End Try
     End Function
 
@@ -340,7 +340,7 @@ Public Class clsNonDeductibleExpensesPD
             End With
             gf_CheckAccCodeChanged = sCode
         Catch ex As Exception
-
+            gclsError.gf_ErrorHandler(ex, True)
         End Try
     End Function
 
