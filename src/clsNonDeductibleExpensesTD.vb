@@ -271,7 +271,7 @@ Public Class clsNonDeductibleExpensesTD
         Dim Param_HistoricalAdj As New SqlParameter("@HistoricalAdjustment", SqlDbType.NVarChar, 20)
         Dim Param_ClosingBal As New SqlParameter("@ClosingBalance", SqlDbType.NVarChar, 20)
 
-        Param_Year.Value = gCurrentYear
+        Param_Year.Value = inForm.cmbYear.SelectedValue
         Param_Period.Value = inForm.cmbPeriod.SelectedValue
         Param_HistoricalAdj.Value = IsDBNumberNull(inForm.txtHistoricalAdj.Text)
         Param_ClosingBal.Value = IsDBNumberNull(inForm.txtClosing.Text)
