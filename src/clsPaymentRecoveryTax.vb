@@ -133,6 +133,7 @@ Public Class clsPaymentRecoveryTax
         Try
             'get the transID
             TransID = gf_CheckTransID(inForm, inForm.cmbPeriod.SelectedValue)
+            If TransID Is Nothing Then Exit Function
 
             sqlParameterID = New SqlParameter("@TrxID", SqlDbType.Int, 20)
             sqlParameterCompanyID = New SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
@@ -285,7 +286,7 @@ Public Class clsPaymentRecoveryTax
         Try
             sSQL = "select TrxID from Trx_UnderOverProvision " & _
           "WHERE CompanyID ='" + gCompanyID + "' " & _
-          "AND FiscalYear ='" + gCurrentYear + "' " & _
+          "AND FiscalYear ='" + inForm.cmbYear.Text + "' " & _
           "AND CAST(FiscalMonth as int)='" + sMonth + "' " & _
           "AND GroupType='PAYMENTRECOVERY' "
 
