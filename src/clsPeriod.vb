@@ -309,6 +309,7 @@ Public Class clsPeriod
 
         Catch ex As Exception
             gclsError.gf_ErrorHandler(ex, False)
+            gf_Validate = False
         End Try
 
     End Function
