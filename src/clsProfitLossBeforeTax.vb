@@ -118,7 +118,7 @@ Public Class clsProfitLossBeforeTax : Inherits clsData
                 paramFisYear.Value = sYear
             Else
                 strSPName = "Finproc_Trx_GeneralValueInsert"
-                paramFisYear.Value = gCurrentYear
+                paramFisYear.Value = sYear
             End If
             paramCompanyID.Value = gCompanyID
             paramFisMonth.Value = inForm.cmbPeriod.SelectedValue
