@@ -327,6 +327,7 @@ Public Class clsQualifyingAndNon
                                           pFinanceType, _
                                           Nothing)
             Next
+            gf_SaveRecord = True
 
 
         Catch ex As Exception
@@ -379,7 +380,7 @@ Public Class clsQualifyingAndNon
             Call retrieveCFQualiAndNon(inForm.cmbSubCat.SelectedValue, inForm.cmbPeriod.SelectedValue, dSubCategoryAmt)
 
             If bolIsThereQuota = True Then
-                If CInt(IsDBNumberNull(inForm.txtQualiACHistoricalAdj.Text)) + CInt(IsDBNumberNull(inForm.txtQualiACAdditions.Text)) + dSubCategoryAmt > dThresHold Then
+                If CDbl(IsDBNumberNull(inForm.txtQualiACHistoricalAdj.Text)) + CDbl(IsDBNumberNull(inForm.txtQualiACAdditions.Text)) + dSubCategoryAmt > dThresHold Then
                     mdiMain.ErrorProvider.SetError(inForm.txtQualiACBalCF, clsError.resourcesError.GetString("RestrictQualiCFToThreshold"))
                     Return False
                 End If
