@@ -9,8 +9,8 @@ Public Class clsReinvestmentAllowance
     Inherits clsData
 
     ''' <summary>
-    ''' These hold the keys of the row found by gf_SaveRecord. They are assigned only when that
-    ''' lookup returns a row, and otherwise keep their earlier values.
+    ''' These hold the keys of the row found by gf_SaveRecord. They are assigned when that
+    ''' lookup returns a row, and are cleared otherwise.
     ''' </summary>
     Public CampID As String
     Public Fyear As String
@@ -222,6 +222,10 @@ Public Class clsReinvestmentAllowance
                 CampID = .Rows(0).Item("CompanyID")
                 Fyear = .Rows(0).Item("FiscalYear")
                 Fmonth = .Rows(0).Item("FiscalMonth")
+            Else
+                CampID = Nothing
+                Fyear = Nothing
+                Fmonth = Nothing
             End If
 
         End With
@@ -278,8 +282,8 @@ Public Class clsReinvestmentAllowance
         Dim sCmdText As String = "Finproc_Trx_ReinvestmentAllowanceDelete"
 
         sCompanyID.Value = gCompanyID
-        ' The row is deleted by the year and period chosen in the combos.
-        sFiscalYear.Value = inForm.cmbYear.SelectedValue
+        ' The row is deleted by gCurrentYear, the year the save writes to, and the chosen period.
+        sFiscalYear.Value = gCurrentYear
         nFiscalMonth.Value = inForm.cmbPeriod.SelectedValue
 
         clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sCmdText, sCompanyID, sFiscalYear, nFiscalMonth)
@@ -302,7 +306,7 @@ Public Class clsReinvestmentAllowance
             Dim sCmdText As String = "Finproc_Trx_ReinvestmentAllowance_Computation"
 
             sCompanyID.Value = gCompanyID
-            sFiscalYear.Value = inform.cmbYear.SelectedValue
+            sFiscalYear.Value = gCurrentYear
             sFiscalMonth1.Value = sFiscalMonth
 
             ' The stored procedure fills both outputs, and they are read only after the call
@@ -384,6 +388,7 @@ Public Class clsReinvestmentAllowance
         inform.txtForfeithed.Text = "0"
         inform.txtOthers.Text = "0"
         inform.txtUtilised.Text = "0"
+        inform.txtHistoricalAdj.Text = "0"
 
 
     End Function
