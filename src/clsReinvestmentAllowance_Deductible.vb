@@ -173,6 +173,10 @@ SkipUpdate:
             CampID = dt.Rows(0)("CompanyID")
             Fyear = dt.Rows(0)("FiscalYear")
             Fmonth = dt.Rows(0)("FiscalMonth")
+        Else
+            CampID = ""
+            Fyear = ""
+            Fmonth = ""
         End If
         dt = Nothing
 
@@ -208,7 +212,8 @@ SkipUpdate:
     End Function
 
     ''' <summary>
-    ''' Removes the record for the company, the selected year and the selected period.
+    ''' Removes the record for the company, gCurrentYear (the year the save writes to) and the
+    ''' selected period.
     ''' </summary>
     Public Overloads Function gf_DeleteRecord(ByRef inForm As Trx_ReinvestmentAllowance_Deductible)
         Dim RetCom As New Data.SqlClient.SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
@@ -217,7 +222,7 @@ SkipUpdate:
         Dim prStoreProcedureName As String
         prStoreProcedureName = "Finproc_Trx_ReinvestmentAllowance_DeductibleDelete"
         RetCom.Value = gCompanyID
-        Password.Value = inForm.cmbYear.SelectedValue
+        Password.Value = gCurrentYear
         MobileNo.Value = inForm.cmbPeriod.SelectedValue
         gf_ExecuteStoredProcedure(CommandType.StoredProcedure, prStoreProcedureName, RetCom, Password, MobileNo)
     End Function
@@ -239,7 +244,7 @@ SkipUpdate:
             prStoredProcedureName = "Finproc_Trx_ReinvestmentAllowance_Deductible_Computation"
 
             paCompanyID.Value = gCompanyID
-            paFinancialYear.Value = inform.cmbYear.SelectedValue
+            paFinancialYear.Value = gCurrentYear
             paFinancialMonth.Value = sFiscalMonth
             paStatutoryIncome.Direction = ParameterDirection.Output
             paBalanceBF.Direction = ParameterDirection.Output
@@ -299,6 +304,7 @@ SkipUpdate:
         inform.txtForfeithed.Text = "0"
         inform.txtOthers.Text = "0"
         inform.txtUtilised.Text = "0"
+        inform.txtHistoricalAdj.Text = "0"
 
     End Function
 
