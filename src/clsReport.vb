@@ -854,10 +854,10 @@ Partial Public Class clsReport
             prmPeriod.Value = CType(inForm.cmbFromPeriod, ComboBox).SelectedValue
             prmCompanyID.Value = gCompanyID
             ' This report does not use the month-minus-one rule of the other temporary-difference
-            ' reports. PrevYear is always the previous financial year, and PrevMonth comes from
-            ' retrieveMaxPeriod() with no year argument, in both period and YEAR modes.
+            ' reports. PrevYear is always the previous financial year, and PrevMonth is the last
+            ' period of that year, in both period and YEAR modes.
             prmPrevYear.Value = retrievePreviousFinancialYear()
-            prmPrevMonth.Value = retrieveMaxPeriod()
+            prmPrevMonth.Value = retrieveMaxPeriod(prmPrevYear.Value)
 
             prmItemDesc1.Value = CType(inForm.cmbItemDescription1, ComboBox).SelectedValue
             prmItemDesc2.Value = CType(inForm.cmbItemDescription2, ComboBox).SelectedValue
