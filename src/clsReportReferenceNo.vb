@@ -153,6 +153,7 @@ Public Class clsReportReferenceNo
                         poParScheduleP, poParScheduleP_1_1, poParScheduleP_1_2, poParScheduleP_2, _
                         poParScheduleP_2_1, poParScheduleP_2_2, poParScheduleQ, _
                         poParScheduleQ_1, poParScheduleQ_2, poParStep4, poParStep5, poParStep6, Nothing)
+            gf_SaveRecord = True
         Catch ex As Exception
             gclsError.gf_ErrorHandler(ex, True)
         End Try
