@@ -184,7 +184,7 @@ Public Class clsSec108TaxCredit
         Dim sProc As String
 
         sQuery = "SELECT CompanyID, FiscalYear, FiscalMonth from Trx_Sec108TaxCredit " _
-& "Where CompanyID ='" & QuoteSqlLiteral(gCompanyID) & "' AND FiscalYear ='" & QuoteSqlLiteral(gCurrentYear) & "' AND CAST(FiscalMonth as int)='" & QuoteSqlLiteral(inForm.cmbPeriod.SelectedValue) & "'"
+& "Where CompanyID ='" & QuoteSqlLiteral(gCompanyID) & "' AND FiscalYear ='" & QuoteSqlLiteral(inForm.cmbYear.SelectedValue) & "' AND CAST(FiscalMonth as int)='" & QuoteSqlLiteral(inForm.cmbPeriod.SelectedValue) & "'"
 
         dsCheck = clsConnection.gf_ExecuteDataset(sQuery)
 
@@ -200,8 +200,8 @@ Public Class clsSec108TaxCredit
 
         'Set the parameter values
         inSqlCompanyID.Value = gCompanyID
-        ' Save keys the record on gCurrentYear. Delete keys it on the year selected in cmbYear.
-        inSqlYear.Value = gCurrentYear
+        ' Save and delete both key the record on the year selected in cmbYear.
+        inSqlYear.Value = inForm.cmbYear.SelectedValue
         inSqlMonth.Value = inForm.cmbPeriod.SelectedValue
 
         inSqlHistoricalAdjustment.Value = clsExtended.IsDBNumberNull(inForm.txtHistoricalAdjustment.Text)
