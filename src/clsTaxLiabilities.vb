@@ -130,14 +130,14 @@ Public Class clsTaxLiabilities
 
             Dim strStoredProcedureName As String
             ' An existing row is updated under sYear. Otherwise a new row is inserted under
-            ' gCurrentYear, whatever sYear holds.
+            ' sYear.
             If dsData.Tables(0).Rows.Count > 0 Then
                 strStoredProcedureName = "Finproc_Trx_GeneralValueUpdate"
                 prmFiscalYear.Value = sYear
 
             Else
                 strStoredProcedureName = "Finproc_Trx_GeneralValueInsert"
-                prmFiscalYear.Value = gCurrentYear
+                prmFiscalYear.Value = sYear
             End If
 
 
@@ -199,13 +199,15 @@ Public Class clsTaxLiabilities
 
             With dsRetrieve.Tables(0)
 
-                ' With no stored row, txtHistoricalAdj keeps its earlier text, and that text still
-                ' feeds txtTotal.
+                ' With no stored row, txtHistoricalAdj is set to 0, and that value feeds
+                ' txtTotal.
                 If .Rows.Count > 0 Then
                     inForm.cmbYear.Text = .Rows(0).Item("FiscalYear")
                     inForm.cmbPeriod.SelectedValue = .Rows(0).Item("FiscalMonth")
                     inForm.txtHistoricalAdj.Text = .Rows(0).Item("Amount")
 
+                Else
+                    inForm.txtHistoricalAdj.Text = "0"
                 End If
             End With
             inForm.txtBalBF.Text = prmBalanceBF.Value
@@ -271,7 +273,7 @@ Public Class clsTaxLiabilities
             Dim strSQL As Object
 
             TmpMaxPeriod = retrieveMaxPeriod()
-            strSQL = "SELECT MAX(CAST(FiscalMonth AS int)) As MaxMonth FROM Trx_GeneralValue WHERE CompanyID ='" & EscapeSqlLiteral(gCompanyID) & "' AND FiscalYear ='" & EscapeSqlLiteral(gCurrentYear) & "' AND Code ='DEFERREDLIABILITIES'"
+            strSQL = "SELECT MAX(CAST(FiscalMonth AS int)) As MaxMonth FROM Trx_GeneralValue WHERE CompanyID ='" & EscapeSqlLiteral(gCompanyID) & "' AND FiscalYear ='" & EscapeSqlLiteral(inform.cmbYear.SelectedValue) & "' AND Code ='DEFERREDLIABILITIES'"
 
             dsRetrieve = gf_ExecuteDataset(strSQL)
             TmpCurrentMonth = inform.cmbPeriod.SelectedValue
