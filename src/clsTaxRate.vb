@@ -376,6 +376,7 @@ Public Class clsTaxRate
         Catch expError As Exception
             ' Write error
             gclsError.gf_ErrorHandler(expError, False)
+            gf_Validate = False
         End Try
     End Function
 End Class
