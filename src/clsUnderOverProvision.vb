@@ -136,7 +136,7 @@ Public Class clsUnderOverProvision
                 paramFiscalYear.Value = sYear
             Else
                 sProcName = "Finproc_Trx_GeneralValueInsert"
-                paramFiscalYear.Value = gCurrentYear
+                paramFiscalYear.Value = sYear
             End If
 
             'Assign the value to the parameters
@@ -175,6 +175,7 @@ Public Class clsUnderOverProvision
                     inForm.txtPLBeforeTax.Text = .Rows(0).Item("Amount")
 
                 Else
+                    inForm.txtDescription.Text = ""
                     inForm.txtPLBeforeTax.Text = 0
 
                 End If
