@@ -150,6 +150,7 @@ Public Class clsUnderOverProvisionTaxation
             ' TransID is looked up again from the selected period, replacing what the caller
             ' passed in; because it is ByRef, the caller gets the looked-up value back.
             TransID = gf_CheckTransID(inForm, inForm.cmbPeriod.SelectedValue)
+            If TransID Is Nothing Then Exit Function
 
             TrxIDPara = New SqlParameter("@TrxID", SqlDbType.Int, 20)
             CompIDPara = New SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
@@ -312,7 +313,7 @@ Public Class clsUnderOverProvisionTaxation
 
             ' Only the first match is used. When no row exists, "0" is returned, which
             ' gf_SaveRecord treats as an insert.
-            sSQL = "select TrxID from Trx_UnderOverProvision WHERE CompanyID ='" & Replace(gCompanyID, "'", "''") & "' AND FiscalYear ='" & Replace(gCurrentYear, "'", "''") & "' AND CAST(FiscalMonth as int)='" & Replace(sMonth, "'", "''") & "' AND GroupType='PROVISIONTAXATION' "
+            sSQL = "select TrxID from Trx_UnderOverProvision WHERE CompanyID ='" & Replace(gCompanyID, "'", "''") & "' AND FiscalYear ='" & Replace(inForm.cmbYear.Text, "'", "''") & "' AND CAST(FiscalMonth as int)='" & Replace(sMonth, "'", "''") & "' AND GroupType='PROVISIONTAXATION' "
             dsTemp = clsConnection.gf_ExecuteDataset(sSQL)
             With dsTemp.Tables(0)
                 If .Rows.Count > 0 Then
