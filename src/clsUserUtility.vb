@@ -84,6 +84,9 @@ Public Class clsUserUtility
                 .Columns.Add(colchk)
             End With
             inForm.dgUserUtility.SelectionMode = DataGridViewSelectionMode.RowHeaderSelect
+            For Each sortCol As DataGridViewColumn In inForm.dgUserUtility.Columns
+                sortCol.SortMode = DataGridViewColumnSortMode.NotSortable
+            Next
 
             ' With no users, arrUser stays empty and the later loops never read it.
             If Not inForm.dgUserUtility.Rows.Count > 0 Then
@@ -215,9 +218,9 @@ Public Class clsUserUtility
                             End If
                             'User Deselection
                         Else
-                            ' Unticked rows delete the row for the group now in the combo, not the
-                            ' one stored in arrUser.
-                            DsTempSave = clsConnection.gf_ExecuteDataset("DELETE FROM M_UserGroup_Access WHERE GroupId='" & IsDBNumberNull(.Rows(RowCount).Cells("Group").Value) & "'AND CompanyId='" & gCompanyID & "' AND LoginId='" & IsDBNumberNull(.Rows(RowCount).Cells("LoginId").Value) & "' ")
+                            ' Unticked rows delete the row for the group stored in arrUser, or the
+                            ' group now in the combo when none was loaded.
+                            DsTempSave = clsConnection.gf_ExecuteDataset("DELETE FROM M_UserGroup_Access WHERE GroupId='" & IIf(arrUser(RowCount) <> 0, arrUser(RowCount), IsDBNumberNull(.Rows(RowCount).Cells("Group").Value)) & "'AND CompanyId='" & gCompanyID & "' AND LoginId='" & IsDBNumberNull(.Rows(RowCount).Cells("LoginId").Value) & "' ")
                         End If
 
                     Next
