@@ -5,8 +5,11 @@ Public Class mdiMain
     Public iCounter As Integer
     Public M_Menu As New M_Menu
     Private Shared RestartTimer As New Timer
+    Private bDuplicateInstance As Boolean
     Private Sub mdiMain_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        pclsMain.LogoutRemove()
+        If Not bDuplicateInstance Then
+            pclsMain.LogoutRemove()
+        End If
         Application.Exit()
     End Sub
     Private Sub mdiMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -14,6 +17,9 @@ Public Class mdiMain
             ' Must run before anything else loads: it shows the splash screen modally, then closes
             ' this copy if another process with the same module name is running.
             CheckInstanceOfApp()
+            If bDuplicateInstance Then
+                Exit Sub
+            End If
             FinDeferHelp.HelpNamespace = Application.StartupPath & "\FinDeferTax.chm"
             FinDeferHelp.SetHelpKeyword(Me, "Welcome to FindeferTax Expenditures")
             Call gf_ApplicationMain()
@@ -59,7 +65,7 @@ Public Class mdiMain
                 End If
             End If
         Catch ex As Exception
-
+            gclsError.gf_ErrorHandler(ex, True)
         End Try
     End Sub
     Public Sub AddPanel(ByVal sFormname As String, ByVal sKey As String)
@@ -86,8 +92,10 @@ Public Class mdiMain
             ' edge reaches Me.Width - 200, the counter restarts and the tab moves down by one
             ' button height.
             If ((iCounter - 1) * (Rbtn.Width + 3)) + 1 + plntab.DisplayRectangle.X >= Me.Width - 200 Then
-                iCounter = 0
+                iCounter = 1
                 [sTop] = Rbtn.Height
+            ElseIf plntab.Controls.Count > 0 AndAlso TypeOf plntab.Controls(plntab.Controls.Count - 1) Is RadioButton Then
+                [sTop] = plntab.Controls(plntab.Controls.Count - 1).Top
             Else
                 [sTop] = 1
             End If
@@ -211,6 +219,7 @@ Public Class mdiMain
         Dim processes() As Process = System.Diagnostics.Process.GetProcessesByName(appTitle)
         ' This process is included in the list, so a count above 1 means a second copy.
         If processes.Length > 1 Then
+            bDuplicateInstance = True
             MessageBox.Show("There is an instance of this application running.", "FinDeferTax")
             Me.Close()
             Application.Exit()
