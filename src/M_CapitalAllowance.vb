@@ -33,6 +33,7 @@ Public Class M_CapitalAllowance
                 End If
             Case "NewToolStripButton"
                 sClassID = ""
+                DeleteDirty = 0
                 Call pclsCapitalAllowance.gf_ClearForm(Me)
                 tabCapitalAllowance.SelectTab("tabpCapitalAllowance")
                 mblnDirty = clsData.Modified.Clean
@@ -51,6 +52,7 @@ Public Class M_CapitalAllowance
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = System.Windows.Forms.DialogResult.Yes Then
                     Call ToolBar_Click(SaveToolStripButton, e)
+                    If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                     mblnDirty = clsData.Modified.Clean
                     Call ToolBar_Click(CloseToolStripButton, e)
                 End If
