@@ -43,7 +43,7 @@ Public Class M_CompanySelection
     End Sub
     Private Sub dgCoSelection_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgCoSelection.CellClick
         If dgCoSelection.SelectedRows.Count <= 0 Then Exit Sub
-        If dgCoSelection.RowCount <= 0 Then Exit Sub
+        If dgCoSelection.RowCount <= 0 OrElse e.RowIndex < 0 Then Exit Sub
         ' Cell 0 holds the company ID. It is stored even when the clicked column triggers nothing.
         sCompanyID = dgCoSelection.CurrentRow.Cells(0).Value
         gCompanyID = dgCoSelection.CurrentRow.Cells(0).Value
