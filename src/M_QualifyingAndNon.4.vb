@@ -72,7 +72,7 @@ Partial Public Class M_QualifyingAndNon
             End If
 
             Dim nQualiTotal As Double = 0
-            nQualiTotal = (IIf(txtQualiDepHistoricalAdj.Text <> "", CDbl(txtQualiDepHistoricalAdj.Text), 0) + IIf(txtQualiDepBalBF.Text <> "", CDbl(txtQualiDepBalBF.Text), 0) + IIf(txtQualiDepTransfer.Text <> "", CDbl(txtQualiDepTransfer.Text), 0)) - IIf(txtQualiDepDisposal.Text <> "", CDbl(txtQualiDepDisposal.Text), 0)
+            nQualiTotal = (If(txtQualiDepHistoricalAdj.Text <> "", CDbl(txtQualiDepHistoricalAdj.Text), 0) + If(txtQualiDepBalBF.Text <> "", CDbl(txtQualiDepBalBF.Text), 0) + If(txtQualiDepTransfer.Text <> "", CDbl(txtQualiDepTransfer.Text), 0)) - If(txtQualiDepDisposal.Text <> "", CDbl(txtQualiDepDisposal.Text), 0)
             ' The addition is capped at the headroom left in the cost balance: BalCF minus
             ' (historical adjustment + BF + transfer − disposal). For example, BalCF 5000 with BF
             ' 4000 leaves 1000, so a computed 1500 becomes 1000.
@@ -86,7 +86,7 @@ Partial Public Class M_QualifyingAndNon
             End If
 
             Dim nNonQualiTotal As Double = 0
-            nNonQualiTotal = (IIf(txtNonQualiDepHistoricalAdj.Text <> "", CDbl(txtNonQualiDepHistoricalAdj.Text), 0) + IIf(txtNonQualiDepBalBF.Text <> "", CDbl(txtNonQualiDepBalBF.Text), 0) + IIf(txtNonQualiDepTransfer.Text <> "", CDbl(txtNonQualiDepTransfer.Text), 0)) - IIf(txtNonQualiDepDisposal.Text <> "", CDbl(txtNonQualiDepDisposal.Text), 0)
+            nNonQualiTotal = (If(txtNonQualiDepHistoricalAdj.Text <> "", CDbl(txtNonQualiDepHistoricalAdj.Text), 0) + If(txtNonQualiDepBalBF.Text <> "", CDbl(txtNonQualiDepBalBF.Text), 0) + If(txtNonQualiDepTransfer.Text <> "", CDbl(txtNonQualiDepTransfer.Text), 0)) - If(txtNonQualiDepDisposal.Text <> "", CDbl(txtNonQualiDepDisposal.Text), 0)
             ' This applies the same cap and zero floor as the qualifying side, using the
             ' non-qualifying figures.
             If IsDBNumberNull(txtNonQualiDepAdditions.Text) > IsDBNumberNull(txtNonQualiACBalCF.Text) - nNonQualiTotal Then
