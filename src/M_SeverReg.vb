@@ -71,6 +71,7 @@ Public Class M_SeverReg
             Source.WriteXml(strXMLFile, XmlWriteMode.WriteSchema)
             Me.Close()
         Catch ex As Exception
+            fileStream.Close()
             gclsError.gf_ErrorHandler(ex, True)
         End Try
     End Sub
