@@ -115,9 +115,10 @@ Public Class Trx_DoubleDeductNonTax
                 End If
             Case "closeToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = Windows.Forms.DialogResult.Yes Then
-                    ' Marking the form clean first means the nested close call sees Clean, not
-                    ' Dirty, when it calls gf_CloseForm.
+                    ' The form closes only when the save left it clean, so the nested close call
+                    ' sees Clean, not Dirty, when it calls gf_CloseForm.
                     ToolBar_Click(SaveToolStripButton, e)
+                    If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                     mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(closeToolStripButton, e)
                 End If
