@@ -155,6 +155,7 @@ Public Class Trx_ReinvestmentAllowance
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = DialogResult.Yes Then
                     Call ToolBar_Click(SaveToolStripButton, e)
+                    If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                     ' Cleared before re-entering Close so the second pass runs with no unsaved
                     ' changes flagged.
                     mblnDirty = clsData.Modified.Clean
@@ -205,35 +206,35 @@ Public Class Trx_ReinvestmentAllowance
     Private Sub txtCurrentYear_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCurrentYear.Validated
         ' Current year, forfeited and utilised amounts are clamped to zero before the total is
         ' formed.
-        If CDbl(txtCurrentYear.Text) < 0 Then
+        If IsDBNumberNull(txtCurrentYear.Text) < 0 Then
             txtCurrentYear.Text = "0"
         End If
-        txtTotCurrentYear.Text = CDbl(txtBFCurrentYear.Text) + CDbl(txtCurrentYear.Text)
+        txtTotCurrentYear.Text = IsDBNumberNull(txtBFCurrentYear.Text) + IsDBNumberNull(txtCurrentYear.Text)
 
         Call CalGroupTotal()
     End Sub
 
     Private Sub txtForfeithed_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtForfeithed.Validated
-        If CDbl(txtForfeithed.Text) < 0 Then
+        If IsDBNumberNull(txtForfeithed.Text) < 0 Then
             txtForfeithed.Text = "0"
         End If
-        txtTotForfeithed.Text = CDbl(txtBFForfeithed.Text) + CDbl(txtForfeithed.Text)
+        txtTotForfeithed.Text = IsDBNumberNull(txtBFForfeithed.Text) + IsDBNumberNull(txtForfeithed.Text)
 
         Call CalGroupTotal()
     End Sub
 
     Private Sub txtOthers_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtOthers.Validated
         ' Others has no clamp, so a negative adjustment lowers the total.
-        txtTotOthers.Text = CDbl(txtBFOthers.Text) + CDbl(txtOthers.Text)
+        txtTotOthers.Text = IsDBNumberNull(txtBFOthers.Text) + IsDBNumberNull(txtOthers.Text)
 
         Call CalGroupTotal()
     End Sub
 
     Private Sub txtUtilised_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUtilised.Validated
-        If CDbl(txtUtilised.Text) < 0 Then
+        If IsDBNumberNull(txtUtilised.Text) < 0 Then
             txtUtilised.Text = "0"
         End If
-        txtTotUtilised.Text = CDbl(txtBFUtilised.Text) + CDbl(txtUtilised.Text)
+        txtTotUtilised.Text = IsDBNumberNull(txtBFUtilised.Text) + IsDBNumberNull(txtUtilised.Text)
 
         Call CalGroupTotal()
 
@@ -244,7 +245,7 @@ Public Class Trx_ReinvestmentAllowance
     ''' this, or the group amounts use the previous total.
     ''' </summary>
     Private Sub CalGroupTotal()
-        txtGrpAmt1.Text = CDbl(txtHistoricalAdj.Text) + CDbl(txtBalBF.Text)
+        txtGrpAmt1.Text = IsDBNumberNull(txtHistoricalAdj.Text) + IsDBNumberNull(txtBalBF.Text)
         txtGrpAmt2.Text = CDbl(txtTotCurrentYear.Text) + CDbl(txtTotOthers.Text) - CDbl(txtTotForfeithed.Text)
         ' Balance C/F = (historical adjustment + balance B/F) + (current + others − forfeited) −
         ' utilised; e.g. (1000 + 5000) + (3000 + 0 − 500) − 2000 = 6500.
