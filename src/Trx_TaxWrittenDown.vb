@@ -158,9 +158,10 @@ Public Class Trx_TaxWrittenDown
             ' Calling Method for Close Any Form
             '------------------------------------
             If clsData.gf_CloseForm(Me, mblnDirty) = Windows.Forms.DialogResult.Yes Then
-                ' Saves first, then marks the form clean before re-entering, so gf_CloseForm is
-                ' asked again with a clean flag.
+                ' Saves first; Close is re-entered only when the save left the form clean, so
+                ' gf_CloseForm is asked again with a clean flag.
                 ToolBar_Click(Me.SaveToolStripButton, e)
+                If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                 mblnDirty = clsData.Modified.Clean
                 ToolBar_Click(Me.CloseToolStripButton, e)
             End If
