@@ -160,6 +160,7 @@ Public Class clsAuditTeam
             '+ Step 3; Call gf_ExecuteStoredProcedure
 
             gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sSQLstring, spCompanyID, spAuditName, spAuditInitial, spAuditPosition, spAuditTeamCode, IIf(sAuditTeamCode = "", spAuditTeamCodeRet, Nothing))
+            gf_SaveRecord = True
 
         Catch ex As Exception
             gclsError.gf_ErrorHandler(ex)
@@ -222,6 +223,7 @@ Public Class clsAuditTeam
 
         Catch ex As Exception
             gclsError.gf_ErrorHandler(ex, False)
+            gf_Validate = False
         End Try
 
 
