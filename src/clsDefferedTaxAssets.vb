@@ -75,7 +75,7 @@ Public Class clsDefferedTaxAssets
 
             sComputation = "Finproc_Trx_DefferedTaxAssets_Computation"
             prmCompanyID.Value = gCompanyID
-            prmYear.Value = inForm.cmbYear.SelectedValue
+            prmYear.Value = gCurrentYear
             prmPeriod.Value = sMonthID
             prmHistoricalAdjustment.Direction = ParameterDirection.Output
             prmCurrentAmount.Direction = ParameterDirection.Output
@@ -154,7 +154,7 @@ Public Class clsDefferedTaxAssets
 
         sStoredProcName = "Finproc_Trx_DefferedTaxAssetsDelete"
         prmCompanyID.Value = gCompanyID
-        prmYear.Value = inForm.cmbYear.SelectedValue
+        prmYear.Value = gCurrentYear
         prmMonth.Value = inForm.cmbPeriod.SelectedValue
         gf_ExecuteStoredProcedure(CommandType.StoredProcedure, _
                                   sStoredProcName, _
