@@ -330,8 +330,9 @@ Public Class clsFinanceLeaseCreditor
                 retrieveFormRecord(inForm, sItemDesc, sSubCategory, sFiscalMonth, sNextPeriod)
             ElseIf sRetrieveType = "SubCategory" Then
                 ' Before the value binding takes effect, SelectedValue can be the DataRowView
-                ' itself, whose ToString is its type name. Filtering is skipped in that case.
-                If Not inForm.cmbMainCat.SelectedValue.ToString.Equals("System.Data.DataRowView") Then
+                ' itself, whose ToString is its type name. Filtering is skipped in that case and
+                ' when nothing is selected.
+                If Not (inForm.cmbMainCat.SelectedValue Is Nothing OrElse inForm.cmbMainCat.SelectedValue.ToString.Equals("System.Data.DataRowView")) Then
                     clsExtended.FilterFinanceTypeSubCatComboBox(inForm, inForm.cmbMainCat.SelectedValue)
                 End If
             ElseIf sRetrieveType = "ItemDescription" Then
