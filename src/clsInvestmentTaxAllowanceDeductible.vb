@@ -151,7 +151,7 @@ Public Class clsInvestmentTaxAllowanceDeductible
             sProc = "Finproc_Trx_InvestmentTaxAllowance_Deductible_Computation"
 
             dParam2.Value = gCompanyID
-            dParam3.Value = inForm.cmbYear.SelectedValue
+            dParam3.Value = gCurrentYear
             dParam4.Value = sMonthID
 
             dParam5.Direction = ParameterDirection.Output
@@ -240,6 +240,10 @@ Public Class clsInvestmentTaxAllowanceDeductible
             CampID = dt1.Rows(0).Item("CompanyID")
             Fyear = dt1.Rows(0).Item("FiscalYear")
             Fmonth = dt1.Rows(0).Item("FiscalMonth")
+        Else
+            CampID = ""
+            Fyear = ""
+            Fmonth = ""
         End If
         dt1 = Nothing
 
@@ -272,6 +276,7 @@ Public Class clsInvestmentTaxAllowanceDeductible
 
         clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sProc, New SqlParameter() _
         {dParam2, dParam3, dParam4, dParam5, dParam6, dParam7, dParam8, dParam9, dParamDESCRIPTION, Nothing})
+        gf_SaveRecord = True
 
     End Function
     Public Overloads Function gf_DeleteRecord(ByRef inForm As Trx_InvestmentTaxAllowance_Deductible)
@@ -287,7 +292,7 @@ Public Class clsInvestmentTaxAllowanceDeductible
         sProc = "Finproc_Trx_InvestmentTaxAllowance_DeductibleDelete"
 
         dParam2.Value = gCompanyID
-        dParam3.Value = inForm.cmbYear.SelectedValue
+        dParam3.Value = gCurrentYear
         dParam4.Value = inForm.cmbPeriod.SelectedValue
 
 
