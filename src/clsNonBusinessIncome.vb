@@ -354,7 +354,7 @@ Public Class clsNonBusinessIncome
             prmAccCode_Yh.Value = CInt(AccCode)
         End If
         prmCompanyID_1.Value = gCompanyID
-        prmFiscalYear.Value = gCurrentYear
+        prmFiscalYear.Value = CType(inForm.cmbYear, ComboBox).SelectedValue
         prmFiscalMonth.Value = CType(inForm.cmbPeriod, ComboBox).SelectedValue
         prmHistoricalAdjustment.Value = clsExtended.IsDBNumberNull(inForm.txtHistoricalAdj.Text)
         prmIncomeCurrentYear.Value = clsExtended.IsDBNumberNull(inForm.txtCurrentYear.Text)
