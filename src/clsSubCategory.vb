@@ -308,6 +308,7 @@ Public Class clsSubCategory
 
             gf_ExecuteStoredProcedure(CommandType.StoredProcedure, strSPName, paramSCodeID, paramCompID, paramTypeOfFinancing _
                                    , paramDes, paramCatID, paramDepRTp, paramDepRTD, paramDepRTN, paramThresAmount, paramUseThresAmount, paramRestrictCF, IIf(sSubCategoryID = "", paramSubCategoryIDRet, Nothing))
+            gf_SaveRecord = True
 
         Catch excep As Exception
             gclsError.gf_ErrorHandler(excep)
@@ -468,6 +469,7 @@ Public Class clsSubCategory
             gf_Validate = gf_Validate
         Catch excep As Exception
             gclsError.gf_ErrorHandler(excep, False)
+            gf_Validate = False
         End Try
     End Function
 
