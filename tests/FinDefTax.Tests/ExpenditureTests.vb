@@ -246,6 +246,10 @@ Public Class ExpenditureTests
                             percent.btnCompute.PerformClick()
                             errors.Add(ErrorOf(percent.txtPercent))
                             percent.txtPercent.Text = "20"
+                            ' The additions are divided by the numerator.
+                            percent.txtNumerator.Text = "0"
+                            percent.btnCompute.PerformClick()
+                            errors.Add(ErrorOf(percent.txtNumerator))
                             percent.txtNumerator.Text = "-12"
                             percent.btnCompute.PerformClick()
                             errors.Add(ErrorOf(percent.txtNumerator))
@@ -253,7 +257,7 @@ Public Class ExpenditureTests
                             percent.btnCompute.PerformClick()
                             Return True
                         End Function)
-        Assert.Equal(New String() {Text("RestrictQualiCFToThreshold"), Text("PercentErr"), Text("CompanyDivideZero")}, errors)
+        Assert.Equal(New String() {Text("RestrictQualiCFToThreshold"), Text("PercentErr"), Text("CompanyDivideZero"), Text("CompanyDivideZero")}, errors)
         Assert.Equal(New String() {"9000"}, shown)
         ' 20 % a year of 10,000 and 2,000, one twelfth for the period.
         Assert.Equal(New Double() {166.67, 33.33, 166.67}, computed.Select(Function(d) Math.Round(d, 2)))

@@ -245,22 +245,26 @@ Public Class TaxationTests
         Ui.Run(Sub()
                    Dim screen As Trx_DeferredTaxLiabilities = Open(Of Trx_DeferredTaxLiabilities)("Trx_DeferredTaxLiabilities")
                    screen.NewToolStripButton.PerformClick()
+                   ' An emptied box counts as 0.
+                   Type(screen.txtHistoricalAdj, "")
+                   Dim emptied As String = screen.txtTotal.Text
                    Type(screen.txtHistoricalAdj, "-3000")
-                   shown = {screen.txtBalBF.Text, screen.txtTotal.Text, screen.txtUnderOver.Text, screen.txtChargedCredited.Text, screen.txtChangeInRate.Text,
+                   shown = {emptied, screen.txtBalBF.Text, screen.txtTotal.Text, screen.txtUnderOver.Text, screen.txtChargedCredited.Text, screen.txtChangeInRate.Text,
                             screen.txtTransfer.Text, screen.txtTransferIncome.Text, screen.txtBalCF.Text}
                    screen.SaveToolStripButton.PerformClick()
                End Sub)
         ' B/F -10000 x 25% + 400 x 25%; movement (8000 - 5000) x 24%; change in rate 10000 x 1% - 400 x 1%;
         ' equity movement 500 x 24%, income component 1000 x 24%.
-        Assert.Equal(New String() {"-2400", "-5400", "1200", "720", "96", "120", "240", "-3024"}, shown)
+        Assert.Equal(New String() {"-2400", "-2400", "-5400", "1200", "720", "96", "120", "240", "-3024"}, shown)
         Assert.Equal(New String() {"12|DEFERREDLIABILITIES|-3000"}, Rows("SELECT FiscalMonth, Code, Amount FROM Trx_GeneralValue WHERE Code <> 'UNDEROVER'"))
         Assert.Empty(Ui.Seen)
     End Sub
 
     ''' <summary>
     ''' A blank item and a rate over 100 are refused; an item is saved with its HA and CF rows; the
-    ''' next period brings its CF forward at the current rate, and the income component's rate
-    ''' difference is worked out against the statutory rate; the item is deleted with its rows.
+    ''' next period brings its CF forward at the current rate, a rate changed there too, and the income
+    ''' component's rate difference is worked out against the statutory rate; the item is deleted with
+    ''' its rows.
     ''' </summary>
     <Fact>
     Public Sub EquityComponent_ItemSavedAndBroughtForward()
@@ -289,13 +293,15 @@ Public Class TaxationTests
                    screen.cmbItemDesc.SelectedIndex = 0
                    screen.cmbPeriod.SelectedValue = "2"
                    shown.AddRange({screen.txtBFTempDiff.Text, screen.txtBFLiabilities.Text, screen.txtbfIncomeCom.Text, screen.txtHACarryingAmount.Visible.ToString()})
+                   Type(screen.txtCurrentTaxRate, "20")
+                   shown.Add(screen.txtBFLiabilities.Text)
                    saved.AddRange(Rows("SELECT * FROM Trx_EquityComponents_Main"))
                    saved.AddRange(Rows("SELECT CodeType, TaxBase, TaxRate, CarryAmount FROM Trx_EquityComponents_Details"))
                    screen.cmbPeriod.SelectedValue = "1"
                    screen.DeleteToolStripButton.PerformClick()
                End Sub, Ui.Press(DialogResult.Yes))
         Assert.Equal(New String() {Text("FinanceLeaveItemDesc"), Text("PercentErr")}, errors)
-        Assert.Equal(New String() {"96", "1000", "24096", "400", "96", "100000", "False"}, shown)
+        Assert.Equal(New String() {"96", "1000", "24096", "400", "96", "100000", "False", "80"}, shown)
         Assert.Equal(New String() {"Revaluation reserve|1|2025|1|REVALUATION|25|24|100000", "HA|0|25|0", "CF|600|24|1000"}, saved)
         Assert.Empty(Rows("SELECT ItemDescription FROM Trx_EquityComponents_Main UNION ALL SELECT ItemDescription FROM Trx_EquityComponents_Details"))
     End Sub
