@@ -2,8 +2,8 @@ Partial Public Class M_QualifyingAndNon
     Inherits System.Windows.Forms.Form
 
     Private Sub btnQualiPercent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnQualiPercent.Click
-        Dim bqa As Boolean
-        Dim nOpe As Double, nThreshold As Double, nDoubleCredit As Double, nRBA As Double, nRNBA As Double
+        Dim bUseThreshold As Boolean
+        Dim nQualiBase As Double, nRatePercent As Double, nRateNumerator As Double, nRateDenominator As Double, nThresholdAmount As Double
         Dim nNonQBalCF As Double
 
         ' With no subcategory there is no threshold to look up, so the method leaves before
@@ -11,57 +11,57 @@ Partial Public Class M_QualifyingAndNon
         If cmbSubCat.SelectedValue Is Nothing Then
             Exit Sub
         End If
-        nOpe = 0
+        nQualiBase = 0
         nNonQBalCF = 0
 
-        Call pclsComputationDepreciation.RetrieveSubCategoryThreshold(cmbSubCat.SelectedValue, bqa, nRNBA, nThreshold, nRBA, nDoubleCredit)
+        Call pclsComputationDepreciation.RetrieveSubCategoryThreshold(cmbSubCat.SelectedValue, bUseThreshold, nThresholdAmount, nRatePercent, nRateDenominator, nRateNumerator)
 
-        Dim objPercent As New M_Percent(nThreshold)
+        Dim objPercent As New M_Percent(nRatePercent)
         objPercent.ShowDialog()
 
         ' If the dialog is closed without Compute, both addition fields are left unchanged.
         If objPercent.bComputeClick = True Then
-            ' In this branch nRNBA is the qualifying base. The non-qualifying base is whatever
-            ' remains of the combined balances after nRNBA is taken out.
-            If bqa Then
+            ' In this branch nThresholdAmount is the qualifying base. The non-qualifying base is
+            ' whatever remains of the combined balances after nThresholdAmount is taken out.
+            If bUseThreshold Then
                 ' The base is BalCF, minus this period's additions when gDepAsset is False, plus
                 ' disposals when gDepDisposal is True.
                 If gDepAsset = True And gDepDisposal = False Then
-                    nNonQBalCF = IsDBNumberNull(txtQualiACBalCF.Text) + IsDBNumberNull(txtNonQualiACBalCF.Text) - nRNBA
+                    nNonQBalCF = IsDBNumberNull(txtQualiACBalCF.Text) + IsDBNumberNull(txtNonQualiACBalCF.Text) - nThresholdAmount
                 ElseIf gDepDisposal = True And gDepAsset = True Then
-                    nNonQBalCF = IsDBNumberNull(txtQualiACBalCF.Text) + IsDBNumberNull(txtQualiACDisposal.Text) + (IsDBNumberNull(txtNonQualiACBalCF.Text) + IsDBNumberNull(txtNonQualiACDisposal.Text)) - nRNBA
+                    nNonQBalCF = IsDBNumberNull(txtQualiACBalCF.Text) + IsDBNumberNull(txtQualiACDisposal.Text) + (IsDBNumberNull(txtNonQualiACBalCF.Text) + IsDBNumberNull(txtNonQualiACDisposal.Text)) - nThresholdAmount
                 ElseIf gDepDisposal = True And gDepAsset = False Then
-                    nNonQBalCF = IsDBNumberNull(txtQualiACBalCF.Text) - IsDBNumberNull(txtQualiACAdditions.Text) + (IsDBNumberNull(txtQualiACDisposal.Text)) + (IsDBNumberNull(txtNonQualiACBalCF.Text) - IsDBNumberNull(txtNonQualiACAdditions.Text) + IsDBNumberNull(txtNonQualiACDisposal.Text)) - nRNBA
+                    nNonQBalCF = IsDBNumberNull(txtQualiACBalCF.Text) - IsDBNumberNull(txtQualiACAdditions.Text) + (IsDBNumberNull(txtQualiACDisposal.Text)) + (IsDBNumberNull(txtNonQualiACBalCF.Text) - IsDBNumberNull(txtNonQualiACAdditions.Text) + IsDBNumberNull(txtNonQualiACDisposal.Text)) - nThresholdAmount
                 ElseIf gDepDisposal = False And gDepAsset = False Then
-                    nNonQBalCF = IsDBNumberNull(txtQualiACBalCF.Text) - IsDBNumberNull(txtQualiACAdditions.Text) + (IsDBNumberNull(txtNonQualiACBalCF.Text) - IsDBNumberNull(txtNonQualiACAdditions.Text)) - nRNBA
+                    nNonQBalCF = IsDBNumberNull(txtQualiACBalCF.Text) - IsDBNumberNull(txtQualiACAdditions.Text) + (IsDBNumberNull(txtNonQualiACBalCF.Text) - IsDBNumberNull(txtNonQualiACAdditions.Text)) - nThresholdAmount
                 End If
-                ' nRNBA can exceed the combined balance, so the remainder is floored at zero.
+                ' nThresholdAmount can exceed the combined balance, so the remainder is floored at zero.
                 If nNonQBalCF < 0 Then
                     nNonQBalCF = 0
                 End If
 
-                nOpe = nRNBA
+                nQualiBase = nThresholdAmount
             Else
                 ' This uses the same flag rules as the branch above, applied to each side's own
                 ' balance.
                 If gDepAsset = True And gDepDisposal = False Then
-                    nOpe = IsDBNumberNull(txtQualiACBalCF.Text)
+                    nQualiBase = IsDBNumberNull(txtQualiACBalCF.Text)
                     nNonQBalCF = IsDBNumberNull(txtNonQualiACBalCF.Text)
                 ElseIf gDepDisposal = True And gDepAsset = True Then
-                    nOpe = IsDBNumberNull(txtQualiACBalCF.Text) + IsDBNumberNull(txtQualiACDisposal.Text)
+                    nQualiBase = IsDBNumberNull(txtQualiACBalCF.Text) + IsDBNumberNull(txtQualiACDisposal.Text)
                     nNonQBalCF = IsDBNumberNull(txtNonQualiACBalCF.Text) + IsDBNumberNull(txtNonQualiACDisposal.Text)
                 ElseIf gDepDisposal = True And gDepAsset = False Then
-                    nOpe = IsDBNumberNull(txtQualiACBalCF.Text) - IsDBNumberNull(txtQualiACAdditions.Text) + (IsDBNumberNull(txtQualiACDisposal.Text))
+                    nQualiBase = IsDBNumberNull(txtQualiACBalCF.Text) - IsDBNumberNull(txtQualiACAdditions.Text) + (IsDBNumberNull(txtQualiACDisposal.Text))
                     nNonQBalCF = IsDBNumberNull(txtNonQualiACBalCF.Text) - IsDBNumberNull(txtNonQualiACAdditions.Text) + IsDBNumberNull(txtNonQualiACDisposal.Text)
                 ElseIf gDepDisposal = False And gDepAsset = False Then
-                    nOpe = IsDBNumberNull(txtQualiACBalCF.Text) - IsDBNumberNull(txtQualiACAdditions.Text)
+                    nQualiBase = IsDBNumberNull(txtQualiACBalCF.Text) - IsDBNumberNull(txtQualiACAdditions.Text)
                     nNonQBalCF = IsDBNumberNull(txtNonQualiACBalCF.Text) - IsDBNumberNull(txtNonQualiACAdditions.Text)
                 End If
             End If
 
             ' The base is scaled by the rate and by nDenominator/nNumerator. For example, 10000 at
             ' 20% with 6/12 gives 10000 × 0.2 × 0.5 = 1000.
-            txtQualiDepAdditions.Text = nOpe * (IsDBNumberNull(objPercent.nPercent) / 100) * (IsDBNumberNull(objPercent.nDenominator) / IsDBNumberNull(objPercent.nNumerator))
+            txtQualiDepAdditions.Text = nQualiBase * (IsDBNumberNull(objPercent.nPercent) / 100) * (IsDBNumberNull(objPercent.nDenominator) / IsDBNumberNull(objPercent.nNumerator))
             txtNonQualiDepAdditions.Text = nNonQBalCF * (IsDBNumberNull(objPercent.nPercent) / 100) * (IsDBNumberNull(objPercent.nDenominator) / IsDBNumberNull(objPercent.nNumerator))
 
             If gTransactionYearType <> "YEAR" Then

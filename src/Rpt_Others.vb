@@ -8,10 +8,10 @@ Public Class Rpt_Others
     Dim pclsReport As New clsReport
     Dim intParameter As Integer
     Dim ParamValue() As SqlParameter
-    Private SproName As String
-    Private SEproName As String
+    Private sReportName As String
+    Private sReportFile As String
     Private SID As String
-    Private Sparameter As String
+    Private sProcedureName As String
 
     Private Sub Rpt_Others_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         pclsReport.gf_IntializeForm(Me)
@@ -45,9 +45,9 @@ Public Class Rpt_Others
 
         nodSelected = CType(sender, System.Windows.Forms.TreeView).SelectedNode
         SID = nodSelected.Name
-        SproName = nodSelected.Text
-        SEproName = nodSelected.ImageKey
-        Sparameter = nodSelected.SelectedImageKey
+        sReportName = nodSelected.Text
+        sReportFile = nodSelected.ImageKey
+        sProcedureName = nodSelected.SelectedImageKey
 
         WL = lvReports.Width
         HL = lvReports.Top
@@ -162,14 +162,14 @@ Public Class Rpt_Others
         Dim intCount As Integer = 0
         Dim blnParameter As Boolean
         Dim SqlParam() As SqlParameter
-        Dim SprocName, ExcelFileName, ReportName As String
+        Dim sDataSetName, sRptFile, ReportName As String
         Try
 
             If pnlReportSelect.Controls.Count = 0 Then Exit Sub
 
-            ReportName = SproName
-            ExcelFileName = SEproName
-            SprocName = "DS_Temp_Rpt_QuanliyingSummary"
+            ReportName = sReportName
+            sRptFile = sReportFile
+            sDataSetName = "DS_Temp_Rpt_QuanliyingSummary"
 
             ReDim SqlParam(intParameter)
             ' Labels are skipped, and combos are read in the order they were added, which matches
@@ -186,11 +186,9 @@ Public Class Rpt_Others
                     intCount = intCount + 1
                 End If
             Next
-            ' The node's SelectedImageKey is the procedure executed; SprocName is only passed on
-            ' to the report.
-            ds = gf_ExecuteStoredProcedureDataSet(CommandType.StoredProcedure, Sparameter, SqlParam)
+            ds = gf_ExecuteStoredProcedureDataSet(CommandType.StoredProcedure, sProcedureName, SqlParam)
             'Calling generic function from the Report class  
-            ShowForm(gclsReport.gf_ExecuteReport(ds, ReportName, SprocName, ExcelFileName, gCompanyName), mdiMain)
+            ShowForm(gclsReport.gf_ExecuteReport(ds, ReportName, sDataSetName, sRptFile, gCompanyName), mdiMain)
 
         Catch ex As Exception
             gf_ListingReportProcess()

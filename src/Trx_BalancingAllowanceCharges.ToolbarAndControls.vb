@@ -289,7 +289,7 @@ Partial Public Class Trx_BalancingAllowanceCharges
     End Sub
 
     Private Sub btnHeaderEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnHeaderEdit.Click
-        Dim ditah As Trx_DescriptionUpdate
+        Dim frmDescUpdate As Trx_DescriptionUpdate
 
         If sender.Equals(btnHeaderEdit) Then
             If cmbItemDesc.Items.Count = 0 Then Exit Sub
@@ -298,21 +298,21 @@ Partial Public Class Trx_BalancingAllowanceCharges
             ' SelectedText is only the highlighted part of the combo text. When nothing is
             ' highlighted, the full text is passed instead.
             If cmbItemDesc.SelectedText = "" Then
-                ditah = New Trx_DescriptionUpdate(lblItemDesc.Text, cmbItemDesc.Text, Me.Name.ToString, cmbItemDesc.Tag, cmbCatOfAsset.SelectedValue, "")
+                frmDescUpdate = New Trx_DescriptionUpdate(lblItemDesc.Text, cmbItemDesc.Text, Me.Name.ToString, cmbItemDesc.Tag, cmbCatOfAsset.SelectedValue, "")
 
             Else
-                ditah = New Trx_DescriptionUpdate(lblItemDesc.Text, cmbItemDesc.SelectedText, Me.Name.ToString, cmbItemDesc.Tag, cmbCatOfAsset.SelectedValue, "")
+                frmDescUpdate = New Trx_DescriptionUpdate(lblItemDesc.Text, cmbItemDesc.SelectedText, Me.Name.ToString, cmbItemDesc.Tag, cmbCatOfAsset.SelectedValue, "")
             End If
 
         End If
-        ditah.ShowDialog()
+        frmDescUpdate.ShowDialog()
 
         ' The form is reinitialised so lists reflect the edited description. The new description
         ' is then put back into the combo.
         pclsBalancingAllowanceCharges.gf_IntializeForm(Me, True)
 
-        cmbItemDesc.Text = ditah.NewDesc
-        ditah.Dispose()
+        cmbItemDesc.Text = frmDescUpdate.NewDesc
+        frmDescUpdate.Dispose()
     End Sub
 
 #End Region

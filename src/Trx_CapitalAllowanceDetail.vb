@@ -49,7 +49,7 @@ Public Class Trx_CapitalAllowanceDetail
         chkAll.Checked = gAllCapitalAllow
     End Sub
     Private Sub ToolBar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewToolStripButton.Click, SaveToolStripButton.Click, DeleteToolStripButton.Click, CloseToolStripButton.Click
-        Dim intResponse As Integer
+        Dim iRowCount As Integer
         ' Buttons are told apart by their control names, so renaming one in the designer stops its
         ' case from matching.
         Select Case sender.name
@@ -114,8 +114,8 @@ Public Class Trx_CapitalAllowanceDetail
                 If tabCapitalAllowance.SelectedIndex = 0 Then Exit Sub
                 ' A zero result stops the delete after gf_CheckInfo is shown. Any other value goes
                 ' on to the confirmation prompt.
-                intResponse = pclsCapitalAllowanceDetail.gf_CheckRow(Me, cmbPeriod.SelectedValue)
-                If intResponse = 0 Then
+                iRowCount = pclsCapitalAllowanceDetail.gf_CheckRow(Me, cmbPeriod.SelectedValue)
+                If iRowCount = 0 Then
                     gf_CheckInfo(Modified.Dirty)
                     Exit Sub
                 Else
@@ -376,7 +376,7 @@ Public Class Trx_CapitalAllowanceDetail
     End Sub
     Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDescEdit.Click, btnHeaderEdit.Click
         Dim frmDescUpdate As Trx_DescriptionUpdate
-        Dim sNewDesc As String
+        Dim sOtherComboText As String
         If sender.Equals(btnHeaderEdit) Then
             If cmbHeader.Items.Count = 0 Then Exit Sub
             ' With nothing highlighted the whole text is edited; otherwise only the highlighted
@@ -398,9 +398,7 @@ Public Class Trx_CapitalAllowanceDetail
                                             cmbSubCat.SelectedValue, _
                                             cmbDescription.SelectedValue)
             End If
-            ' This holds the description text, not the new header. It is put back after the lists
-            ' are reloaded below.
-            sNewDesc = cmbDescription.Text
+            sOtherComboText = cmbDescription.Text
         End If
         If sender.Equals(btnDescEdit) Then
             If cmbDescription.Items.Count = 0 Then Exit Sub
@@ -421,7 +419,7 @@ Public Class Trx_CapitalAllowanceDetail
                                             cmbSubCat.SelectedValue, _
                                             cmbHeader.SelectedValue)
             End If
-            sNewDesc = cmbHeader.Text
+            sOtherComboText = cmbHeader.Text
         End If
         frmDescUpdate.ShowDialog()
         ' Reloading the lists picks up the edited text but resets both combo texts, hence the
@@ -429,10 +427,10 @@ Public Class Trx_CapitalAllowanceDetail
         pclsCapitalAllowanceDetail.gf_IntializeForm(Me, True)
         If sender.Equals(btnHeaderEdit) Then
             cmbHeader.Text = frmDescUpdate.NewDesc
-            cmbDescription.Text = sNewDesc
+            cmbDescription.Text = sOtherComboText
         ElseIf sender.Equals(btnDescEdit) Then
             cmbDescription.Text = frmDescUpdate.NewDesc
-            cmbHeader.Text = sNewDesc
+            cmbHeader.Text = sOtherComboText
         End If
         frmDescUpdate.Dispose()
     End Sub

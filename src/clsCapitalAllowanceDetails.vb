@@ -176,7 +176,7 @@ Public Class clsCapitalAllowanceDetails
         Dim odParameter, ocParameter, osParameter, oiParameter, ocmParameter, ofmParameter, onParameter As SqlParameter
         Dim sSql As String
         Dim ilCounter As Integer
-        Dim oFixedParameter, oResBFParameter, oQltBFParameter As SqlParameter
+        Dim oHistAdjParameter, oDisposalParameter, oAdditionsParameter As SqlParameter
         Dim oyParameter, otrxIDParameter, oInup As SqlParameter
         Dim oitmnoParameter, odescParameter, oTrxtypeParameter, oUseFormulaParameter As SqlParameter
         Dim oclsidParameter As SqlParameter
@@ -192,9 +192,9 @@ Public Class clsCapitalAllowanceDetails
             odescParameter = New SqlParameter("@Description", SqlDbType.NVarChar, 100)
             oyParameter = New SqlParameter("@YearOfPurchase", SqlDbType.NVarChar, 4)
             oTrxtypeParameter = New SqlParameter("@DataType", SqlDbType.NVarChar, 20)
-            oFixedParameter = New SqlParameter("@HistoricalAdjustment", SqlDbType.Float)
-            oQltBFParameter = New SqlParameter("@Additions", SqlDbType.Float)
-            oResBFParameter = New SqlParameter("@Disposal", SqlDbType.Float)
+            oHistAdjParameter = New SqlParameter("@HistoricalAdjustment", SqlDbType.Float)
+            oAdditionsParameter = New SqlParameter("@Additions", SqlDbType.Float)
+            oDisposalParameter = New SqlParameter("@Disposal", SqlDbType.Float)
 
             oInup = New SqlParameter("@TrxIDRet", SqlDbType.NVarChar, 20)
             ocmParameter = New SqlParameter("@ItemNoRet", SqlDbType.VarChar, 20)
@@ -255,18 +255,18 @@ Public Class clsCapitalAllowanceDetails
 
                     Case 1
                         oTrxtypeParameter.Value = "EXPENDITURE"
-                        oFixedParameter.Value = clsExtended.IsDBNumberNull(inForm.txtQualiHistoricalAdj.Text)
-                        oQltBFParameter.Value = clsExtended.IsDBNumberNull(inForm.txtQualAdditions.Text)
-                        oResBFParameter.Value = clsExtended.IsDBNumberNull(inForm.txtQualDisposal.Text)
+                        oHistAdjParameter.Value = clsExtended.IsDBNumberNull(inForm.txtQualiHistoricalAdj.Text)
+                        oAdditionsParameter.Value = clsExtended.IsDBNumberNull(inForm.txtQualAdditions.Text)
+                        oDisposalParameter.Value = clsExtended.IsDBNumberNull(inForm.txtQualDisposal.Text)
 
                     Case 2
                         oTrxtypeParameter.Value = "RESIDUAL"
-                        oFixedParameter.Value = clsExtended.IsDBNumberNull(inForm.txtResiHistoricalAdj.Text)
-                        oQltBFParameter.Value = clsExtended.IsDBNumberNull(inForm.txtResiAdditions.Text)
-                        oResBFParameter.Value = clsExtended.IsDBNumberNull(inForm.txtResiDisposal.Text)
+                        oHistAdjParameter.Value = clsExtended.IsDBNumberNull(inForm.txtResiHistoricalAdj.Text)
+                        oAdditionsParameter.Value = clsExtended.IsDBNumberNull(inForm.txtResiAdditions.Text)
+                        oDisposalParameter.Value = clsExtended.IsDBNumberNull(inForm.txtResiDisposal.Text)
 
                 End Select
-                clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sSql, ocParameter, osParameter, ofmParameter, onParameter, otrxIDParameter, oitmnoParameter, oTrxtypeParameter, oFixedParameter, oQltBFParameter, oResBFParameter, Nothing)
+                clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sSql, ocParameter, osParameter, ofmParameter, onParameter, otrxIDParameter, oitmnoParameter, oTrxtypeParameter, oHistAdjParameter, oAdditionsParameter, oDisposalParameter, Nothing)
             Next
             gf_SaveRecord = True
 
@@ -453,18 +453,18 @@ Public Class clsCapitalAllowanceDetails
         Dim sSqlQuery As String
         Dim ilCounter As Integer
         Dim iMaxCount As Integer
-        Dim ocParameter, odsClassIDParameter, ods As SqlParameter
+        Dim ocParameter, odsClassIDParameter, oMonthParameter As SqlParameter
         Dim oyParameter, EPeriodparam, oitmnoParameter, EPeriodsubCatparam, odHead As SqlParameter
-        Dim oscat, ocls As SqlParameter
-        Dim osbfResBalBFParameter, oSbsolFixedParamBF, otyparam As SqlParameter
-        oscat = New SqlParameter("@sCompanyID", SqlDbType.NVarChar, 20)
-        ocls = New SqlParameter("@sYear", SqlDbType.NVarChar, 20)
-        ods = New SqlParameter("@sMonth", SqlDbType.NVarChar, 20)
+        Dim oCompanyParameter, oYearParameter As SqlParameter
+        Dim osbfResBalBFParameter, oQualiBFParameter, otyparam As SqlParameter
+        oCompanyParameter = New SqlParameter("@sCompanyID", SqlDbType.NVarChar, 20)
+        oYearParameter = New SqlParameter("@sYear", SqlDbType.NVarChar, 20)
+        oMonthParameter = New SqlParameter("@sMonth", SqlDbType.NVarChar, 20)
         oitmnoParameter = New SqlParameter("@sItemNo", SqlDbType.NVarChar, 20)
         EPeriodsubCatparam = New SqlParameter("@sSubCategoryID", SqlDbType.NVarChar, 20)
         odHead = New SqlParameter("@sHeader", SqlDbType.NVarChar, 100)
         osbfResBalBFParameter = New SqlParameter("@sResBF", SqlDbType.Float)
-        oSbsolFixedParamBF = New SqlParameter("@sQlyBF ", SqlDbType.Float)
+        oQualiBFParameter = New SqlParameter("@sQlyBF ", SqlDbType.Float)
         otyparam = New SqlParameter("@sTransactionType", SqlDbType.NVarChar, 20)
 
         Try
@@ -633,17 +633,17 @@ Public Class clsCapitalAllowanceDetails
                     End If
                 End With
                 sSqlQuery = "Finproc_Trx_CapitalAllowances_Details_Computation"
-                oscat.Value = gCompanyID
-                ocls.Value = gCurrentYear
-                ods.Value = inForm.cmbPeriod.SelectedValue
+                oCompanyParameter.Value = gCompanyID
+                oYearParameter.Value = gCurrentYear
+                oMonthParameter.Value = inForm.cmbPeriod.SelectedValue
                 oitmnoParameter.Value = sItemNo
                 EPeriodsubCatparam.Value = inForm.cmbSubCat.SelectedValue
                 odHead.Value = inForm.cmbHeader.Text
                 osbfResBalBFParameter.Direction = ParameterDirection.Output
-                oSbsolFixedParamBF.Direction = ParameterDirection.Output
+                oQualiBFParameter.Direction = ParameterDirection.Output
                 otyparam.Value = gTransactionYearType
-                clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sSqlQuery, oscat, ocls, ods, oitmnoParameter, EPeriodsubCatparam, odHead, osbfResBalBFParameter, oSbsolFixedParamBF, otyparam)
-                inForm.txtQualiBalBF.Text = oSbsolFixedParamBF.Value
+                clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sSqlQuery, oCompanyParameter, oYearParameter, oMonthParameter, oitmnoParameter, EPeriodsubCatparam, odHead, osbfResBalBFParameter, oQualiBFParameter, otyparam)
+                inForm.txtQualiBalBF.Text = oQualiBFParameter.Value
                 inForm.txtResiBalBF.Text = osbfResBalBFParameter.Value
                 NewSelectSubDatagrid_20_12_2006(inForm)
 

@@ -567,8 +567,8 @@ Public Class clsEquityComponent
             Dim dsReturn As DataSet
             Dim L_sSPYear, L_sSPPeriod, L_sSPCompanyID As SqlClient.SqlParameter
             Dim L_sSPFromItemDesc, L_sSPToItemDesc As SqlClient.SqlParameter
-            Dim L_sStoredProcedureName As String
-            Dim L_FilterMatrix As SqlClient.SqlParameter
+            Dim L_sDataSetName As String
+            Dim L_sSPReturnResult As SqlClient.SqlParameter
             Dim sRptFileName As String
             Dim sRptName As String
 
@@ -577,7 +577,7 @@ Public Class clsEquityComponent
             L_sSPCompanyID = New SqlClient.SqlParameter("@sCompanyID", SqlDbType.NVarChar, 20)
             L_sSPFromItemDesc = New SqlClient.SqlParameter("@sFromItemDesc", SqlDbType.NVarChar, 100)
             L_sSPToItemDesc = New SqlClient.SqlParameter("@sToItemDesc", SqlDbType.NVarChar, 100)
-            L_FilterMatrix = New SqlClient.SqlParameter("@bReturnResult", SqlDbType.Bit)
+            L_sSPReturnResult = New SqlClient.SqlParameter("@bReturnResult", SqlDbType.Bit)
 
             If RptType = "Details" Then
                 sRptFileName = "Rpt_EquityMovement.rdlc"
@@ -587,18 +587,18 @@ Public Class clsEquityComponent
                 sRptName = "Deferred Taxation Movement - Equity Components (Summary)"
             End If
 
-            L_sStoredProcedureName = "DS_Temp_Rpt_QuanliyingSummary"
+            L_sDataSetName = "DS_Temp_Rpt_QuanliyingSummary"
 
             L_sSPYear.Value = gCurrentYear
             L_sSPPeriod.Value = inForm.cmbFromPeriod.SelectedValue
             L_sSPCompanyID.Value = gCompanyID
             L_sSPFromItemDesc.Value = inForm.cmbFromMainCat.SelectedValue
             L_sSPToItemDesc.Value = inForm.cmbToMainCat.SelectedValue
-            L_FilterMatrix.Value = 1
+            L_sSPReturnResult.Value = 1
 
 
-            dsReturn = clsConnection.gf_ExecuteStoredProcedureDataSet(CommandType.StoredProcedure, "Finproc_Rpt_EquityComponents_Movement", L_sSPYear, L_sSPPeriod, L_sSPCompanyID, L_sSPFromItemDesc, L_sSPToItemDesc, L_FilterMatrix)
-            clsData.ShowForm(gclsReport.gf_ExecuteReport(dsReturn, sRptName, L_sStoredProcedureName, sRptFileName, gCompanyName), mdiMain)
+            dsReturn = clsConnection.gf_ExecuteStoredProcedureDataSet(CommandType.StoredProcedure, "Finproc_Rpt_EquityComponents_Movement", L_sSPYear, L_sSPPeriod, L_sSPCompanyID, L_sSPFromItemDesc, L_sSPToItemDesc, L_sSPReturnResult)
+            clsData.ShowForm(gclsReport.gf_ExecuteReport(dsReturn, sRptName, L_sDataSetName, sRptFileName, gCompanyName), mdiMain)
             Return dsReturn
         Catch ex As Exception
             gclsError.gf_ErrorHandler(ex)
@@ -612,13 +612,13 @@ Public Class clsEquityComponent
     ''' </summary>
     Private Sub retrieveNextPeriod(ByRef inform As Trx_EquityComponent)
         Dim dsCurrentMonth As DataSet
-        Dim sCompanyID, sMaxMonth, sPeriod As String
-        Dim obj As Object
+        Dim sLatestMonth, sMaxMonth, sPeriod As String
+        Dim sSql As String
 
         Try
             sMaxMonth = retrieveMaxPeriod(gCurrentYear)
 
-            obj = "SELECT MAX(CAST(Trx_EquityComponents_Main.FiscalMonth AS int)) As MaxMonth " & _
+            sSql = "SELECT MAX(CAST(Trx_EquityComponents_Main.FiscalMonth AS int)) As MaxMonth " & _
                                "FROM Trx_EquityComponents_Main " & _
                                "INNER JOIN Trx_EquityComponents_Details " & _
                                "ON Trx_EquityComponents_Main.ItemDescription=Trx_EquityComponents_Details.ItemDescription " & _
@@ -626,18 +626,17 @@ Public Class clsEquityComponent
                                "Trx_EquityComponents_Details.CompanyID='" & gCompanyID & "' AND " & _
                                "Trx_EquityComponents_Main.FiscalYear= '" & gCurrentYear & "'  AND " & _
                                "Trx_EquityComponents_Main.ItemDescription = '" & Replace(Convert.ToString(inform.cmbItemDesc.SelectedValue), "'", "''") & "' "
-            dsCurrentMonth = clsConnection.gf_ExecuteDataset(obj)
+            dsCurrentMonth = clsConnection.gf_ExecuteDataset(sSql)
             sPeriod = inform.cmbPeriod.SelectedValue
             With dsCurrentMonth.Tables(0)
                 If .Rows.Count > 0 Then
                     If Not IsDBNull(.Rows(0)("MaxMonth")) Then
-                        ' sCompanyID holds the latest saved month here.
-                        sCompanyID = .Rows(0)("MaxMonth")
-                        If sCompanyID <> sMaxMonth Then
-                            sPeriod = CStr(CInt(sCompanyID) + 1)
+                        sLatestMonth = .Rows(0)("MaxMonth")
+                        If sLatestMonth <> sMaxMonth Then
+                            sPeriod = CStr(CInt(sLatestMonth) + 1)
                             inform.cmbPeriod.SelectedValue = sPeriod
                         Else
-                            inform.cmbPeriod.SelectedValue = sCompanyID
+                            inform.cmbPeriod.SelectedValue = sLatestMonth
                         End If
 
                     End If

@@ -353,7 +353,7 @@ Public Class clsFinanceLeaseCreditor
         Try
             Dim dsData As DataSet
             Dim sSQL As String
-            Dim sCurrentYear As String
+            Dim sPreviousYear As String
             Dim dBFQualiPP As Double
             Dim dBFNonQualiPP As Double
             Dim dBFQualiIS As Double
@@ -368,11 +368,9 @@ Public Class clsFinanceLeaseCreditor
                 sFiscalMonth = inForm.cmbPeriod.SelectedValue
             End If
 
-            ' Despite its name, sCurrentYear holds the previous financial year returned by
-            ' retrievePreviousFinancialYear.
-            sCurrentYear = clsExtended.retrievePreviousFinancialYear()
+            sPreviousYear = clsExtended.retrievePreviousFinancialYear()
             sSQL = "SELECT  SUM(Addition+HistoricalAdjustment-Repayment-Settlement) As BalBF, DataType, CodeType FROM Select_FinanceLeaseCreditor" & _
-                   " WHERE CompanyID ='" & gCompanyID & "' AND FiscalYear ='" & sCurrentYear & "' AND SubCategoryID ='" & SqlText(sSubCategory) & "' AND CAST(FiscalMonth AS int) ='99' AND ItemDescription ='" & SqlText(sItemDesc) & "'" & _
+                   " WHERE CompanyID ='" & gCompanyID & "' AND FiscalYear ='" & sPreviousYear & "' AND SubCategoryID ='" & SqlText(sSubCategory) & "' AND CAST(FiscalMonth AS int) ='99' AND ItemDescription ='" & SqlText(sItemDesc) & "'" & _
                    " GROUP BY CodeType, DataType"
             dsData = clsConnection.gf_ExecuteDataset(sSQL)
             Dim dtBF As DataTable
@@ -566,7 +564,7 @@ Public Class clsFinanceLeaseCreditor
         Try
             Dim DS As DataSet
             Dim arRowRemove As New ArrayList
-            Dim BSPFromCat As New SqlParameter("@sYear", SqlDbType.NVarChar, 20)
+            Dim BSPYear As New SqlParameter("@sYear", SqlDbType.NVarChar, 20)
             Dim BSPFromPeriod As New SqlParameter("@sPeriod", SqlDbType.NVarChar, 20)
             Dim BSPCompanyID As New SqlParameter("@sCompanyID", SqlDbType.NVarChar, 20)
             Dim BSPFromSubCat As New SqlParameter("@sFromSubCat", SqlDbType.NVarChar, 20)
@@ -582,7 +580,7 @@ Public Class clsFinanceLeaseCreditor
             sDataSetName = "DS_Temp_Rpt_QuanliyingSummary"
 
 
-            BSPFromCat.Value = gCurrentYear
+            BSPYear.Value = gCurrentYear
             BSPFromPeriod.Value = inForm.cmbFromPeriod.SelectedValue
 
 
@@ -599,7 +597,7 @@ Public Class clsFinanceLeaseCreditor
             BSPReturnResult.Value = 1
 
             DS = clsConnection.gf_ExecuteStoredProcedureDataSet(CommandType.StoredProcedure, "Finproc_Rpt_FinanceLeaseCreditor", _
-                                                       BSPFromCat, BSPFromPeriod, BSPCompanyID, BSPFromSubCat, BSPToSubCat, BSPReturnResult)
+                                                       BSPYear, BSPFromPeriod, BSPCompanyID, BSPFromSubCat, BSPToSubCat, BSPReturnResult)
             ' Range filtering works on the combos' display texts, not on the sub category IDs.
             If inForm.rdnrange.Checked = True Then
                 arRowRemove = clsExtended.FilterSubCategory(inForm.cmbFromSubCat.Text, inForm.cmbToSubCat.Text)

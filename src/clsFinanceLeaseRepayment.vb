@@ -651,18 +651,18 @@ FinishOff:
 
     Private Function InsertFinanceLeaseCreditor(ByVal sSubCategory As String, ByVal sItemDescription As String, ByVal sFiscalMonth As String) As Boolean
         Dim prmCompanyID As SqlParameter
-        Dim prmTrxID As SqlParameter
+        Dim prmSettlement As SqlParameter
         Dim prmItemDescription As SqlParameter
         Dim prmSubCategoryID As SqlParameter
         Dim prmTypeOfPayment As SqlParameter
-        Dim prmTrxIDRtn As SqlParameter
+        Dim prmRepayment As SqlParameter
 
 
         Dim prmFiscalYear As SqlParameter
         Dim prmFiscalMonth As SqlParameter
         Dim prmDataType As SqlParameter
-        Dim prmPrincipal As SqlParameter
-        Dim prmInterest As SqlParameter
+        Dim prmAddition As SqlParameter
+        Dim prmHistoricalAdjustment As SqlParameter
         Dim sSql As String
         Dim iCnt As Integer
         Dim dsFinanceLeaseCreditor As DataSet
@@ -675,10 +675,10 @@ FinishOff:
             prmSubCategoryID = New SqlParameter("@SubCategoryID", SqlDbType.NVarChar, 20)
             prmDataType = New SqlParameter("@DataType", SqlDbType.NVarChar, 20)
             prmTypeOfPayment = New SqlParameter("@CodeType", SqlDbType.NVarChar, 20)
-            prmInterest = New SqlParameter("@HistoricalAdjustment", SqlDbType.NVarChar, 100)
-            prmPrincipal = New SqlParameter("@Addition", SqlDbType.NVarChar, 100)
-            prmTrxIDRtn = New SqlParameter("@Repayment", SqlDbType.NVarChar, 100)
-            prmTrxID = New SqlParameter("@Settlement", SqlDbType.NVarChar, 100)
+            prmHistoricalAdjustment = New SqlParameter("@HistoricalAdjustment", SqlDbType.NVarChar, 100)
+            prmAddition = New SqlParameter("@Addition", SqlDbType.NVarChar, 100)
+            prmRepayment = New SqlParameter("@Repayment", SqlDbType.NVarChar, 100)
+            prmSettlement = New SqlParameter("@Settlement", SqlDbType.NVarChar, 100)
 
             ' One existence check picks the procedure for all four calls. If any creditor row
             ' already exists for this item, subcategory, year and exact period, all four go
@@ -703,33 +703,33 @@ FinishOff:
                     Case 1
                         prmDataType.Value = "QUALIFYING"
                         prmTypeOfPayment.Value = "INTERESTSUSPEND"
-                        prmInterest.Value = 0
-                        prmPrincipal.Value = 0
-                        prmTrxIDRtn.Value = 0
-                        prmTrxID.Value = 0
+                        prmHistoricalAdjustment.Value = 0
+                        prmAddition.Value = 0
+                        prmRepayment.Value = 0
+                        prmSettlement.Value = 0
                     Case 2
                         prmDataType.Value = "NONQUALIFYING"
                         prmTypeOfPayment.Value = "INTERESTSUSPEND"
-                        prmInterest.Value = 0
-                        prmPrincipal.Value = 0
-                        prmTrxIDRtn.Value = 0
-                        prmTrxID.Value = 0
+                        prmHistoricalAdjustment.Value = 0
+                        prmAddition.Value = 0
+                        prmRepayment.Value = 0
+                        prmSettlement.Value = 0
                     Case 3
                         prmDataType.Value = "QUALIFYING"
                         prmTypeOfPayment.Value = "PRINCIPAL"
-                        prmInterest.Value = 0
-                        prmPrincipal.Value = 0
-                        prmTrxIDRtn.Value = 0
-                        prmTrxID.Value = 0
+                        prmHistoricalAdjustment.Value = 0
+                        prmAddition.Value = 0
+                        prmRepayment.Value = 0
+                        prmSettlement.Value = 0
                     Case 4
                         prmDataType.Value = "NONQUALIFYING"
                         prmTypeOfPayment.Value = "PRINCIPAL"
-                        prmInterest.Value = 0
-                        prmPrincipal.Value = 0
-                        prmTrxIDRtn.Value = 0
-                        prmTrxID.Value = 0
+                        prmHistoricalAdjustment.Value = 0
+                        prmAddition.Value = 0
+                        prmRepayment.Value = 0
+                        prmSettlement.Value = 0
                 End Select
-                gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sSql, prmCompanyID, prmFiscalYear, prmFiscalMonth, prmItemDescription, prmSubCategoryID, prmDataType, prmTypeOfPayment, prmInterest, prmPrincipal, prmTrxIDRtn, prmTrxID)
+                gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sSql, prmCompanyID, prmFiscalYear, prmFiscalMonth, prmItemDescription, prmSubCategoryID, prmDataType, prmTypeOfPayment, prmHistoricalAdjustment, prmAddition, prmRepayment, prmSettlement)
             Next
 
         Catch ex As Exception

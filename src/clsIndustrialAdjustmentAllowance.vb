@@ -199,8 +199,8 @@ Public Class clsIndustrialAdjustmentAllowance
         Dim paramPeriod As New SqlParameter("@FiscalMonth", SqlDbType.Int)
         Dim paramHistoricalAdj As New SqlParameter("@HistoricalAdjustment", SqlDbType.NVarChar, 20)
         Dim paramCurrentYear As New SqlParameter("@CurrentYear", SqlDbType.NVarChar, 20)
-        Dim paramOtherAdj As New SqlParameter("@AmountForfeithed", SqlDbType.NVarChar, 20)
-        Dim paramAmtForfeithed As New SqlParameter("@OtherAdjustment", SqlDbType.NVarChar, 20)
+        Dim paramAmtForfeithed As New SqlParameter("@AmountForfeithed", SqlDbType.NVarChar, 20)
+        Dim paramOtherAdj As New SqlParameter("@OtherAdjustment", SqlDbType.NVarChar, 20)
         Dim paramUtilised As New SqlParameter("@Utilised", SqlDbType.NVarChar, 20)
         Dim paramDescription As New SqlParameter("@Description", SqlDbType.NVarChar, 100)
 
@@ -233,12 +233,12 @@ Public Class clsIndustrialAdjustmentAllowance
         paramPeriod.Value = inForm.cmbPeriod.SelectedValue
         paramHistoricalAdj.Value = clsExtended.IsDBNumberNull(inForm.txtHistoricalAdj.Text)
         paramCurrentYear.Value = clsExtended.IsDBNumberNull(inForm.txtCurrentYear.Text)
-        paramOtherAdj.Value = clsExtended.IsDBNumberNull(inForm.txtAmt.Text)
-        paramAmtForfeithed.Value = clsExtended.IsDBNumberNull(inForm.txtOthers.Text)
+        paramAmtForfeithed.Value = clsExtended.IsDBNumberNull(inForm.txtAmt.Text)
+        paramOtherAdj.Value = clsExtended.IsDBNumberNull(inForm.txtOthers.Text)
         paramUtilised.Value = clsExtended.IsDBNumberNull(inForm.txtUtilised.Text)
         paramDescription.Value = inForm.txtRemarks.Text
 
-        clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sProcedure, paramComid, paramYear, paramPeriod, paramHistoricalAdj, paramCurrentYear, paramOtherAdj, paramAmtForfeithed, paramUtilised, paramDescription, Nothing)
+        clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sProcedure, paramComid, paramYear, paramPeriod, paramHistoricalAdj, paramCurrentYear, paramAmtForfeithed, paramOtherAdj, paramUtilised, paramDescription, Nothing)
         gf_SaveRecord = True
     End Function
 

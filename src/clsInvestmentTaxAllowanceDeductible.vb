@@ -117,7 +117,7 @@ Public Class clsInvestmentTaxAllowanceDeductible
     Public Overloads Function gf_RetrieveRecord(ByRef inForm As Trx_InvestmentTaxAllowance_Deductible, ByRef sMonthID As String, Optional ByRef sRetType As String = "") As Boolean
 
         Try
-            Dim dParam2, dParam3, dParam4, dParam5, dParam6, dParam7, dParam8, dParam9, dParam10, dParam11 As SqlParameter
+            Dim prmCompanyID, prmYear, prmPeriod, prmComputedAmount, prmBalanceBF, prmCbfHistoricalAdjustment, prmCbfCurrentYear, prmCbfOtherAdjustment, prmCbfAmountForfeithed, prmCbfUtilised As SqlParameter
             Dim dParamHistoricalAdjustment, dParamCurrentYear, dParamOtherAdjustment, dParamAmountForfeithed, dParamUtilised As SqlParameter
             Dim sProc As String
 
@@ -125,16 +125,16 @@ Public Class clsInvestmentTaxAllowanceDeductible
             Dim DS As DataSet
 
 
-            dParam2 = New SqlParameter("@sCompanyID", SqlDbType.NVarChar, 20)
-            dParam3 = New SqlParameter("@sYear", SqlDbType.NVarChar, 20)
-            dParam4 = New SqlParameter("@sPeriod", SqlDbType.NVarChar, 20)
-            dParam5 = New SqlParameter("@nComputedAmount", SqlDbType.Float)
-            dParam6 = New SqlParameter("@nBalanceBF ", SqlDbType.Float)
-            dParam7 = New SqlParameter("@cbfHistoricalAdjustment", SqlDbType.Float)
-            dParam8 = New SqlParameter("@cbfCurrentYear", SqlDbType.Float)
-            dParam9 = New SqlParameter("@cbfOtherAdjustment", SqlDbType.Float)
-            dParam10 = New SqlParameter("@cbfAmountForfeithed", SqlDbType.Float)
-            dParam11 = New SqlParameter("@cbfUtilised ", SqlDbType.Float)
+            prmCompanyID = New SqlParameter("@sCompanyID", SqlDbType.NVarChar, 20)
+            prmYear = New SqlParameter("@sYear", SqlDbType.NVarChar, 20)
+            prmPeriod = New SqlParameter("@sPeriod", SqlDbType.NVarChar, 20)
+            prmComputedAmount = New SqlParameter("@nComputedAmount", SqlDbType.Float)
+            prmBalanceBF = New SqlParameter("@nBalanceBF ", SqlDbType.Float)
+            prmCbfHistoricalAdjustment = New SqlParameter("@cbfHistoricalAdjustment", SqlDbType.Float)
+            prmCbfCurrentYear = New SqlParameter("@cbfCurrentYear", SqlDbType.Float)
+            prmCbfOtherAdjustment = New SqlParameter("@cbfOtherAdjustment", SqlDbType.Float)
+            prmCbfAmountForfeithed = New SqlParameter("@cbfAmountForfeithed", SqlDbType.Float)
+            prmCbfUtilised = New SqlParameter("@cbfUtilised ", SqlDbType.Float)
 
             dParamHistoricalAdjustment = New SqlParameter("@HistoricalAdjustment", SqlDbType.Float)
             dParamCurrentYear = New SqlParameter("@CurrentYear", SqlDbType.Float)
@@ -150,17 +150,17 @@ Public Class clsInvestmentTaxAllowanceDeductible
 
             sProc = "Finproc_Trx_InvestmentTaxAllowance_Deductible_Computation"
 
-            dParam2.Value = gCompanyID
-            dParam3.Value = gCurrentYear
-            dParam4.Value = sMonthID
+            prmCompanyID.Value = gCompanyID
+            prmYear.Value = gCurrentYear
+            prmPeriod.Value = sMonthID
 
-            dParam5.Direction = ParameterDirection.Output
-            dParam6.Direction = ParameterDirection.Output
-            dParam7.Direction = ParameterDirection.Output
-            dParam8.Direction = ParameterDirection.Output
-            dParam9.Direction = ParameterDirection.Output
-            dParam10.Direction = ParameterDirection.Output
-            dParam11.Direction = ParameterDirection.Output
+            prmComputedAmount.Direction = ParameterDirection.Output
+            prmBalanceBF.Direction = ParameterDirection.Output
+            prmCbfHistoricalAdjustment.Direction = ParameterDirection.Output
+            prmCbfCurrentYear.Direction = ParameterDirection.Output
+            prmCbfOtherAdjustment.Direction = ParameterDirection.Output
+            prmCbfAmountForfeithed.Direction = ParameterDirection.Output
+            prmCbfUtilised.Direction = ParameterDirection.Output
             dParamHistoricalAdjustment.Direction = ParameterDirection.Output
             dParamCurrentYear.Direction = ParameterDirection.Output
             dParamOtherAdjustment.Direction = ParameterDirection.Output
@@ -168,23 +168,23 @@ Public Class clsInvestmentTaxAllowanceDeductible
             dParamUtilised.Direction = ParameterDirection.Output
 
             clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sProc, New SqlParameter() _
-            {dParam2, dParam3, dParam4, dParam5, dParam6, dParam7, dParam8, dParam9, dParam10, dParam11, dParamHistoricalAdjustment, dParamCurrentYear, dParamOtherAdjustment, dParamAmountForfeithed, dParamUtilised})
+            {prmCompanyID, prmYear, prmPeriod, prmComputedAmount, prmBalanceBF, prmCbfHistoricalAdjustment, prmCbfCurrentYear, prmCbfOtherAdjustment, prmCbfAmountForfeithed, prmCbfUtilised, dParamHistoricalAdjustment, dParamCurrentYear, dParamOtherAdjustment, dParamAmountForfeithed, dParamUtilised})
 
 
             inForm.cmbPeriod.SelectedValue = sMonthID
 
-            inForm.txtStatutory.Text = dParam5.Value
-            inForm.txtBalBF.Text = dParam6.Value
+            inForm.txtStatutory.Text = prmComputedAmount.Value
+            inForm.txtBalBF.Text = prmBalanceBF.Value
             inForm.txtHistoricalAdj.Text = dParamHistoricalAdjustment.Value
             inForm.txtCurrentYear.Text = dParamCurrentYear.Value
             inForm.txtAmount.Text = dParamAmountForfeithed.Value
             inForm.txtOther.Text = dParamOtherAdjustment.Value
             inForm.txtUtilised.Text = dParamUtilised.Value
 
-            inForm.txtBFCurrentYear.Text = dParam8.Value
-            inForm.txtBFAmount.Text = dParam10.Value
-            inForm.txtBFOther.Text = dParam9.Value
-            inForm.txtBFUtilised.Text = dParam11.Value
+            inForm.txtBFCurrentYear.Text = prmCbfCurrentYear.Value
+            inForm.txtBFAmount.Text = prmCbfAmountForfeithed.Value
+            inForm.txtBFOther.Text = prmCbfOtherAdjustment.Value
+            inForm.txtBFUtilised.Text = prmCbfUtilised.Value
 
             inForm.txtTotCurrentYear.Text = CDbl(inForm.txtBFCurrentYear.Text) + CDbl(inForm.txtCurrentYear.Text)
             inForm.txtTotAmount.Text = CDbl(inForm.txtBFAmount.Text) + CDbl(inForm.txtAmount.Text)
@@ -221,7 +221,7 @@ Public Class clsInvestmentTaxAllowanceDeductible
     Public Overloads Function gf_SaveRecord(ByRef inForm As Trx_InvestmentTaxAllowance_Deductible, ByRef MonthID As String) As Boolean
         'Saving user input in database
 
-        Dim dParam2, dParam3, dParam4, dParam5, dParam6, dParam7, dParam8, dParam9, dParamDESCRIPTION As SqlParameter
+        Dim prmCompanyID, prmFiscalYear, prmFiscalMonth, prmHistoricalAdjustment, prmCurrentYear, prmAmountForfeithed, prmOtherAdjustment, prmUtilised, dParamDESCRIPTION As SqlParameter
         Dim sProc As String
 
         Dim sSQL As String
@@ -253,51 +253,51 @@ Public Class clsInvestmentTaxAllowanceDeductible
             sProc = "Finproc_Trx_InvestmentTaxAllowance_DeductibleInsert"
         End If
 
-        dParam2 = New SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
-        dParam3 = New SqlParameter("@FiscalYear", SqlDbType.NVarChar, 20)
-        dParam4 = New SqlParameter("@FiscalMonth", SqlDbType.Int)
-        dParam5 = New SqlParameter("@HistoricalAdjustment", SqlDbType.NVarChar, 20)
-        dParam6 = New SqlParameter("@CurrentYear", SqlDbType.NVarChar, 20)
-        dParam7 = New SqlParameter("@AmountForfeithed", SqlDbType.NVarChar, 20)
-        dParam8 = New SqlParameter("@OtherAdjustment", SqlDbType.NVarChar, 20)
-        dParam9 = New SqlParameter("@Utilised", SqlDbType.NVarChar, 20)
+        prmCompanyID = New SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
+        prmFiscalYear = New SqlParameter("@FiscalYear", SqlDbType.NVarChar, 20)
+        prmFiscalMonth = New SqlParameter("@FiscalMonth", SqlDbType.Int)
+        prmHistoricalAdjustment = New SqlParameter("@HistoricalAdjustment", SqlDbType.NVarChar, 20)
+        prmCurrentYear = New SqlParameter("@CurrentYear", SqlDbType.NVarChar, 20)
+        prmAmountForfeithed = New SqlParameter("@AmountForfeithed", SqlDbType.NVarChar, 20)
+        prmOtherAdjustment = New SqlParameter("@OtherAdjustment", SqlDbType.NVarChar, 20)
+        prmUtilised = New SqlParameter("@Utilised", SqlDbType.NVarChar, 20)
         dParamDESCRIPTION = New SqlParameter("@Description", SqlDbType.NVarChar, 100)
 
-        dParam2.Value = gCompanyID
-        dParam3.Value = gCurrentYear
-        dParam4.Value = inForm.cmbPeriod.SelectedValue
-        dParam5.Value = clsExtended.IsDBNumberNull(inForm.txtHistoricalAdj.Text)
-        dParam6.Value = clsExtended.IsDBNumberNull(inForm.txtCurrentYear.Text)
-        dParam7.Value = clsExtended.IsDBNumberNull(inForm.txtAmount.Text)
-        dParam8.Value = clsExtended.IsDBNumberNull(inForm.txtOther.Text)
-        dParam9.Value = clsExtended.IsDBNumberNull(inForm.txtUtilised.Text)
+        prmCompanyID.Value = gCompanyID
+        prmFiscalYear.Value = gCurrentYear
+        prmFiscalMonth.Value = inForm.cmbPeriod.SelectedValue
+        prmHistoricalAdjustment.Value = clsExtended.IsDBNumberNull(inForm.txtHistoricalAdj.Text)
+        prmCurrentYear.Value = clsExtended.IsDBNumberNull(inForm.txtCurrentYear.Text)
+        prmAmountForfeithed.Value = clsExtended.IsDBNumberNull(inForm.txtAmount.Text)
+        prmOtherAdjustment.Value = clsExtended.IsDBNumberNull(inForm.txtOther.Text)
+        prmUtilised.Value = clsExtended.IsDBNumberNull(inForm.txtUtilised.Text)
         dParamDESCRIPTION.Value = inForm.txtRemarks.Text
 
 
         clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sProc, New SqlParameter() _
-        {dParam2, dParam3, dParam4, dParam5, dParam6, dParam7, dParam8, dParam9, dParamDESCRIPTION, Nothing})
+        {prmCompanyID, prmFiscalYear, prmFiscalMonth, prmHistoricalAdjustment, prmCurrentYear, prmAmountForfeithed, prmOtherAdjustment, prmUtilised, dParamDESCRIPTION, Nothing})
         gf_SaveRecord = True
 
     End Function
     Public Overloads Function gf_DeleteRecord(ByRef inForm As Trx_InvestmentTaxAllowance_Deductible)
 
 
-        Dim dParam2, dParam3, dParam4 As SqlParameter
+        Dim prmCompanyID, prmFiscalYear, prmFiscalMonth As SqlParameter
         Dim sProc As String
 
-        dParam2 = New SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
-        dParam3 = New SqlParameter("@FiscalYear", SqlDbType.NVarChar, 20)
-        dParam4 = New SqlParameter("@FiscalMonth", SqlDbType.Int)
+        prmCompanyID = New SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
+        prmFiscalYear = New SqlParameter("@FiscalYear", SqlDbType.NVarChar, 20)
+        prmFiscalMonth = New SqlParameter("@FiscalMonth", SqlDbType.Int)
 
         sProc = "Finproc_Trx_InvestmentTaxAllowance_DeductibleDelete"
 
-        dParam2.Value = gCompanyID
-        dParam3.Value = gCurrentYear
-        dParam4.Value = inForm.cmbPeriod.SelectedValue
+        prmCompanyID.Value = gCompanyID
+        prmFiscalYear.Value = gCurrentYear
+        prmFiscalMonth.Value = inForm.cmbPeriod.SelectedValue
 
 
         clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sProc, New SqlParameter() _
-        {dParam2, dParam3, dParam4})
+        {prmCompanyID, prmFiscalYear, prmFiscalMonth})
 
     End Function
 

@@ -404,14 +404,14 @@ Public Class clsQualifyingAndNon
         Dim pFromSubCat As New System.Data.SqlClient.SqlParameter("@sFromSubCat", SqlDbType.NVarChar, 20)
         Dim pToSubCat As New System.Data.SqlClient.SqlParameter("@sToSubCat", SqlDbType.NVarChar, 20)
         Dim pbReturnResult As New System.Data.SqlClient.SqlParameter("@bReturnResult", SqlDbType.Bit)
-        Dim sProcedure, sReportFile, sDatasetName As String
+        Dim sDataSetName, sReportFile, sReportTitle As String
 
         Try
 
             arrSubCat = New System.Collections.ArrayList
-            sDatasetName = "Qualifying and Non-Qualifying Expenditures Summary"
+            sReportTitle = "Qualifying and Non-Qualifying Expenditures Summary"
             sReportFile = "Rpt_QuanlifyingSummary.rdlc"
-            sProcedure = "DS_Temp_Rpt_QuanliyingSummary"
+            sDataSetName = "DS_Temp_Rpt_QuanliyingSummary"
 
 
             pYear.Value = gCurrentYear
@@ -433,7 +433,7 @@ Public Class clsQualifyingAndNon
                 RemoveDatasetRow(dsTemp, arrSubCat)
             End If
 
-            ShowForm(gclsReport.gf_ExecuteReport(dsTemp, sDatasetName, sProcedure, sReportFile, gCompanyName), mdiMain)
+            ShowForm(gclsReport.gf_ExecuteReport(dsTemp, sReportTitle, sDataSetName, sReportFile, gCompanyName), mdiMain)
             Return dsTemp
         Catch ex As Exception
             gclsError.gf_ErrorHandler(ex, False)

@@ -161,7 +161,7 @@ SkipUpdate:
 
     Public Overloads Function gf_SaveRecord(ByRef inForm As Trx_ReinvestmentAllowance_Deductible, ByRef MonthID As String) As Boolean
         Dim ds As DataSet
-        Dim RetCom As SqlParameter
+        Dim prmCompanyID As SqlParameter
         Dim prStoreProcedureName As String
         Dim SQL As String
         Dim dt As DataTable
@@ -187,28 +187,26 @@ SkipUpdate:
             prStoreProcedureName = "Finproc_Trx_ReinvestmentAllowance_DeductibleInsert"
         End If
 
-        ' Each variable carries the parameter named in its constructor, whatever the variable
-        ' itself is called.
-        RetCom = New Data.SqlClient.SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
-        Dim Password As New Data.SqlClient.SqlParameter("@FiscalYear", SqlDbType.NVarChar, 20)
-        Dim MobileNo As New Data.SqlClient.SqlParameter("@FiscalMonth", SqlDbType.Int)
-        Dim Address As New SqlClient.SqlParameter("@HistoricalAdjustment", SqlDbType.NVarChar, 20)
-        Dim Nsynch As New Data.SqlClient.SqlParameter("@CurrentYear", SqlDbType.NVarChar, 20)
-        Dim Allownsynch As New Data.SqlClient.SqlParameter("@AmountForfeithed", SqlDbType.NVarChar, 20)
-        Dim LastSynchronization As New Data.SqlClient.SqlParameter("@OtherAdjustment", SqlDbType.NVarChar, 20)
-        Dim Connected As New Data.SqlClient.SqlParameter("@Utilised", SqlDbType.NVarChar, 20)
-        Dim ClientName As New Data.SqlClient.SqlParameter("@Description", SqlDbType.NVarChar, 100)
+        prmCompanyID = New Data.SqlClient.SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
+        Dim prmFiscalYear As New Data.SqlClient.SqlParameter("@FiscalYear", SqlDbType.NVarChar, 20)
+        Dim prmFiscalMonth As New Data.SqlClient.SqlParameter("@FiscalMonth", SqlDbType.Int)
+        Dim prmHistoricalAdjustment As New SqlClient.SqlParameter("@HistoricalAdjustment", SqlDbType.NVarChar, 20)
+        Dim prmCurrentYear As New Data.SqlClient.SqlParameter("@CurrentYear", SqlDbType.NVarChar, 20)
+        Dim prmAmountForfeithed As New Data.SqlClient.SqlParameter("@AmountForfeithed", SqlDbType.NVarChar, 20)
+        Dim prmOtherAdjustment As New Data.SqlClient.SqlParameter("@OtherAdjustment", SqlDbType.NVarChar, 20)
+        Dim prmUtilised As New Data.SqlClient.SqlParameter("@Utilised", SqlDbType.NVarChar, 20)
+        Dim prmDescription As New Data.SqlClient.SqlParameter("@Description", SqlDbType.NVarChar, 100)
 
-        RetCom.Value = gCompanyID
-        Password.Value = gCurrentYear
-        MobileNo.Value = inForm.cmbPeriod.SelectedValue
-        Address.Value = IsDBNumberNull(inForm.txtHistoricalAdj.Text)
-        Nsynch.Value = IsDBNumberNull(inForm.txtCurrentYear.Text)
-        Allownsynch.Value = IsDBNumberNull(inForm.txtForfeithed.Text)
-        LastSynchronization.Value = IsDBNumberNull(inForm.txtOthers.Text)
-        Connected.Value = IsDBNumberNull(inForm.txtUtilised.Text)
-        ClientName.Value = inForm.txtRemarks.Text
-        gf_ExecuteStoredProcedure(CommandType.StoredProcedure, prStoreProcedureName, RetCom, Password, MobileNo, Address, Nsynch, Allownsynch, LastSynchronization, Connected, ClientName, Nothing)
+        prmCompanyID.Value = gCompanyID
+        prmFiscalYear.Value = gCurrentYear
+        prmFiscalMonth.Value = inForm.cmbPeriod.SelectedValue
+        prmHistoricalAdjustment.Value = IsDBNumberNull(inForm.txtHistoricalAdj.Text)
+        prmCurrentYear.Value = IsDBNumberNull(inForm.txtCurrentYear.Text)
+        prmAmountForfeithed.Value = IsDBNumberNull(inForm.txtForfeithed.Text)
+        prmOtherAdjustment.Value = IsDBNumberNull(inForm.txtOthers.Text)
+        prmUtilised.Value = IsDBNumberNull(inForm.txtUtilised.Text)
+        prmDescription.Value = inForm.txtRemarks.Text
+        gf_ExecuteStoredProcedure(CommandType.StoredProcedure, prStoreProcedureName, prmCompanyID, prmFiscalYear, prmFiscalMonth, prmHistoricalAdjustment, prmCurrentYear, prmAmountForfeithed, prmOtherAdjustment, prmUtilised, prmDescription, Nothing)
     End Function
 
     ''' <summary>
@@ -216,15 +214,15 @@ SkipUpdate:
     ''' selected period.
     ''' </summary>
     Public Overloads Function gf_DeleteRecord(ByRef inForm As Trx_ReinvestmentAllowance_Deductible)
-        Dim RetCom As New Data.SqlClient.SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
-        Dim Password As New Data.SqlClient.SqlParameter("@FiscalYear", SqlDbType.NVarChar, 20)
-        Dim MobileNo As New Data.SqlClient.SqlParameter("@FiscalMonth", SqlDbType.Int)
+        Dim prmCompanyID As New Data.SqlClient.SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
+        Dim prmFiscalYear As New Data.SqlClient.SqlParameter("@FiscalYear", SqlDbType.NVarChar, 20)
+        Dim prmFiscalMonth As New Data.SqlClient.SqlParameter("@FiscalMonth", SqlDbType.Int)
         Dim prStoreProcedureName As String
         prStoreProcedureName = "Finproc_Trx_ReinvestmentAllowance_DeductibleDelete"
-        RetCom.Value = gCompanyID
-        Password.Value = gCurrentYear
-        MobileNo.Value = inForm.cmbPeriod.SelectedValue
-        gf_ExecuteStoredProcedure(CommandType.StoredProcedure, prStoreProcedureName, RetCom, Password, MobileNo)
+        prmCompanyID.Value = gCompanyID
+        prmFiscalYear.Value = gCurrentYear
+        prmFiscalMonth.Value = inForm.cmbPeriod.SelectedValue
+        gf_ExecuteStoredProcedure(CommandType.StoredProcedure, prStoreProcedureName, prmCompanyID, prmFiscalYear, prmFiscalMonth)
     End Function
 
     Private Function RetrieveBF(ByRef inform As Trx_ReinvestmentAllowance_Deductible, ByRef sFiscalMonth As String)

@@ -77,12 +77,8 @@ Public Class clsReportReferenceNo
             Dim poParScheduleI_1_1 As New SqlParameter("@ScheduleI11", SqlDbType.NVarChar, 20)
             Dim poParScheduleI_1_2 As New SqlParameter("@ScheduleI12", SqlDbType.NVarChar, 20)
             Dim poParScheduleI_2 As New SqlParameter("@ScheduleI2", SqlDbType.NVarChar, 20)
-            ' The variable name and the SQL parameter name differ here. The "@ScheduleI13" name is
-            ' what binds to the procedure, and it is filled from txtScheduleI_1_3.
-            Dim poParScheduleI_3 As New SqlParameter("@ScheduleI13", SqlDbType.NVarChar, 20)
-            ' "@ScheduleI3" is filled from txtScheduleI_3, so changing these names means changing
-            ' the procedure's parameter list too.
-            Dim poParScheduleI_4 As New SqlParameter("@ScheduleI3", SqlDbType.NVarChar, 20)
+            Dim poParScheduleI_1_3 As New SqlParameter("@ScheduleI13", SqlDbType.NVarChar, 20)
+            Dim poParScheduleI_3 As New SqlParameter("@ScheduleI3", SqlDbType.NVarChar, 20)
             Dim poParScheduleJ_2 As New SqlParameter("@ScheduleJ2", SqlDbType.NVarChar, 20)
             Dim poParScheduleJ_2_1 As New SqlParameter("@ScheduleJ21", SqlDbType.NVarChar, 20)
             Dim poParScheduleJ_3 As New SqlParameter("@ScheduleJ3", SqlDbType.NVarChar, 20)
@@ -121,8 +117,8 @@ Public Class clsReportReferenceNo
             poParScheduleI_1_1.Value = inForm.txtScheduleI_1_1.Text
             poParScheduleI_1_2.Value = inForm.txtScheduleI_1_2.Text
             poParScheduleI_2.Value = inForm.txtScheduleI_2.Text
-            poParScheduleI_3.Value = inForm.txtScheduleI_1_3.Text
-            poParScheduleI_4.Value = inForm.txtScheduleI_3.Text
+            poParScheduleI_1_3.Value = inForm.txtScheduleI_1_3.Text
+            poParScheduleI_3.Value = inForm.txtScheduleI_3.Text
             poParScheduleJ_2.Value = inForm.txtScheduleJ_2.Text
             poParScheduleJ_2_1.Value = inForm.txtScheduleJ_2_1.Text
             poParScheduleJ_3.Value = inForm.txtScheduleJ_3.Text
@@ -148,7 +144,7 @@ Public Class clsReportReferenceNo
             clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sSql, _
                         poParCompanyID, poParScheduleB_1, poParScheduleB_2, poParScheduleB_3, poParScheduleC, _
                         poParScheduleD, poParScheduleE, poParScheduleG, poParScheduleI_1, poParScheduleI_1_1, _
-                        poParScheduleI_1_2, poParScheduleI_2, poParScheduleI_3, poParScheduleI_4, _
+                        poParScheduleI_1_2, poParScheduleI_2, poParScheduleI_1_3, poParScheduleI_3, _
                         poParScheduleJ_2, poParScheduleJ_2_1, poParScheduleJ_3, poParScheduleO, _
                         poParScheduleP, poParScheduleP_1_1, poParScheduleP_1_2, poParScheduleP_2, _
                         poParScheduleP_2_1, poParScheduleP_2_2, poParScheduleQ, _

@@ -76,7 +76,7 @@ Public Class clsUserGroup
         Dim aTable1 As DataTable
         Dim i As Integer
         Dim j As Integer
-        Dim Group As ArrayList
+        Dim linkedCompanyIds As ArrayList
         Dim k As Integer
         Try
             aDataset = gf_ExecuteDataset("select GroupName,Description FROM M_UserGroup WHERE Id ='" & Replace(GroupID, "'", "''") & "'")
@@ -88,23 +88,23 @@ Public Class clsUserGroup
             aTable = Nothing
             ' This must run before the ticking loop, because it resets every box to False.
             Datatable(inForm)
-            Group = New ArrayList
+            linkedCompanyIds = New ArrayList
             aDataset.Dispose()
 
             aDataset = gf_ExecuteDataset("select CompanyId FROM M_UserGroup_Details Where GroupId='" & Replace(GroupID, "'", "''") & "'")
             aTable1 = aDataset.Tables(0)
             If aTable1.Rows.Count > 0 Then
                 For i = 0 To aDataset.Tables(0).Rows.Count - 1
-                    Group.Add(aTable1.Rows(i).Item("CompanyId"))
+                    linkedCompanyIds.Add(aTable1.Rows(i).Item("CompanyId"))
                 Next
             End If
             aTable1 = Nothing
             If inForm.dgCompany.RowCount > 0 Then
                 For j = 0 To inForm.dgCompany.RowCount - 1
-                    For k = 0 To Group.Count - 1
+                    For k = 0 To linkedCompanyIds.Count - 1
                         ' Cells(1) is the hidden CompanyID column and Cells(0) is the check
                         ' column. Both positions are fixed by Datatable.
-                        If inForm.dgCompany.Rows(j).Cells(1).Value = Group.Item(k) Then
+                        If inForm.dgCompany.Rows(j).Cells(1).Value = linkedCompanyIds.Item(k) Then
                             inForm.dgCompany.Rows(j).Cells(0).Value = True
                         End If
                     Next
@@ -128,11 +128,11 @@ Public Class clsUserGroup
         Dim ParamGroupId As System.Data.SqlClient.SqlParameter
         Dim ParamId As System.Data.SqlClient.SqlParameter
         Dim aSql1 As String
-        Dim Group1 As Integer
-        Dim Group11 As String
-        Dim Group As Integer
+        Dim iRow As Integer
+        Dim sResolvedGroupId As String
+        Dim iAnyCompanyTicked As Integer
         Dim k As Integer
-        Dim Group3 As String
+        Dim sTickedCompanyId As String
         Try
             ParamGroupName = New System.Data.SqlClient.SqlParameter("@GroupName", SqlDbType.NVarChar, 20)
             ParamDescription = New System.Data.SqlClient.SqlParameter("@Description", SqlDbType.NVarChar, 100)
@@ -149,19 +149,19 @@ Public Class clsUserGroup
                gclsError.gf_ErrorHandler("SysAdmin_AdminChange", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, True)
                 Exit Function
             End If
-            Group = 0
+            iAnyCompanyTicked = 0
             ' Commits a check box that is still being edited in the current cell, so a box ticked
             ' just now is counted.
             inForm.dgCompany.EndEdit()
             If inForm.dgCompany.Rows.Count > 0 Then
                 For k = 0 To inForm.dgCompany.RowCount - 1
                     If inForm.dgCompany.Rows(k).Cells(0).Value = True Then
-                        Group = 1
+                        iAnyCompanyTicked = 1
                     End If
                 Next
             End If
 
-            If Group = 0 Then
+            If iAnyCompanyTicked = 0 Then
                 gclsError.gf_ErrorHandler("ErrorCheckBoxSelect", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, True)
                 Exit Function
             End If
@@ -208,21 +208,21 @@ Public Class clsUserGroup
                 Call gf_ExecuteStoredProcedure(CommandType.StoredProcedure, aSql1, ParamGroupId)
 
                 If inForm.dgCompany.Rows.Count > 0 Then
-                    For Group1 = 0 To inForm.dgCompany.RowCount - 1
-                        If inForm.dgCompany.Rows(Group1).Cells(0).Value = True Then
+                    For iRow = 0 To inForm.dgCompany.RowCount - 1
+                        If inForm.dgCompany.Rows(iRow).Cells(0).Value = True Then
                             aSql1 = "Finproc_M_UserGroup_DetailsInsert"
                             If GroupID = "0" Then
                                 ParamGroupId.Value = ParamAccCodeRtn.Value
                             Else
                                 ParamGroupId.Value = CInt(GroupID)
                             End If
-                            ParamCompanyID.Value = inForm.dgCompany.Rows(Group1).Cells(1).Value
+                            ParamCompanyID.Value = inForm.dgCompany.Rows(iRow).Cells(1).Value
                             Call gf_ExecuteStoredProcedure(CommandType.StoredProcedure, aSql1, ParamGroupId, ParamCompanyID, Nothing)
                             ' This is the resolved group id, either new or existing, and it is
                             ' passed on to copy the default rights.
-                            Group11 = ParamGroupId.Value
-                            Group3 = ParamCompanyID.Value
-                            Call DeleteAccessAndInsertNew(Group11, Group3)
+                            sResolvedGroupId = ParamGroupId.Value
+                            sTickedCompanyId = ParamCompanyID.Value
+                            Call DeleteAccessAndInsertNew(sResolvedGroupId, sTickedCompanyId)
                         End If
                     Next
                 End If
@@ -238,7 +238,7 @@ Public Class clsUserGroup
     ''' </summary>
     Private Sub DeleteAccessAndInsertNew(ByRef GroupID As String, ByRef CompanyID As String)
         Dim aDataset As DataSet
-        Dim ParamMenu_Status_Sa As System.Data.SqlClient.SqlParameter
+        Dim ParamGa_New_Sa As System.Data.SqlClient.SqlParameter
         Dim ParamGa_Delete_Sa As System.Data.SqlClient.SqlParameter
         Dim ParamGa_View_Sa As System.Data.SqlClient.SqlParameter
         Dim ParamGa_Save_Sa As System.Data.SqlClient.SqlParameter
@@ -247,7 +247,7 @@ Public Class clsUserGroup
         Dim sqlservice As String
         Dim ParamGroupId As New System.Data.SqlClient.SqlParameter("@GroupId", SqlDbType.NVarChar, 20)
         Dim ParamMenuCode As New System.Data.SqlClient.SqlParameter("@MenuCode", SqlDbType.NVarChar, 100)
-        ParamMenu_Status_Sa = New System.Data.SqlClient.SqlParameter("@Ga_New", SqlDbType.Bit)
+        ParamGa_New_Sa = New System.Data.SqlClient.SqlParameter("@Ga_New", SqlDbType.Bit)
         ParamGa_Save_Sa = New System.Data.SqlClient.SqlParameter("@Ga_Save", SqlDbType.Bit)
         ParamGa_Delete_Sa = New System.Data.SqlClient.SqlParameter("@Ga_Delete", SqlDbType.Bit)
         ParamGa_View_Sa = New System.Data.SqlClient.SqlParameter("@Ga_View", SqlDbType.Bit)
@@ -262,19 +262,19 @@ Public Class clsUserGroup
                 If ParamMenuCode.Value = "M_User" Then
                     ' The Bit parameters are given the strings "True" and "False", which become
                     ' bit values when sent.
-                    ParamMenu_Status_Sa.Value = "True"
+                    ParamGa_New_Sa.Value = "True"
                     ParamGa_Save_Sa.Value = "True"
                     ParamGa_Delete_Sa.Value = "True"
                     ParamGa_View_Sa.Value = "True"
                 Else
-                    ParamMenu_Status_Sa.Value = "True"
+                    ParamGa_New_Sa.Value = "True"
                     ParamGa_Save_Sa.Value = "False"
                     ParamGa_Delete_Sa.Value = "False"
                     ParamGa_View_Sa.Value = "True"
                 End If
                 ParamCompanyId.Value = CompanyID
 
-                Call gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sqlservice, ParamGroupId, ParamMenuCode, ParamMenu_Status_Sa, ParamGa_Save_Sa, ParamGa_Delete_Sa, ParamGa_View_Sa, ParamCompanyId, Nothing)
+                Call gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sqlservice, ParamGroupId, ParamMenuCode, ParamGa_New_Sa, ParamGa_Save_Sa, ParamGa_Delete_Sa, ParamGa_View_Sa, ParamCompanyId, Nothing)
             Next
         End If
 

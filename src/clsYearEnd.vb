@@ -84,7 +84,7 @@ Public Class clsYearEnd
     Public Function ProcessYearEnd(ByRef inForm As T_YearEnd) As Boolean
         Try
             Dim sSQLCmd As String
-            Dim paraYear As New SqlClient.SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
+            Dim paraCompanyID As New SqlClient.SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
             Dim paraFiscalYear As New SqlClient.SqlParameter("@FiscalYear", SqlDbType.NVarChar, 20)
             Dim paraNewFiscalYear As New SqlClient.SqlParameter("@NewFiscalYear", SqlDbType.NVarChar, 20)
             Dim paraFromC As New SqlClient.SqlParameter("@FromChargeableIncome", SqlDbType.Float)
@@ -106,7 +106,7 @@ Public Class clsYearEnd
 
             paraNewFiscalYear.Value = inForm.txtFiscalYear.Text
             sSQLCmd = "Finproc_YearEnd_Summary"
-            paraYear.Value = gCompanyID
+            paraCompanyID.Value = gCompanyID
             ' gCurrentYear is still the closing year at this point. It is switched to the new year
             ' only after the summary has run.
             paraFiscalYear.Value = gCurrentYear
@@ -125,7 +125,7 @@ Public Class clsYearEnd
             For index As Integer = 0 To 50
                 inForm.ProgressBar.Value = index
             Next
-            gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sSQLCmd, paraYear, paraFiscalYear, paraNewFiscalYear, _
+            gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sSQLCmd, paraCompanyID, paraFiscalYear, paraNewFiscalYear, _
                                       paraFromC, paraToC, paraFromTaxR, paraAboveC, paraAboveTaxR, paraAverageTax, paraRestrictRASI, paraITASI, paraIAA)
             inForm.ProgressBar.Value = inForm.ProgressBar.Maximum
             ' If rbtnYes is checked, the new year becomes current. Otherwise the year chosen in
