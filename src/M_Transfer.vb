@@ -209,7 +209,6 @@ Public Class M_Transfer
             ByVal e As System.EventArgs) Handles btnDescEdit.Click
 
         Dim ufrmDescEdit As Trx_DescriptionUpdate
-        Dim sPreText As String
 
         If sender.Equals(btnDescEdit) Then
 
@@ -234,8 +233,6 @@ Public Class M_Transfer
                     Me.txtRemarks.Tag, Me.cmbToSubCat.SelectedValue, Me.cmbToSubCat.SelectedValue)
 
             End If
-
-            sPreText = Me.txtRemarks.Text
 
         End If
 

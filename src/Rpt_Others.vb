@@ -51,9 +51,6 @@ Public Class Rpt_Others
 
         WL = lvReports.Width
         HL = lvReports.Top
-        Point.X = WL - 170
-        Point.Y = HL - 30
-
         Point.X = WL - 550
         Point.Y = HL - 30
 

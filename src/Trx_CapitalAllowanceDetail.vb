@@ -358,7 +358,7 @@ Public Class Trx_CapitalAllowanceDetail
             "", _
             "")
 
-        If gTransactionYearType <> "YEAR" Then gclsHistoricalAdjPeriod.gf_CheckHistoricalAdjPeriod(Me, CStr(cmbPeriod.Text))
+        If gTransactionYearType <> "YEAR" Then gclsHistoricalAdjPeriod.gf_CheckHistoricalAdjPeriod(Me, cmbPeriod.Text)
         tabCADetails.SelectTab("tabpCADetails")
         DeleteDirty = 1
         Me.Cursor = Cursors.Default

@@ -177,7 +177,7 @@ Public Class clsAuditTeam
             sSQLstring = "SELECT * FROM M_AuditTeam WHERE AuditTeamCode= '" & _
                          Replace(sAuditTeamCode, "'", "''") & "' AND CompanyID = '" & Replace(gCompanyID, "'", "''") & "'"
 
-            ds_Object = gf_ExecuteDataset((sSQLstring))
+            ds_Object = gf_ExecuteDataset(sSQLstring)
 
             ' When no row matches the code and company, the form fields keep their earlier values.
             If ds_Object.Tables(0).Rows.Count > 0 Then

@@ -364,9 +364,7 @@ Public Class clsCapitalAllowanceDetails
         Dim sSql As String
 
 
-        Dim sCLS As String
-        Dim sC As String = "SELECT ClassID From M_RateOfCapitalAllowance WHERE FiscalYear='" & PrevYear & "' AND Description ='" & SqlText(inform.cmbClassID.Text) & "' AND CompanyID='" & gCompanyID & "'"
-        sCLS = sC
+        Dim sCLS As String = "SELECT ClassID From M_RateOfCapitalAllowance WHERE FiscalYear='" & PrevYear & "' AND Description ='" & SqlText(inform.cmbClassID.Text) & "' AND CompanyID='" & gCompanyID & "'"
         ods = clsConnection.gf_ExecuteDataset(sCLS)
         With ods.Tables(0)
             If .Rows.Count > 0 Then
@@ -782,7 +780,6 @@ Public Class clsCapitalAllowanceDetails
     End Sub
 
     Public Function gf_CheckRow(ByRef inForm As Trx_CapitalAllowanceDetail, ByRef sFPeriod As String)
-        Dim ibCount As Integer
         Dim sSqlQuery As String
         Dim ds As DataSet
         Try
@@ -791,8 +788,7 @@ Public Class clsCapitalAllowanceDetails
             & " Where CAST(FiscalMonth as int)='" & SqlText(sFPeriod) & "' AND FiscalYear='" & inForm.cmbYear.SelectedValue & "' AND CompanyID='" & gCompanyID & "' AND SubCategoryID='" & inForm.cmbSubCat.SelectedValue & "'"
 
             ds = clsConnection.gf_ExecuteDataset(sSqlQuery)
-            ibCount = ds.Tables(0).Rows.Count
-            Return ibCount
+            Return ds.Tables(0).Rows.Count
 
         Catch ex As Exception
             gclsError.gf_ErrorHandler(ex)

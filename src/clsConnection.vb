@@ -12,9 +12,7 @@ Public Class clsConnection
     Public Shared strConnection As String
 
     Public Shared Function gf_ExecuteDataset(ByVal strSQL As String) As DataSet
-        Dim ds As DataSet
-        ds = SqlHelper.ExecuteDataset(strConnection, CommandType.Text, strSQL)
-        Return ds
+        Return SqlHelper.ExecuteDataset(strConnection, CommandType.Text, strSQL)
     End Function
 
     Public Shared Function gf_ExecuteStoredProcedure(ByVal commandType As CommandType, ByVal commandText As String, ByVal ParamArray commandParameters() As SqlParameter) As Object
@@ -132,13 +130,11 @@ Public Class clsConnection
 
     Private Function CheckConnectionString(ByRef strConnection As String) As Boolean
         Dim bnCheck As Boolean
-        Dim scn As SqlConnection
         Try
             SqlHelper.ExecuteNonQuery(strConnection, CommandType.Text, "SELECT 1")
             bnCheck = True
         Catch ex As Exception
             bnCheck = False
-            If scn IsNot Nothing Then scn.Dispose()
         End Try
         Return bnCheck
     End Function

@@ -119,8 +119,6 @@ Public Class clsExport
                 AddDirectorySecurity(sDBPath, "Everyone", FileSystemRights.Read, AccessControlType.Allow)
                 Return True
             Catch e As Exception
-                Dim sTmp As String
-                sTmp = e.ToString
                 If Directory.Exists(sDBPath) Then Return True
                 gclsError.gf_ErrorHandler(e, True)
                 Return False

@@ -654,15 +654,12 @@ Public Class clsFinanceLeaseCreditor
     Public Function gf_CheckRow(ByRef inForm As M_FinanceLeaseCreditor, ByRef sItemDesc As String, ByRef sSubCategory As String, ByRef sFiscalMonth As String)
         Try
             Dim dsRecord As DataSet
-            Dim iRecordCount As Integer
             Dim sSQL As String
 
 
             sSQL = "select * FROM Select_FinanceLeaseCreditor WHERE CompanyID ='" & gCompanyID & "' AND FiscalYear ='" & gCurrentYear & "' AND SubCategoryID ='" & SqlText(sSubCategory) & "' AND CAST(FiscalMonth as int)='" & SqlText(sFiscalMonth) & "' AND ItemDescription ='" & SqlText(sItemDesc) & "'"
             dsRecord = clsConnection.gf_ExecuteDataset(sSQL)
-            iRecordCount = dsRecord.Tables(0).Rows.Count
-
-            Return iRecordCount
+            Return dsRecord.Tables(0).Rows.Count
 
         Catch ex As Exception
             gclsError.gf_ErrorHandler(ex, True)

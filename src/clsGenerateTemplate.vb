@@ -112,7 +112,6 @@ Public Class clsGenerateTemplate
 
                 bExist = True
             Catch ex As Exception
-                Dim errorMessage As String = ex.ToString
                 bExist = Directory.Exists(sDBPath)
                 If Not bExist Then gclsError.gf_ErrorHandler(ex, True)
             End Try

@@ -101,23 +101,8 @@ Public Class clsImportCapitalAllowanceDetail
     Public Function gf_ImportCapitalAllowanceDetail(ByRef inform As T_CapitalAllowanceDetail) As Boolean
         Try
             Dim lExcelDataset As DataSet = New DataSet
-            Dim sParamCategoryDesc As SqlClient.SqlParameter
-            Dim sParamCategoryId As SqlClient.SqlParameter
-            Dim sParamCategoryDesc1 As SqlClient.SqlParameter
-            Dim sParamCategoryId1 As SqlClient.SqlParameter
-            Dim sParamSubCategoryDesc As SqlClient.SqlParameter
-            Dim sParamSubCategoryId As SqlClient.SqlParameter
-            Dim sParamCredit As SqlClient.SqlParameter
             Dim sCategoryID As String
             Dim sSubCategoryID As String
-
-            sParamCategoryDesc = New SqlClient.SqlParameter("@GroupCode", SqlDbType.Int)
-            sParamCategoryId = New SqlClient.SqlParameter("@EntityCode", SqlDbType.Int)
-            sParamSubCategoryId = New SqlClient.SqlParameter("@SubGroupCode", SqlDbType.Int)
-            sParamCategoryId1 = New SqlClient.SqlParameter("@Fin_Period_Code", SqlDbType.Int)
-            sParamCategoryDesc1 = New SqlClient.SqlParameter("@AccSource", SqlDbType.NVarChar, 100)
-            sParamSubCategoryDesc = New SqlClient.SqlParameter("@Debit", SqlDbType.Float)
-            sParamCredit = New SqlClient.SqlParameter("@Credit", SqlDbType.Float)
 
             sCategoryID = ""
             sSubCategoryID = ""

@@ -73,18 +73,8 @@ Public Class clsImportQualifyingAndNon
      
         Try
             Dim lds As New DataSet
-            Dim prmGroup As New SqlParameter("@GroupCode", SqlDbType.Int)
-            Dim prmEntity As New SqlParameter("@EntityCode", SqlDbType.Int)
-            Dim prmSubGroup As New SqlParameter("@SubGroupCode", SqlDbType.Int)
-            Dim prmPeriod As New SqlParameter("@Fin_Period_Code", SqlDbType.Int)
-            Dim prmAccountSource As New SqlParameter("@AccSource", SqlDbType.NVarChar, 100)
-            Dim prmCreditAmount As New SqlParameter("@Debit", SqlDbType.Float)
-            Dim prmDebitAmount As New SqlParameter("@Credit", SqlDbType.Float)
-            Dim strProcessName As String
             Dim lint As Integer
 
-            Dim sFinancingYear As String
-            Dim sFinancingMonth As String
             Dim sCategoryId As String = ""
             Dim sSubCategoryId As String = ""
             Dim ExistThresholdValue As Double

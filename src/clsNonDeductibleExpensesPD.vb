@@ -265,12 +265,12 @@ Public Class clsNonDeductibleExpensesPD
         Dim sMaxPeriod As String
         Dim sTempMonth As String
         Dim sMonth As String
-        Dim sSql As Object
+        Dim sSql As String
         Try
             sMaxPeriod = clsExtended.retrieveMaxPeriod("")
             sSql = "SELECT MAX(CAST(FiscalMonth AS int)) As MaxMonth FROM Trx_NonDeductableExpensesPD WHERE CompanyID ='" & gCompanyID & "' AND FiscalYear ='" & gCurrentYear & "' AND AccCode ='" & Replace(CStr(inform.cmbItemDesc.SelectedValue), "'", "''") & "'"
 
-            objDs = clsConnection.gf_ExecuteDataset(CType(sSql, String))
+            objDs = clsConnection.gf_ExecuteDataset(sSql)
             sMonth = inform.cmbPeriod.SelectedValue
             With objDs.Tables(0)
                 If .Rows.Count > 0 Then
@@ -335,7 +335,7 @@ Public Class clsNonDeductibleExpensesPD
                 If .Rows.Count > 0 Then
                     sCode = .Rows(0).Item("AccCode")
                 Else
-                    sCode = CType(0, String)
+                    sCode = "0"
                 End If
             End With
             gf_CheckAccCodeChanged = sCode

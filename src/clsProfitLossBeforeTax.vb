@@ -204,15 +204,13 @@ Public Class clsProfitLossBeforeTax : Inherits clsData
     Public Function gf_CheckRow(ByRef inForm As Trx_ProfitLossBeforeTax, ByRef sYear As String, ByRef sPeriod As String)
         Dim sSql As String
         Dim rsTmp As DataSet
-        Dim iRows As Integer
         Try
 
             sSql = "select * FROM Trx_GeneralValue WHERE FiscalYear ='" & sYear & "' AND CAST(FiscalMonth as int)= '" & _
                                  sPeriod & "' AND Code ='PLBEFORETAX' AND CompanyID='" & _
                                  gCompanyID & "'"
             rsTmp = clsConnection.gf_ExecuteDataset(sSql)
-            iRows = rsTmp.Tables(0).Rows.Count
-            Return iRows
+            Return rsTmp.Tables(0).Rows.Count
         Catch ex As Exception
             gclsError.gf_ErrorHandler(ex)
         End Try

@@ -328,14 +328,12 @@ Public Class clsSec108TaxCredit
         Try
             Dim dsCheck As DataSet
             Dim sQuery As String
-            Dim iCount As Integer
 
             sQuery = "SELECT * FROM Trx_Sec108TaxCredit " _
 & "Where CompanyID ='" & QuoteSqlLiteral(gCompanyID) & "' AND FiscalYear ='" & QuoteSqlLiteral(gCurrentYear) & "' AND CAST(FiscalMonth as int)='" & QuoteSqlLiteral(sMonthID) & "' "
 
             dsCheck = clsConnection.gf_ExecuteDataset(sQuery)
-            iCount = dsCheck.Tables(0).Rows.Count()
-            Return iCount
+            Return dsCheck.Tables(0).Rows.Count()
 
         Catch ex As Exception
             gclsError.gf_ErrorHandler(ex, False)

@@ -89,7 +89,7 @@ Public Class clsUnderOverProvision
             paramCompanyID.Value = gCompanyID
             paramFiscalYear.Value = inform.cmbYear.SelectedValue
             paramFiscalMonth.Value = inform.cmbPeriod.SelectedValue
-            paramCode.Value = CStr("UNDEROVER")
+            paramCode.Value = "UNDEROVER"
 
             'Execute the delete
             clsConnection.gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sProcName, _
@@ -142,7 +142,7 @@ Public Class clsUnderOverProvision
             'Assign the value to the parameters
             paramCompanyID.Value = gCompanyID
             paramFiscalMonth.Value = inForm.cmbPeriod.SelectedValue
-            paramCode.Value = CStr("UNDEROVER")
+            paramCode.Value = "UNDEROVER"
             paramDescription.Value = inForm.txtDescription.Text
             paramAmount.Value = clsExtended.IsDBNumberNull(inForm.txtPLBeforeTax.Text)
 
@@ -205,7 +205,6 @@ Public Class clsUnderOverProvision
     End Function
 
     Public Function gf_CheckRow(ByRef inForm As Trx_UnderOverProvision, ByRef sYear As String, ByRef sPeriod As String)
-        Dim iRows As Integer
         Dim dsReturn As DataSet
         Dim sSQL As String
 
@@ -217,9 +216,7 @@ Public Class clsUnderOverProvision
 
             dsReturn = clsConnection.gf_ExecuteDataset(sSQL)
 
-            iRows = dsReturn.Tables(0).Rows.Count
-
-            Return iRows
+            Return dsReturn.Tables(0).Rows.Count
 
         Catch ex As Exception
             gclsError.gf_ErrorHandler(ex, True)

@@ -32,27 +32,27 @@ Public Class clsUser
 
 
             If inForm.txtUserId.Text = "" Then
-                mdiMain.ErrorProvider.SetError(CType(inForm.txtUserId, Control), _
+                mdiMain.ErrorProvider.SetError(inForm.txtUserId, _
                 resourcesError.GetString("UserId"))
                 gf_Validate = False
                 Exit Function
             End If
 
             If inForm.txtPassword.Text = "" Then
-                mdiMain.ErrorProvider.SetError(CType(inForm.txtPassword, Control), _
+                mdiMain.ErrorProvider.SetError(inForm.txtPassword, _
                 resourcesError.GetString("UserPassword"))
                 gf_Validate = False
                 Exit Function
             End If
 
             If inForm.txtRepassword.Text = "" Then
-                mdiMain.ErrorProvider.SetError(CType(inForm.txtRepassword, Control), _
+                mdiMain.ErrorProvider.SetError(inForm.txtRepassword, _
                 resourcesError.GetString("UserRepassword"))
                 gf_Validate = False
                 Exit Function
             End If
             If inForm.txtRepassword.Text <> inForm.txtPassword.Text Then
-                mdiMain.ErrorProvider.SetError(CType(inForm.txtRepassword, Control), resourcesError.GetString("Confirmpassword"))
+                mdiMain.ErrorProvider.SetError(inForm.txtRepassword, resourcesError.GetString("Confirmpassword"))
                 gf_Validate = False
                 Exit Function
             End If

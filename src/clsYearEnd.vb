@@ -221,7 +221,6 @@ Public Class clsYearEnd
     ''' </summary>
     Private Sub BackupDatabase(ByRef sLocation As String)
         Try
-            Dim sFolderName As String
             Dim dsDataSet As DataSet
             Dim dsData As DataSet
             Const sFOLDER_NAME_EXPORT As String = "\Export"
@@ -229,8 +228,6 @@ Public Class clsYearEnd
             Dim clsExport As New clsExport
 
             dsData = New DataSet
-
-            sFolderName = sFOLDER_NAME_EXPORT
 
             ' A file is written only when CheckFolderExists returns True.
             If clsExport.CheckFolderExists(sLocation) Then
@@ -255,13 +252,13 @@ Public Class clsYearEnd
                 ' gets "\Export" appended, so D:\Backup becomes
                 ' D:\Backup\Export\<Company>-<Year>-<ddMMyyyyHHmm>.xml. Two backups in the same
                 ' minute produce the same file name.
-                If sLocation = Application.StartupPath & "\Export" Then
+                If sLocation = Application.StartupPath & sFOLDER_NAME_EXPORT Then
                     ' WriteSchema stores the column types with the data, so the file can be read
                     ' back into a DataSet with the same types.
                     dsData.WriteXml(sLocation & "\" & gCompanyName & "-" & gCurrentYear & "-" & Date.Now.ToString("ddMMyyyyHHmm") & ".xml", XmlWriteMode.WriteSchema)
                 Else
-                    clsExport.CheckFolderExists(sLocation & sFolderName)
-                    dsData.WriteXml(sLocation & sFolderName & "\" & gCompanyName & "-" & gCurrentYear & "-" & Date.Now.ToString("ddMMyyyyHHmm") & ".xml", XmlWriteMode.WriteSchema)
+                    clsExport.CheckFolderExists(sLocation & sFOLDER_NAME_EXPORT)
+                    dsData.WriteXml(sLocation & sFOLDER_NAME_EXPORT & "\" & gCompanyName & "-" & gCurrentYear & "-" & Date.Now.ToString("ddMMyyyyHHmm") & ".xml", XmlWriteMode.WriteSchema)
                 End If
 
                 dtTable = Nothing
