@@ -45,7 +45,7 @@ Public Class clsAuditTeam
         ' The inner join lists only members whose position matches a system parameter ID. Doubling
         ' single quotes keeps the company ID inside its string literal.
         Try
-            '+ Step 1: Binding data to dgAuditTeam DataGrid
+            ' Binding data to dgAuditTeam DataGrid
 
             dataSet_Object = clsConnection.gf_ExecuteDataset("Select M_AuditTeam.*,M_SystemParameter.Description " _
                     & " From M_AuditTeam INNER JOIN M_SystemParameter " _
@@ -100,14 +100,14 @@ Public Class clsAuditTeam
         Dim spCompanyID As SqlParameter
         Dim sSQLstring As String
         Try
-            '+ Step 1: Initialize parameters and Store procedure name
+            ' Initialize parameters and Store procedure name
             spCompanyID = New SqlParameter("@CompanyID", SqlDbType.NVarChar, 100)
             spAccountCode = New SqlParameter("@AuditTeamCode", SqlDbType.NVarChar, 20)
             sSQLstring = "Finproc_M_AuditTeamDelete"
-            '+ Step 2: Assign value to parameters       
+            ' Assign value to parameters       
             spCompanyID.Value = gCompanyID
             spAccountCode.Value = sAuditTeamCode
-            '+ Step 3; Call gf_ExecuteStoredProcedure
+            ' Call gf_ExecuteStoredProcedure
 
             gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sSQLstring, spCompanyID, spAccountCode)
 
@@ -131,14 +131,14 @@ Public Class clsAuditTeam
         Dim sSQLstring As String
 
         Try
-            '+ Step 1: Initialize parameters and Store procedure name
+            ' Initialize parameters and Store procedure name
             spCompanyID = New SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
             spAuditTeamCode = New SqlParameter("@AuditTeamCode", SqlDbType.NVarChar, 20)
             spAuditName = New SqlParameter("@AuditorName", SqlDbType.NVarChar, 100)
             spAuditInitial = New SqlParameter("@AuditorInitial", SqlDbType.NVarChar, 20)
             spAuditPosition = New SqlParameter("@AuditorPosition", SqlDbType.NVarChar, 20)
             spAuditTeamCodeRet = New SqlParameter("@AuditTeamCodeRet", SqlDbType.NVarChar, 20)
-            '+ Step 2: Assign value to parameters
+            ' Assign value to parameters
             If sAuditTeamCode = "" Then 'Insert mode
                 sSQLstring = "Finproc_M_AuditTeamInsert"
                 ' Only an insert reads back a code: the call passes @AuditTeamCodeRet when the
@@ -157,7 +157,7 @@ Public Class clsAuditTeam
             spAuditInitial.Value = inForm.txtInitial.Text
             ' This stores the position's ParameterID, not its description.
             spAuditPosition.Value = inForm.cmbPosition.SelectedValue
-            '+ Step 3; Call gf_ExecuteStoredProcedure
+            ' Call gf_ExecuteStoredProcedure
 
             gf_ExecuteStoredProcedure(CommandType.StoredProcedure, sSQLstring, spCompanyID, spAuditName, spAuditInitial, spAuditPosition, spAuditTeamCode, IIf(sAuditTeamCode = "", spAuditTeamCodeRet, Nothing))
             gf_SaveRecord = True

@@ -206,7 +206,6 @@ Public Class clsSubCategory
 
         Dim paramCompID As New SqlClient.SqlParameter("@CompanyID", SqlDbType.NVarChar, 20)
         Dim paramSCodeID As New SqlClient.SqlParameter("@SubCategoryID", SqlDbType.NVarChar, 20)
-        '#1
         Dim paramCatID As New SqlClient.SqlParameter("@CategoryID", SqlDbType.NVarChar, 20)
         Dim paramDes As New SqlClient.SqlParameter("@Description", SqlDbType.NVarChar, 100)
         Dim paramTypeOfFinancing As New SqlClient.SqlParameter("@TypeOfFinancingCode", SqlDbType.NVarChar, 20)
@@ -215,7 +214,6 @@ Public Class clsSubCategory
         Dim paramDepRTN As New SqlClient.SqlParameter("@DepreciationRateNumerator", SqlDbType.Float)
         Dim paramThresAmount As New SqlClient.SqlParameter("@ThresholdAmount", SqlDbType.Float)
         Dim paramUseThresAmount As New SqlClient.SqlParameter("@UseThreshold", SqlDbType.Bit)
-        '#2
         Dim paramRestrictCF As New SqlClient.SqlParameter("@RestrictCarryForward", SqlDbType.Bit)
         ''field name for checking
         Dim paramSubCategoryIDField As New SqlClient.SqlParameter("@SubCategoryID", SqlDbType.NVarChar, 20)
