@@ -23,7 +23,7 @@ Public Class M_AuditTeam
     Call pclsAuditTeam.gf_SetMaxlength(Me, "M_AuditTeam", Nothing)
 
     Call pclsAuditTeam.gf_IntializeForm(Me)
-    mblnDirty = "0"
+    mblnDirty = clsData.Modified.Clean
   End Sub
 
   Private Sub ToolBar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewToolStripButton.Click, SaveToolStripButton.Click, DeleteToolStripButton.Click, CloseToolStripButton.Click

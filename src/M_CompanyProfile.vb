@@ -43,7 +43,7 @@ Public Class M_CompanyProfile
 
         ' Reset after gf_IntializeForm, so change events raised while loading do not count as
         ' unsaved edits.
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
 
     End Sub
     Private Sub DataTextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCompanyName.TextChanged, txtCompanyNo.TextChanged, numCAValue1.TextChanged, txtAuditFile.TextChanged, numCAValue2.TextChanged, numDepValue1.TextChanged, numDepValue2.TextChanged, ChkDepAsset.CheckedChanged, ChkDepDisposal.CheckedChanged, chkQANDNONQ.CheckedChanged, chkRA.CheckedChanged, chkCAD.CheckedChanged, chkITA.CheckedChanged, chkIAA.CheckedChanged, chkNBID.CheckedChanged, chkDITD.CheckedChanged, chkDEUG.CheckedChanged, chkNDETD.CheckedChanged, chkCTLA.CheckedChanged, chkBL.CheckedChanged, chkFLC.CheckedChanged, chkYear.CheckedChanged, ChkAllCADetail.CheckedChanged, ChkAllQualifying.CheckedChanged

@@ -37,7 +37,7 @@ Public Class M_FinanceLeaseCreditor
         mblnInitialize = clsData.FormInitialize.InitializeEnd
 
         'first the form is clean form, the form must be assign to 0
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
 
         ' Both values must be set. The double-click handler is reused with Nothing arguments, and
         ' because gSubCategory is set it searches the grid rather than using CurrentRow.
@@ -554,7 +554,7 @@ Public Class M_FinanceLeaseCreditor
         End If
 
         'Note: To change the form each time SHEET TO is click from toolbarbutton SHEET TO
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
 
     End Sub
 

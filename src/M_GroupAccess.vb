@@ -26,7 +26,7 @@ Public Class M_GroupAccess
 
         DeleteToolStripButton.Enabled = False
 
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
     End Sub
     Private Sub DataTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbGroup.SelectedIndexChanged, CmbMenu.SelectedIndexChanged
         ' Skipped while InitializeStart, so combos refilled during load or a tab switch raise no

@@ -14,7 +14,7 @@ Public Class M_MainCategory
         '---------------------------------------------------
         Call pclsMainCategory.gf_SetMaxlength(Me, "M_MainCategory", Nothing)
         Call pclsMainCategory.gf_IntializeForm(Me)
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
     End Sub
 
     Private Sub ToolBar_Click(ByVal sender As System.Object, _

@@ -20,7 +20,7 @@ Public Class M_Period
 
         Me.pclsPeriod.gf_IntializeForm(Me)
 
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
 
     End Sub
 

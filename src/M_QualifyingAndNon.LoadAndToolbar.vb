@@ -12,7 +12,7 @@ Partial Public Class M_QualifyingAndNon
         pclsQualifyingAndNon.gf_IntializeForm(Me)
 		mblnInitialize = clsData.FormInitialize.InitializeEnd
 		' variable assignment
-		mblnDirty = "0"
+		mblnDirty = clsData.Modified.Clean
 
 		' Both shared values must be non-empty. The summary grid's double-click handler is then
 		' called directly with Nothing arguments.

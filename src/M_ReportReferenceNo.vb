@@ -15,7 +15,7 @@ Public Class M_ReportReferenceNo
         pclsReportReferenceNo.gf_IntializeForm(Me)
         pclsReportReferenceNo.gf_RetrieveRecord(Me, gCompanyID)
         ' Reset after retrieval so that filling the boxes on load does not count as an edit.
-        mblnDirty = 0
+        mblnDirty = clsData.Modified.Clean
 
     End Sub
 

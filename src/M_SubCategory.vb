@@ -16,7 +16,7 @@ Public Class M_SubCategory
     Private Sub M_SubCategory_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         pclsSubCategory.gf_SetMaxlength(Me, "M_SubCategory", Nothing)
         pclsSubCategory.gf_IntializeForm(Me)
-        mblnDirty = CInt("0")
+        mblnDirty = clsData.Modified.Clean
         ' Overrides the designer default of checked for both threshold boxes.
         chkRetrictCF.Checked = False
         chkUseThreshold.Checked = False

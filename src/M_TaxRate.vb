@@ -21,7 +21,7 @@ Public Class M_TaxRate
 
         mblnInitialize = clsData.FormInitialize.InitializeEnd
 
-        mblnDirty = CType(CInt("0"), clsData.Modified)
+        mblnDirty = clsData.Modified.Clean
 
         DeleteToolStripButton.Visible = False
 

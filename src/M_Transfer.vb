@@ -20,7 +20,7 @@ Public Class M_Transfer
         pclsTransfer.gf_SetMaxlength(Me, "M_QualifyingAndNon_Details", Nothing)
         pclsTransfer.gf_IntializeForm(Me)
         mblnInitialize = clsData.FormInitialize.InitializeEnd
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
 
 
     End Sub

@@ -9,7 +9,7 @@ Public Class M_User
     Private Sub M_User_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         pclsUser.gf_SetMaxlength(Me, "M_User", Nothing)
         Call pclsUser.gf_IntializeForm(Me)
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
     End Sub
 
     Private Sub DataTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUserId.TextChanged, _

@@ -9,7 +9,7 @@ Public Class M_UserGroup
 
         pclsUserGroup.gf_SetMaxlength(Me, "M_UserGroup", Nothing)
         pclsUserGroup.gf_IntializeForm(Me)
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
     End Sub
 
     ''' <summary>

@@ -10,7 +10,7 @@ Public Class M_UserUtility
     Private Sub M_UserUtility_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         pclsUserUtility.gf_SetMaxlength(Me, "", Nothing)
 
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
     End Sub
 
     Private Sub ToolBar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveToolStripButton.Click, CloseToolStripButton.Click

@@ -14,7 +14,7 @@ Partial Public Class Trx_BalancingAllowanceCharges
         pclsBalancingAllowanceCharges.gf_IntializeForm(Me, False)
         mblnInitialize = clsData.FormInitialize.InitializeEnd
 
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
 
         ' With a preset sub-category and period the form loads that record on open by calling the
         ' double-click handler with Nothing arguments, so that handler must not use sender or e.

@@ -20,7 +20,7 @@ Public Class Trx_BusinessLosses
         pclsBusinessLosses.gf_SetMaxlength(Me, "Trx_GeneralValue", Nothing)
         pclsBusinessLosses.gf_IntializeForm(Me)
         mblnInitialize = clsData.FormInitialize.InitializeEnd
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
     End Sub
 
     Private Sub ToolBar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewToolStripButton.Click, SaveToolStripButton.Click, DeleteToolStripButton.Click, CloseToolStripButton.Click

@@ -36,7 +36,7 @@ Public Class Trx_CapitalAllowanceDetail
         mblnInitialize = FormInitialize.InitializeEnd
         'FM 4.0 : Add on document control
         'changes from "No to "0"
-        mblnDirty = CStr("0")
+        mblnDirty = Modified.Clean
         If Not gSubCategory Is Nothing Then
             If gSubCategory <> "" And gPeriod <> "" Then
                 ' When another screen has set both shared values, the summary is loaded in

@@ -22,7 +22,7 @@ Public Class Trx_CapitalAllowanceSum
 
         '........Set the status of the form to False
         mblnInitialize = clsData.FormInitialize.InitializeEnd
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
 
     End Sub
 

@@ -21,7 +21,7 @@ Public Class Trx_CurrentTaxLiabilities
         pclsCurrentTaxLiabilities.gf_IntializeForm(Me)
         mblnInitialize = clsData.FormInitialize.InitializeEnd
         ' The initialization above marked the form dirty, so this resets it.
-        mblnDirty = CInt("0")
+        mblnDirty = clsData.Modified.Clean
 
     End Sub
     Private Sub ToolBar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewToolStripButton.Click, SaveToolStripButton.Click, DeleteToolStripButton.Click, CloseToolStripButton.Click

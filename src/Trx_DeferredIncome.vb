@@ -21,7 +21,7 @@ Public Class Trx_DeferredIncome
         pclsDeferredIncome.gf_IntializeForm(Me)
 
         mblnInitialize = clsData.FormInitialize.InitializeEnd
-        mblnDirty = 0
+        mblnDirty = clsData.Modified.Clean
     End Sub
 
     Private Sub DataTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbFinancialYear.SelectedIndexChanged, _

@@ -19,7 +19,7 @@ Public Class Trx_DeferredTaxLiabilities
         ' Set only after the combos and grid are populated.
         mblnInitialize = clsData.FormInitialize.InitializeEnd     'Initialize screen
 
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
 
     End Sub
 

@@ -25,7 +25,7 @@ Public Class Trx_DefferedTaxAssets
 
         ' Filling the controls raises DataTextChanged, which marks the form Dirty, so the flag is
         ' reset after the fill.
-        mblnDirty = 0
+        mblnDirty = clsData.Modified.Clean
 
     End Sub
 

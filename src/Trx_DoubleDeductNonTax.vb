@@ -24,7 +24,7 @@ Public Class Trx_DoubleDeductNonTax
         pclsDoubleDeductNonTax.gf_IntializeForm(Me)
 
         mblnInitialize = clsData.FormInitialize.InitializeEnd
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
     End Sub
 
     Private Sub DataTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAmount.TextChanged, _

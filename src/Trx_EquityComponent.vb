@@ -13,7 +13,7 @@ Public Class Trx_EquityComponent
         pclsEquityComponent.gf_SetMaxlength(Me, "Trx_EquityComponents_Main", Nothing)
         pclsEquityComponent.gf_IntializeForm(Me, False)
         mblnInitialize = clsData.FormInitialize.InitializeEnd
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
     End Sub
     Private Sub ToolBar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteToolStripButton.Click, _
                     SaveToolStripButton.Click, NewToolStripButton.Click, CloseToolStripButton.Click

@@ -13,7 +13,7 @@ Public Class Trx_ExpendituresUnrealisedGain
         pclsExpendituresUnrealisedGain.gf_SetMaxlength(Me, " ", "SELECT * From Trx_ExpendituresUnrealizedGain INNER JOIN M_AccCode ON Trx_ExpendituresUnrealizedGain.AccCode =M_AccCode.AccCode WHERE 1=2")
         pclsExpendituresUnrealisedGain.gf_IntializeForm(Me)
         mblnInitialize = clsData.FormInitialize.InitializeEnd
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
     End Sub
     Private Sub DataTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHistoricalAdj.TextChanged, txtBalBf.TextChanged, txtClosingBalance.TextChanged, txtMovement.TextChanged, cmbPeriod.SelectedIndexChanged, cmbFinancialYear.SelectedIndexChanged, cmbItemDesc.TextChanged, cmbItemDesc.SelectedIndexChanged
         mdiMain.ErrorProvider.Clear()

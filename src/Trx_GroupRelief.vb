@@ -21,7 +21,7 @@ Public Class Trx_GroupRelief
         pclsGroupRelief.gf_IntializeForm(Me)
         mblnInitialize = clsData.FormInitialize.InitializeEnd
         ' Make form as not isDirty
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
     End Sub
     ''' <summary>
     ''' Any edit to these fields marks the form dirty, so leaving the entry tab or closing prompts

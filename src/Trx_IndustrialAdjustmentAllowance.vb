@@ -19,7 +19,7 @@ Public Class Trx_IndustrialAdjustmentAllowance
         pclsIndustrialAdjustmentAllowance.gf_IntializeForm(Me)
 
         mblnInitialize = clsData.FormInitialize.InitializeEnd
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
 
     End Sub
 

@@ -23,7 +23,7 @@ Public Class Trx_IndustrialAdjustmentAllowance_Deductible
 
         ' Filling the controls raised DataTextChanged, which set the dirty flag, so it is reset
         ' here once loading ends.
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
     End Sub
 
     Private Sub DataTextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtRemarks.TextChanged, txtNetAdjIncome.TextChanged, cmbPeriod.SelectedIndexChanged, cmbYear.SelectedIndexChanged, txtHistoricalAdj.TextChanged, txtBalBF.TextChanged, txtUtilised.TextChanged, txtOthers.TextChanged, txtAmt.TextChanged, txtCurrentYear.TextChanged

@@ -15,7 +15,7 @@ Public Class Trx_InvestmentTaxAllowance
         pclsInvestmentTaxAllowance.gf_SetMaxlength(Me, "Trx_InvestmentTaxAllowance", Nothing)
         pclsInvestmentTaxAllowance.gf_IntializeForm(Me)
         mblnInitialize = clsData.FormInitialize.InitializeEnd
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
     End Sub
     'Display history period data
     Private Sub DataTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtStatutory.TextChanged, txtBalBF.TextChanged, txtRemarks.TextChanged, txtUtilised.TextChanged, txtOther.TextChanged, txtAmount.TextChanged, txtCurrentYear.TextChanged, txtHistoricalAdj.TextChanged, cmbPeriod.SelectedIndexChanged, cmbYear.SelectedIndexChanged

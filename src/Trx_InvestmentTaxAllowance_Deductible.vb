@@ -20,7 +20,7 @@ Public Class Trx_InvestmentTaxAllowance_Deductible
         pclsInvestmentTaxAllowanceDeductible.gf_IntializeForm(Me)
 
         mblnInitialize = clsData.FormInitialize.InitializeEnd
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
     End Sub
 
     Private Sub DataTextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbPeriod.SelectedIndexChanged, cmbYear.SelectedIndexChanged, txtBalBF.TextChanged, txtHistoricalAdj.TextChanged, txtCurrentYear.TextChanged, txtAmount.TextChanged, txtOther.TextChanged, txtUtilised.TextChanged, txtRemarks.TextChanged, txtStatutory.TextChanged

@@ -16,7 +16,7 @@ Public Class Trx_NonDeductibleExpensesPD
         pclsNonDeductibleExpensesPD.gf_IntializeForm(Me)
         mblnInitialize = clsData.FormInitialize.InitializeEnd
         ' mblnDirty state : Clean,Dirty,""  ==> No need to check for closing the form 
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
     End Sub
     ''' <summary>
     ''' Runs for every edit in the detail fields. Retrieval is skipped while the form is

@@ -15,7 +15,7 @@ Public Class Trx_NonDeductibleExpensesTD
         Call pclsNonDeductibleExpensesTD.gf_SetMaxlength(Me, " ", "SELECT * From Trx_NonDeductableExpensesTD INNER JOIN M_AccCode ON Trx_NonDeductableExpensesTD.AccCode =M_AccCode.AccCode WHERE 1=2")
         Call pclsNonDeductibleExpensesTD.gf_IntializeForm(Me) 'initialize form values
         mblnInitialize = clsData.FormInitialize.InitializeEnd
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
     End Sub
 
     Private Sub DataTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _

@@ -22,7 +22,7 @@ Public Class Trx_PaymentRecoveryTax
         Call pclsPaymentRecoveryTax.gf_IntializeForm(Me)
         mblnInitialize = clsData.FormInitialize.InitializeEnd
         ' to detect if the data is modified or not
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
     End Sub
     Private Sub DataTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtRemarks.TextChanged, cmbYear.SelectedIndexChanged, cmbPeriod.SelectedIndexChanged, txtAmount.TextChanged
         ' Only the period lookup is skipped while the form is initialising. The dirty flag below

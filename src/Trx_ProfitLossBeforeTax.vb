@@ -14,7 +14,7 @@ Public Class Trx_ProfitLossBeforeTax
         pclsProfitLossBeforeTax.gf_SetMaxlength(Me, "Trx_GeneralValue", Nothing)
         pclsProfitLossBeforeTax.gf_IntializeForm(Me)
         mblnInitialize = FormInitialize.InitializeEnd
-        mblnDirty = "0"
+        mblnDirty = Modified.Clean
 
     End Sub
 

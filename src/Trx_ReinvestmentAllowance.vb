@@ -22,7 +22,7 @@ Public Class Trx_ReinvestmentAllowance
         mblnInitialize = clsData.FormInitialize.InitializeEnd
 
         'Set dirty flag
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
 
     End Sub
 

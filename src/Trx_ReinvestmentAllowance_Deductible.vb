@@ -14,7 +14,7 @@ Public Class Trx_ReinvestmentAllowance_Deductible
 
         pclsReinvestmentAllowance_Deductible.gf_IntializeForm(Me)
         mblnInitialize = clsData.FormInitialize.InitializeEnd
-        mblnDirty = CInt("0")
+        mblnDirty = clsData.Modified.Clean
 
     End Sub
 

@@ -27,7 +27,7 @@ Public Class Trx_RepaymentSettlement
         mblnInitialize = clsData.FormInitialize.InitializeEnd
         ' Filling the controls during load raised DataTextChanged and marked the form dirty, so
         ' the flag is reset here.
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
         ' When another screen has set all three shared fields, the form opens straight on the
         ' matching entry by running the double-click handler.
         If gSubCategory <> "" And gPeriod <> "" And gPaymentType <> "" Then dgFinanceLeaseRepayment_DoubleClick(Nothing, Nothing)

@@ -33,7 +33,7 @@ Public Class Trx_Sec108TaxCredit
 
         'Set Flag
         mblnInitialize = clsData.FormInitialize.InitializeEnd
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
 
     End Sub
 

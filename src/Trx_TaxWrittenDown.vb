@@ -25,7 +25,7 @@ Public Class Trx_TaxWrittenDown
         pclsTaxWrittenDown.gf_IntializeForm(Me)
 
         mblnInitialize = clsData.FormInitialize.InitializeEnd
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
 
 
         ' Reuses the double-click handler to open the preset period, so the summary grid must

@@ -17,7 +17,7 @@ Public Class Trx_UnderOverProvision
         Call pclsUnderOverProvision.gf_SetMaxlength(Me, "Trx_GeneralValue", Nothing)
         Call pclsUnderOverProvision.gf_IntializeForm(Me)
         mblnInitialize = clsData.FormInitialize.InitializeEnd
-        mblnDirty = "0"
+        mblnDirty = clsData.Modified.Clean
     End Sub
 
     Private Sub ToolBar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveToolStripButton.Click, CloseToolStripButton.Click, NewToolStripButton.Click, DeleteToolStripButton.Click

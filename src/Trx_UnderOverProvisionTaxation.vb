@@ -29,7 +29,7 @@ Public Class Trx_UnderOverProvisionTaxation
         'Form Initialize End
         mblnInitialize = clsData.FormInitialize.InitializeEnd
 
-        mblnDirty = "0"  'indicate that data is not dirty
+        mblnDirty = clsData.Modified.Clean  'indicate that data is not dirty
 
     End Sub
 
