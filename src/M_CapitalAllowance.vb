@@ -53,7 +53,6 @@ Public Class M_CapitalAllowance
                 If clsData.gf_CloseForm(Me, mblnDirty) = System.Windows.Forms.DialogResult.Yes Then
                     Call ToolBar_Click(SaveToolStripButton, e)
                     If mblnDirty <> clsData.Modified.Clean Then Exit Sub
-                    mblnDirty = clsData.Modified.Clean
                     Call ToolBar_Click(CloseToolStripButton, e)
                 End If
         End Select

@@ -186,13 +186,11 @@ Public Class M_FinanceLeaseCreditor
                 If clsData.gf_CloseForm(Me, mblnDirty) = Windows.Forms.DialogResult.Yes Then
 
                     ' Save through the same handler so its tab and Enabled checks still apply.
-                    ' Close is then re-entered with mblnDirty already Clean, so the second pass
-                    ' passes Clean to gf_CloseForm instead of the dirty state.
+                    ' Close is re-entered only when the save left mblnDirty Clean, so the second
+                    ' pass passes Clean to gf_CloseForm instead of the dirty state.
                     ToolBar_Click(SaveToolStripButton, e)
 
                     If mblnDirty <> clsData.Modified.Clean Then Exit Sub
-
-                    mblnDirty = clsData.Modified.Clean
 
                     ToolBar_Click(CloseToolStripButton, e)
 

@@ -97,7 +97,6 @@ Public Class M_GroupAccess
 
                     ToolBar_Click(SaveToolStripButton, e)
                     If mblnDirty <> clsData.Modified.Clean Then Exit Sub
-                    mblnDirty = clsData.Modified.Clean
 
                     ToolBar_Click(CloseToolStripButton, e)
                 End If

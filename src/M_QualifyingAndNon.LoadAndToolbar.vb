@@ -87,8 +87,6 @@ Partial Public Class M_QualifyingAndNon
 					ToolBar_Click(SaveToolStripButton, e)
 					' keep the form open when nothing was saved
 					If mblnDirty <> clsData.Modified.Clean Then Exit Sub
-					' if closing dirty flag =0, not updaterecord
-					mblnDirty = clsData.Modified.Clean
 					' close form
 					ToolBar_Click(CloseToolStripButton, e)
 				End If

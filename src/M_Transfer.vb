@@ -99,7 +99,6 @@ Public Class M_Transfer
                 If clsData.gf_CloseForm(Me, mblnDirty) = DialogResult.Yes Then
                     ToolBar_Click(SaveToolStripButton, e)
                     If mblnDirty <> clsData.Modified.Clean Then Exit Sub
-                    mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
 

@@ -71,7 +71,6 @@ Public Class M_User
                     ' while Save is disabled.
                     Call ToolBar_Click(SaveToolStripButton, e)
                     If mblnDirty <> clsData.Modified.Clean Then Exit Sub
-                    mblnDirty = clsData.Modified.Clean
                     Call ToolBar_Click(CloseToolStripButton, e)
                 End If
         End Select

@@ -79,11 +79,10 @@ Partial Public Class Trx_BalancingAllowanceCharges
 
             Case "CloseToolStripButton"
                 If gf_CloseForm(Me, mblnDirty) = Windows.Forms.DialogResult.Yes Then
-                    ' The form is saved first, then marked Clean before this handler is re-entered
-                    ' for Close. The second pass therefore sees no pending changes.
+                    ' The form is saved first, and this handler is re-entered for Close only when
+                    ' the save left it Clean. The second pass therefore sees no pending changes.
                     ToolBar_Click(Me.SaveToolStripButton, e)
                     If mblnDirty <> Modified.Clean Then Exit Sub
-                    mblnDirty = Modified.Clean
                     ToolBar_Click(Me.CloseToolStripButton, e)
                 End If
 

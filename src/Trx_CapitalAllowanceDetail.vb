@@ -138,9 +138,6 @@ Public Class Trx_CapitalAllowanceDetail
                 If gf_CloseForm(Me, mblnDirty) = Windows.Forms.DialogResult.Yes Then
                     Call ToolBar_Click(SaveToolStripButton, e)
                     If mblnDirty <> Modified.Clean Then Exit Sub
-                    ' Marking the form clean before calling Close again means the second pass sees
-                    ' no pending changes and is not asked to save.
-                    mblnDirty = Modified.Clean
                     Call ToolBar_Click(CloseToolStripButton, e)
                 End If
                 Exit Sub

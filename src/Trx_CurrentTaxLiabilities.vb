@@ -82,9 +82,6 @@ Public Class Trx_CurrentTaxLiabilities
                 If clsData.gf_CloseForm(Me, mblnDirty) = System.Windows.Forms.DialogResult.Yes Then
                     ToolBar_Click(SaveToolStripButton, e)
                     If mblnDirty <> clsData.Modified.Clean Then Exit Sub
-                    ' Cleared before the repeat call so the second close check sees no pending
-                    ' changes.
-                    mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
 
                 End If

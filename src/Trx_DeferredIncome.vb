@@ -127,11 +127,10 @@ Public Class Trx_DeferredIncome
                 End If
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = Windows.Forms.DialogResult.Yes Then
-                    ' After saving, the form is marked clean and Close is run again, so the second
+                    ' Close is run again only when the save left the form clean, so the second
                     ' pass sees no pending changes.
                     ToolBar_Click(SaveToolStripButton, e)
                     If mblnDirty <> clsData.Modified.Clean Then Exit Sub
-                    mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
         End Select

@@ -102,7 +102,6 @@ Public Class Trx_DeferredTaxLiabilities
                     ' left the state Clean.
                     Me.ToolBar_Click(SaveToolStripButton, e)
                     If mblnDirty <> clsData.Modified.Clean Then Exit Sub
-                    mblnDirty = clsData.Modified.Clean
 
                     Me.ToolBar_Click(CloseToolStripButton, e)
 

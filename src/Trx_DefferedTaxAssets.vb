@@ -176,14 +176,12 @@ Public Class Trx_DefferedTaxAssets
                 End If
 
             Case "CloseToolStripButton"
-                ' The flag is cleared before the second call, so that call's prompt sees a clean
-                ' form.
+                ' The second call runs only when the save left the flag clean, so that call's
+                ' prompt sees a clean form.
                 If clsData.gf_CloseForm(Me, mblnDirty) = Windows.Forms.DialogResult.Yes Then
                     ToolBar_Click(SaveToolStripButton, e)
                     ' Stay open when the save did not complete
-                    If mblnDirty = clsData.Modified.Dirty Then Exit Sub
-                    ' Reset the Modified flag
-                    mblnDirty = clsData.Modified.Clean
+                    If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
 

@@ -119,7 +119,6 @@ Public Class Trx_DoubleDeductNonTax
                     ' sees Clean, not Dirty, when it calls gf_CloseForm.
                     ToolBar_Click(SaveToolStripButton, e)
                     If mblnDirty <> clsData.Modified.Clean Then Exit Sub
-                    mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(closeToolStripButton, e)
                 End If
         End Select

@@ -61,7 +61,6 @@ Public Class Trx_EquityComponent
                     ' close check sees a clean form.
                     ToolBar_Click(SaveToolStripButton, e)
                     If mblnDirty <> clsData.Modified.Clean Then Exit Sub
-                    mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
         End Select

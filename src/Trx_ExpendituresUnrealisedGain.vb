@@ -106,7 +106,6 @@ Public Class Trx_ExpendituresUnrealisedGain
                     ' pass hands a clean state to gf_CloseForm.
                     ToolBar_Click(SaveToolStripButton, e)
                     If mblnDirty <> clsData.Modified.Clean Then Exit Sub
-                    mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
 

@@ -107,8 +107,7 @@ Public Class Trx_GroupRelief
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = Windows.Forms.DialogResult.Yes Then
                     Call ToolBar_Click(SaveToolStripButton, e)
-                    If mblnDirty = clsData.Modified.Dirty Then Exit Sub
-                    mblnDirty = clsData.Modified.Clean
+                    If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                     Call ToolBar_Click(CloseToolStripButton, e)
                 End If
         End Select

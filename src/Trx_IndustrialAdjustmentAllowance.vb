@@ -120,9 +120,6 @@ Public Class Trx_IndustrialAdjustmentAllowance
                 If clsData.gf_CloseForm(Me, mblnDirty) = vbYes Then
                     ToolBar_Click(SaveToolStripButton, e)
                     If mblnDirty <> clsData.Modified.Clean Then Exit Sub
-                    ' Marked clean before re-entering, so the second Close pass sees no pending
-                    ' changes.
-                    mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
         End Select

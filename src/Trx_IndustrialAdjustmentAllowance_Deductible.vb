@@ -128,11 +128,10 @@ Public Class Trx_IndustrialAdjustmentAllowance_Deductible
 
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = Windows.Forms.DialogResult.Yes Then
-                    ' Dirty is cleared before the second Close call so that this pass sees a clean
-                    ' form.
+                    ' The second Close call runs only when the save left the form clean, so that
+                    ' pass sees a clean form.
                     ToolBar_Click(SaveToolStripButton, e)
                     If mblnDirty <> clsData.Modified.Clean Then Exit Sub
-                    mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
 

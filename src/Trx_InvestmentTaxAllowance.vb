@@ -105,13 +105,12 @@ Public Class Trx_InvestmentTaxAllowance
                 End If
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = DialogResult.Yes Then
-                    ' mblnDirty is set to Clean before the re-entry, so the second pass hands
-                    ' gf_CloseForm a clean form.
+                    ' Close is re-entered only when the save left mblnDirty Clean, so the second
+                    ' pass hands gf_CloseForm a clean form.
                     ToolBar_Click(SaveToolStripButton, e)
                     If mblnDirty <> clsData.Modified.Clean Then
                         Exit Select
                     End If
-                    mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
             Case Else

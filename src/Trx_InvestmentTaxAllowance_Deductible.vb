@@ -105,11 +105,10 @@ Public Class Trx_InvestmentTaxAllowance_Deductible
                 End If
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = Windows.Forms.DialogResult.Yes Then
-                    ' Marked clean before the Close case runs again, so the second pass sees no
-                    ' pending changes.
+                    ' The Close case runs again only when the save left the form clean, so the
+                    ' second pass sees no pending changes.
                     Call ToolBar_Click(SaveToolStripButton, e)
                     If mblnDirty <> clsData.Modified.Clean Then Exit Sub
-                    mblnDirty = clsData.Modified.Clean
                     Call ToolBar_Click(CloseToolStripButton, e)
                 End If
         End Select

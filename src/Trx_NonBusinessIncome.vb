@@ -106,7 +106,6 @@ Public Class Trx_NonBusinessIncome
                 If clsData.gf_CloseForm(Me, mblnDirty) = Windows.Forms.DialogResult.Yes Then
                     ToolBar_Click(SaveToolStripButton, e)
                     If mblnDirty <> clsData.Modified.Clean Then Exit Sub
-                    mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
         End Select

@@ -100,11 +100,10 @@ Public Class Trx_NonDeductibleExpensesPD
                 End If
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = Windows.Forms.DialogResult.Yes Then
-                    ' Marks the form clean before re-entering with Close, so gf_CloseForm sees the
-                    ' saved state. The recursion ends only when it stops returning Yes.
+                    ' Close is re-entered only when the save left the form clean, so gf_CloseForm
+                    ' sees the saved state and does not ask again.
                     ToolBar_Click(SaveToolStripButton, e)
                     If mblnDirty <> clsData.Modified.Clean Then Exit Sub
-                    mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
         End Select

@@ -122,7 +122,6 @@ Public Class Trx_NonDeductibleExpensesTD
                         ' otherwise the form stays open.
                         ToolBar_Click(SaveToolStripButton, e)
                         If mblnDirty <> clsData.Modified.Clean Then Exit Sub
-                        mblnDirty = clsData.Modified.Clean
                         ToolBar_Click(CloseToolStripButton, e)
                 End Select
         End Select

@@ -101,9 +101,6 @@ Public Class Trx_PaymentRecoveryTax
                 If clsData.gf_CloseForm(Me, mblnDirty) = DialogResult.Yes Then
                     Call ToolBar_Click(Me.SaveToolStripButton, e)
                     If mblnDirty <> clsData.Modified.Clean Then Exit Sub
-                    ' Marked clean before closing again so the second pass does not ask a second
-                    ' time.
-                    mblnDirty = clsData.Modified.Clean
                     Call ToolBar_Click(Me.CloseToolStripButton, e)
                 End If
 

@@ -59,9 +59,8 @@ Public Class Trx_ProfitLossBeforeTax
                 If gf_CloseForm(Me, mblnDirty) = DialogResult.Yes Then
                     ToolBar_Click(SaveToolStripButton, e)
                     If mblnDirty <> Modified.Clean Then Exit Sub
-                    mblnDirty = Modified.Clean
-                    ' Clean is set before re-entering, so the second pass hands Clean rather than
-                    ' Dirty to gf_CloseForm.
+                    ' Re-entered only when the save left the form Clean, so the second pass hands
+                    ' Clean rather than Dirty to gf_CloseForm.
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
         End Select

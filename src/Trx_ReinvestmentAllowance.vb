@@ -156,9 +156,6 @@ Public Class Trx_ReinvestmentAllowance
                 If clsData.gf_CloseForm(Me, mblnDirty) = DialogResult.Yes Then
                     Call ToolBar_Click(SaveToolStripButton, e)
                     If mblnDirty <> clsData.Modified.Clean Then Exit Sub
-                    ' Cleared before re-entering Close so the second pass runs with no unsaved
-                    ' changes flagged.
-                    mblnDirty = clsData.Modified.Clean
                     Call ToolBar_Click(CloseToolStripButton, e)
                 End If
         End Select

@@ -92,11 +92,10 @@ Public Class Trx_RepaymentSettlement
 
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = System.Windows.Forms.DialogResult.Yes Then
-                    ' The flag is cleared before the second Close call, so gf_CloseForm receives
-                    ' Clean on that pass.
+                    ' The second Close call runs only when the save left the flag Clean, so
+                    ' gf_CloseForm receives Clean on that pass.
                     ToolBar_Click(SaveToolStripButton, e)
-                    If mblnDirty = clsData.Modified.Dirty Then Exit Sub
-                    mblnDirty = clsData.Modified.Clean
+                    If mblnDirty <> clsData.Modified.Clean Then Exit Sub
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
 

@@ -206,7 +206,6 @@ Public Class Trx_Sec108TaxCredit
                     ' recursive close call sees no pending changes.
                     ToolBar_Click(SaveToolStripButton, e)
                     If mblnDirty <> clsData.Modified.Clean Then Exit Sub
-                    mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
 
                 End If

@@ -162,7 +162,6 @@ Public Class Trx_TaxWrittenDown
                 ' gf_CloseForm is asked again with a clean flag.
                 ToolBar_Click(Me.SaveToolStripButton, e)
                 If mblnDirty <> clsData.Modified.Clean Then Exit Sub
-                mblnDirty = clsData.Modified.Clean
                 ToolBar_Click(Me.CloseToolStripButton, e)
             End If
 

@@ -124,10 +124,9 @@ Public Class Trx_UnderOverProvisionTaxation
             Case "CloseToolStripButton"
                 If clsData.gf_CloseForm(Me, mblnDirty) = DialogResult.Yes Then
                     ToolBar_Click(SaveToolStripButton, e)
-                    If mblnDirty = clsData.Modified.Dirty Then
+                    If mblnDirty <> clsData.Modified.Clean Then
                         Exit Sub
                     End If
-                    mblnDirty = clsData.Modified.Clean
                     ToolBar_Click(CloseToolStripButton, e)
                 End If
         End Select
