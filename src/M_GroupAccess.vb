@@ -42,6 +42,7 @@ Public Class M_GroupAccess
                     ' binding has not produced a key yet.
                     If CmbGroup.SelectedValue.ToString.Equals("System.Data.DataRowView") = False Then
                         If CmbMenu.SelectedValue.ToString.Equals("System.Data.DataRowView") = False Then
+                            sGroupID = CmbGroup.SelectedValue
                             With pclsGroupAccess
                                 .gf_RetrieveRecord(Me, (CmbGroup.SelectedValue))
                             End With
@@ -73,7 +74,9 @@ Public Class M_GroupAccess
                 End If
                 If pclsGroupAccess.gf_Validate(Me) Then
 
-                    pclsGroupAccess.gf_SaveRecord(Me, (CmbGroup.SelectedValue))
+                    ' Saved under the group whose rights the grid shows; when the group combo has
+                    ' just changed, that is still the previous group.
+                    pclsGroupAccess.gf_SaveRecord(Me, sGroupID)
                     DeleteDirty = 0
                     ' Reinitialise, then clear, so the entry tab starts empty next time it opens.
                     pclsGroupAccess.gf_IntializeForm(Me)
@@ -116,6 +119,7 @@ Public Class M_GroupAccess
                 DeleteToolStripButton.Enabled = False
             Case 1
                 DeleteToolStripButton.Enabled = False
+                sGroupID = CmbGroup.SelectedValue
                 pclsGroupAccess.gf_RetrieveRecord(Me, (CmbGroup.SelectedValue))
                 mblnDirty = clsData.Modified.Clean
                 DeleteDirty = 0

@@ -221,11 +221,16 @@ Partial Public Class Trx_BalancingAllowanceCharges
         ' of 7,000 then gives a gain of 1,000. Empty boxes count as zero.
         txtQualiNetCarryingAmount.Text = IsDBNumberNull(txtQualiCost.Text) - IsDBNumberNull(txtQualiAccDepreciation.Text)
         txtQualiGainLoss.Text = IsDBNumberNull(txtQualiDisposal.Text) - IsDBNumberNull(txtQualiNetCarryingAmount.Text)
-        ' The balancing figure is disposal less TWDV, capped at the capital allowance. Disposal
-        ' 7,000 and TWDV 5,000 give 2,000; with an allowance of 1,500 it becomes 1,500.
-        txtBABC.Text = IsDBNumberNull(txtQualiDisposal.Text) - IsDBNumberNull(txtQualiTWDV.Text)
-        If CDbl(txtBABC.Text) > CDbl(txtQualiCapitalAllowance.Text) Then
+        ' With clawback ticked, the balancing figure is the whole capital allowance. Without it,
+        ' it is disposal less TWDV, capped at the capital allowance. Disposal 7,000 and TWDV 5,000
+        ' give 2,000; with an allowance of 1,500 it becomes 1,500.
+        If chkClawback.Checked = True Then
             txtBABC.Text = txtQualiCapitalAllowance.Text
+        Else
+            txtBABC.Text = IsDBNumberNull(txtQualiDisposal.Text) - IsDBNumberNull(txtQualiTWDV.Text)
+            If CDbl(txtBABC.Text) > CDbl(txtQualiCapitalAllowance.Text) Then
+                txtBABC.Text = txtQualiCapitalAllowance.Text
+            End If
         End If
         ' The finance lease figure is TWDV less net carrying amount, e.g. 5,000 - 6,000 = -1,000.
         txtFinLeaseCA.Text = IsDBNumberNull(txtQualiTWDV.Text) - IsDBNumberNull(txtQualiNetCarryingAmount.Text)

@@ -32,6 +32,7 @@ Public Class Trx_TaxWrittenDown
         ' already hold rows by this point or nothing opens.
         If gFPeriod <> "" Then
             dgTaxWrittenDown_DoubleClick(Nothing, Nothing)
+            gFPeriod = ""
         End If
 
     End Sub
@@ -222,7 +223,7 @@ Public Class Trx_TaxWrittenDown
         If gFPeriod <> "" Then
             For i As Integer = 0 To dgTaxWrittenDown.RowCount - 1
                 ' The match uses the FiscalMonth column, but the period loaded is taken from cell
-                ' index 2. If no row matches, gFPeriod is kept and sFPeriod is unchanged.
+                ' index 2. If no row matches, sFPeriod is unchanged.
                 If dgTaxWrittenDown.Rows(i).Cells("FiscalMonth").Value = gFPeriod Then
                     sFPeriod = dgTaxWrittenDown.Rows(i).Cells(2).Value
                     ' Cleared after the first match so the preset period opens only once.
@@ -292,10 +293,10 @@ Public Class Trx_TaxWrittenDown
     Private Sub txtQualiGroupTot2_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtQualiAdditions.Validated, txtQualiDisposal.Validated, txtQualiGroupTot1.Validated
         ' Additions and disposals are kept positive because the formulas apply the sign. An entry
         ' of -500 becomes 500 and is still subtracted as a disposal.
-        If txtQualiAdditions.Text < 0 Then
+        If clsExtended.IsDBNumberNull(txtQualiAdditions.Text) < 0 Then
             txtQualiAdditions.Text = txtQualiAdditions.Text * -1
         End If
-        If txtQualiDisposal.Text < 0 Then
+        If clsExtended.IsDBNumberNull(txtQualiDisposal.Text) < 0 Then
             txtQualiDisposal.Text = txtQualiDisposal.Text * -1
         End If
         CalQualiGroupTotal()
@@ -307,10 +308,10 @@ Public Class Trx_TaxWrittenDown
     End Sub
 
     Private Sub txtResidualGrandTot2_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtResidualAdditions.Validated, txtResidualDisposal.Validated, txtResidualGrandTot1.Validated
-        If txtResidualAdditions.Text < 0 Then
+        If clsExtended.IsDBNumberNull(txtResidualAdditions.Text) < 0 Then
             txtResidualAdditions.Text = txtResidualAdditions.Text * -1
         End If
-        If txtResidualDisposal.Text < 0 Then
+        If clsExtended.IsDBNumberNull(txtResidualDisposal.Text) < 0 Then
             txtResidualDisposal.Text = txtResidualDisposal.Text * -1
         End If
         CalResidualGrandTotal()
@@ -319,10 +320,10 @@ Public Class Trx_TaxWrittenDown
     Private Sub txtResidualGrandTot3_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtResidualIA.Validated, txtResidualAA.Validated, txtResidualGrandTot2.Validated
         ' Initial and annual allowances are kept positive for the same reason, since Grand Total 3
         ' subtracts them.
-        If txtResidualIA.Text < 0 Then
+        If clsExtended.IsDBNumberNull(txtResidualIA.Text) < 0 Then
             txtResidualIA.Text = txtResidualIA.Text * -1
         End If
-        If txtResidualAA.Text < 0 Then
+        If clsExtended.IsDBNumberNull(txtResidualAA.Text) < 0 Then
             txtResidualAA.Text = txtResidualAA.Text * -1
         End If
         CalResidualGrandTotal()

@@ -191,10 +191,10 @@ Public Class clsExtended
 
         dtTable = dsMaxMonth.Tables(0)
 
-        If dtTable.Rows.Count > 0 Then
+        If dtTable.Rows.Count > 0 AndAlso Not IsDBNull(dtTable.Rows(0).Item(0)) Then
             sMaxMonth = dtTable.Rows(0).Item(0)
         Else
-            ' With no row, the result is "0".
+            ' With no period, the result is "0".
             sMaxMonth = 0
         End If
         dtTable = Nothing

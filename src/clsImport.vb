@@ -310,6 +310,7 @@ Public Class clsImport
                             Try
                                 SqlHelper.ExecuteNonQuery(clsConnection.strConnection, CommandType.Text, sSQL & sSQlvalue, lParams.ToArray())
                             Catch ex As Exception
+                                ImportData = False
                                 gclsError.gf_ErrorHandler(ex, True)
                             End Try
                         Next

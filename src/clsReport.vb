@@ -488,6 +488,7 @@ Partial Public Class clsReport
             prmPeriod.Value = CType(inForm.cmbFromPeriod, ComboBox).SelectedValue
             prmCompanyID.Value = gCompanyID
             prmReturnResult.Value = 1
+            prmReturnEquity.Value = 0
 
 
             ' rdbDetail chooses between two procedure and layout pairs. The Summary branch also

@@ -78,8 +78,9 @@ Public Class clsYearEnd
 
     ''' <summary>
     ''' The backup runs first, so it holds the data as it stood before the new periods and the
-    ''' summary. BackupDatabase and CreateSystemPeriod catch their own exceptions, so a failure
-    ''' there shows a message and processing continues.
+    ''' summary. BackupDatabase catches its own exceptions, so a failure there shows a message and
+    ''' processing continues. A failure in CreateSystemPeriod stops the year end before the summary
+    ''' runs and the current year changes.
     ''' </summary>
     Public Function ProcessYearEnd(ByRef inForm As T_YearEnd) As Boolean
         Try
@@ -310,7 +311,7 @@ Public Class clsYearEnd
                 End While
             End If
         Catch ex As Exception
-            gclsError.gf_ErrorHandler(ex, True)
+            Throw
         End Try
     End Sub
 

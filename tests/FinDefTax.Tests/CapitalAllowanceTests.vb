@@ -166,17 +166,26 @@ Public Class CapitalAllowanceTests
         TestProgram.StartWithCompany()
         Dim totals As String() = Nothing
         Dim saved As String() = Nothing
+        Dim opened As String = Nothing
+        ' The error report presets a period that the summary does not hold.
+        Trx_TaxWrittenDown.gFPeriod = "5"
         Ui.Run(Sub()
                    Dim screen As Trx_TaxWrittenDown = Open(Of Trx_TaxWrittenDown)("Trx_TaxWrittenDown")
                    screen.NewToolStripButton.PerformClick()
                    screen.cmbPeriod.SelectedValue = "12"
                    Type(screen.txtQualiAdditions, "120000")
                    Type(screen.txtResidualIA, "24000")
-                   ' A negative allowance is taken as the amount.
+                   ' A negative allowance is taken as the amount; an emptied box counts as 0.
                    Type(screen.txtResidualAA, "-16800")
+                   Type(screen.txtQualiDisposal, "")
+                   Type(screen.txtResidualDisposal, "")
                    totals = New String() {screen.txtResidualAdditions.Text, screen.txtResidualAA.Text, screen.txtQualiGroupTot2.Text, screen.txtResidualGrandTot2.Text, screen.txtResidualGrandTot3.Text}
                    screen.SaveToolStripButton.PerformClick()
                    saved = Rows("SELECT * FROM Trx_TaxWrittenDown")
+                   ' The row double-clicked opens, not the preset.
+                   TestProgram.ClickCell(screen.dgTaxWrittenDown, 2, 0)
+                   TestProgram.Raise(screen.dgTaxWrittenDown, "OnDoubleClick", EventArgs.Empty)
+                   opened = screen.cmbPeriod.SelectedValue & " " & screen.txtQualiAdditions.Text
                    screen.NewToolStripButton.PerformClick()
                    screen.cmbPeriod.SelectedValue = "4"
                    screen.DeleteToolStripButton.PerformClick()
@@ -185,6 +194,7 @@ Public Class CapitalAllowanceTests
                End Sub, Ui.Press(DialogResult.Yes))
         Assert.Equal(New String() {"120000", "16800", "120000", "120000", "79200"}, totals)
         Assert.Equal(New String() {"1|2025|12|EXPENDITURE|0|120000|0|0|0", "1|2025|12|RESIDUAL|0|120000|0|24000|16800"}, saved)
+        Assert.Equal("12 120000", opened)
         Assert.Empty(Rows("SELECT * FROM Trx_TaxWrittenDown"))
         Assert.Equal(New String() {"MessageBoxForm:New record,unable to delete.", "MessageBoxForm:Do you want to delete this information?"}, Ui.Seen.ToArray())
     End Sub
@@ -252,10 +262,13 @@ Public Class CapitalAllowanceTests
                    figures.AddRange({screen.txtQualiCapitalAllowance.Text, screen.txtBABC.Text})
                    screen.chkClawback.Checked = True
                    figures.Add(screen.txtBABC.Text)
+                   ' Leaving the disposal box again keeps the clawback figure.
+                   Type(screen.txtQualiDisposal, "70000")
+                   figures.Add(screen.txtBABC.Text)
                    screen.SaveToolStripButton.PerformClick()
                    figures.Add(CStr(screen.dgBalancingAllowanceCharges.RowCount))
                End Sub)
-        Assert.Equal(New String() {"40800", "-9200", "40800", "1"}, figures.ToArray())
+        Assert.Equal(New String() {"40800", "-9200", "40800", "40800", "1"}, figures.ToArray())
         Assert.Equal(New String() {"1|1|1|Toyota Hilux|True"}, Rows("SELECT TrxID, CompanyID, SubCategoryID, Description, Clawback FROM Trx_BalanceAllowanceCharges_Main"))
         Assert.Equal(New String() {"1|1|1|2025|9|QUALIFYING|70000|120000|0|79200|0", "1|1|1|2025|9|NONQUALIFYING|0|0|0|0|0"}, Rows("SELECT * FROM Trx_BalanceAllowanceCharges_Details"))
         Assert.Equal(New String() {"AP|NONQUALIFYING|0", "AP|QUALIFYING|0", "CSR|NONQUALIFYING|0", "CSR|QUALIFYING|120000"},

@@ -453,9 +453,16 @@ Public Class SetupTests
                    Tick(row, 6)
                    Tick(row, 7)
                    screen.SaveToolStripButton.PerformClick()
-               End Sub)
+                   ' A right ticked, then another group picked and the save prompt answered Yes.
+                   screen.tabGroupAccess.SelectTab("tabpNewGroupAccess")
+                   screen.CmbGroup.SelectedIndex = screen.CmbGroup.FindStringExact("Tax Seniors")
+                   screen.CmbMenu.SelectedIndex = screen.CmbMenu.FindStringExact("Adjusted Income")
+                   Tick(screen.dgSubMenu.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = "Trx_DeferredIncome"), 6)
+                   screen.CmbGroup.SelectedIndex = screen.CmbGroup.FindStringExact("Admin")
+               End Sub, Ui.Press(DialogResult.Yes))
         Assert.Empty(Messages())
         Assert.Equal({"True", "True", "True", "True"}, Rows("SELECT Ga_New, Ga_Save, Ga_Delete, Ga_View FROM M_GroupAccess WHERE MenuCode='Trx_ProfitLossBeforeTax' AND CompanyId='1' AND GroupId=" & group).Single())
+        Assert.Equal({"True", "True", "False", "True"}, Rows("SELECT Ga_New, Ga_Save, Ga_Delete, Ga_View FROM M_GroupAccess WHERE MenuCode='Trx_DeferredIncome' AND CompanyId='1' AND GroupId=" & group).Single())
         Assert.Equal({"True", "False", "False", "True"}, Rows("SELECT Ga_New, Ga_Save, Ga_Delete, Ga_View FROM M_GroupAccess WHERE MenuCode='Trx_NonDeductibleExpensesPD' AND CompanyId='1' AND GroupId=" & group).Single())
     End Sub
 

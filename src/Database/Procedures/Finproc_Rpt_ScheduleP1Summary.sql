@@ -1,6 +1,6 @@
 -- Finproc_Rpt_ScheduleP1Summary (@sYear, @sPeriod, @sCompanyID, @bReturnResult, @bReturnEquity):
--- called by clsReport.gf_LoadReport(Rpt_DeferredTaxationSum) when Summary is chosen (@bReturnEquity
--- left out) and by clsReport.gf_LoadReport(Rpt_TaxationSummary) (@bReturnEquity 0), for the report
+-- called by clsReport.gf_LoadReport(Rpt_DeferredTaxationSum) when Summary is chosen and by
+-- clsReport.gf_LoadReport(Rpt_TaxationSummary), both with @bReturnEquity 0, for the report
 -- "Deferred taxation movement (exclude equity component) - (Summary)" / "Deferred taxation movement
 -- summary" (Rpt_ScheduleP1Summary.rdlc). The rows of Finproc_Rpt_ScheduleP1 summed for each
 -- schedule (B-2, B-3, D, IAA, ITA, RA), in that order. With @bReturnEquity 1 a last row adds the
