@@ -1,7 +1,8 @@
 Public Class Trx_TaxWrittenDown
     ''' <summary>
-    ''' Shared across instances and read once in Load; when set, the form opens straight on the
-    ''' summary row whose FiscalMonth cell equals it.
+    ''' Shared across instances and read once, by Load or, when the form is already open, by the
+    ''' next double-click; when set, the form opens straight on the summary row whose FiscalMonth
+    ''' cell equals it.
     ''' </summary>
     Public Shared gFPeriod As String
     Dim pclsTaxWrittenDown As New clsTaxWrittenDown
@@ -32,7 +33,6 @@ Public Class Trx_TaxWrittenDown
         ' already hold rows by this point or nothing opens.
         If gFPeriod <> "" Then
             dgTaxWrittenDown_DoubleClick(Nothing, Nothing)
-            gFPeriod = ""
         End If
 
     End Sub
@@ -215,8 +215,10 @@ Public Class Trx_TaxWrittenDown
     End Sub
 
     Private Sub dgTaxWrittenDown_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgTaxWrittenDown.DoubleClick
-        ' An empty grid exits here. Otherwise CurrentRow below would have no row to read.
+        ' An empty grid exits here, dropping any preset. Otherwise CurrentRow below would have no
+        ' row to read.
         If dgTaxWrittenDown.RowCount <= 0 Then
+            gFPeriod = ""
             Exit Sub
         End If
 
@@ -226,11 +228,11 @@ Public Class Trx_TaxWrittenDown
                 ' index 2. If no row matches, sFPeriod is unchanged.
                 If dgTaxWrittenDown.Rows(i).Cells("FiscalMonth").Value = gFPeriod Then
                     sFPeriod = dgTaxWrittenDown.Rows(i).Cells(2).Value
-                    ' Cleared after the first match so the preset period opens only once.
-                    gFPeriod = ""
                     Exit For
                 End If
             Next
+            ' Cleared whether or not a row matched, so the preset is used only once.
+            gFPeriod = ""
         Else
             sFPeriod = dgTaxWrittenDown.CurrentRow.Cells(2).Value
         End If
