@@ -70,14 +70,15 @@ Module globalModule
         ' The notice pumps this thread's own messages until the caller ends it with Abort: under
         ' Mono a modal window here would disable the program's windows and stay on screen. Its
         ' window work runs in Finally blocks, which an Abort waits for: an Abort inside the X11
-        ' calls breaks the program's windows.
+        ' calls breaks the program's windows. An Abort that waited for the Show still reaches
+        ' the Dispose.
         Try
-        Finally
-            _Animated = New Animated()
-            _Animated.Parent = Nothing
-            _Animated.Show()
-        End Try
-        Try
+            Try
+            Finally
+                _Animated = New Animated()
+                _Animated.Parent = Nothing
+                _Animated.Show()
+            End Try
             Do
                 Try
                 Finally
@@ -86,7 +87,7 @@ Module globalModule
                 System.Threading.Thread.Sleep(50)
             Loop
         Finally
-            _Animated.Dispose()
+            If _Animated IsNot Nothing Then _Animated.Dispose()
         End Try
     End Sub
 

@@ -84,7 +84,13 @@ Public NotInheritable Class Ui
     ''' answer leaves open is closed with Cancel, so that an unexpected message cannot stop the run.
     ''' </summary>
     Private Shared Sub pTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles pTimer.Tick
-        Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso x.Modal)
+        ' A busy notice's thread opens and closes its window meanwhile, and the toolkit adds and
+        ' removes forms under a lock on this list: a tick that threw would never tick again.
+        Dim forms As Form()
+        SyncLock Application.OpenForms
+            forms = Application.OpenForms.Cast(Of Form)().ToArray()
+        End SyncLock
+        Dim f As Form = forms.LastOrDefault(Function(x) x.Visible AndAlso x.Modal)
         If f Is Nothing OrElse pHandled.Contains(f) Then Exit Sub
         If Not pWaiting.Contains(f) Then
             pWaiting.Add(f)
